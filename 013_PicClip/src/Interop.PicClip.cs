@@ -1,0 +1,70 @@
+using System.Reflection;
+using System.Runtime.CompilerServices;
+using System.Runtime.InteropServices;
+using stdole;
+
+namespace PicClip
+{
+    /// <summary>
+    /// Imported COM interface: member order, DispIds and signatures must match the control's type
+    /// library, so don't reorder or retype members.
+    /// </summary>
+    [TypeLibType(4304)]
+    [Guid("4d6cc9b0-df77-11cf-8e74-00a0c90f26f8")]
+    [DefaultMember("_Picture")]
+    [ComImport]
+    public interface IPicClip
+    {
+        /// <summary>
+        /// DispId 0 makes this the default member named in DefaultMember.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [SpecialName]
+        [DispId(0)]
+        [TypeLibFunc(64)]
+        void let__Picture([In][MarshalAs(UnmanagedType.Interface)][ComAliasName("stdole.IPictureDisp")] IPictureDisp ppPicture);
+
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [SpecialName]
+        [DispId(14)]
+        [TypeLibFunc(1024)]
+        void let_Clip([In][MarshalAs(UnmanagedType.Interface)][ComAliasName("stdole.IPictureDisp")] IPictureDisp ppPictureDisp);
+
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [SpecialName]
+        [DispId(1)]
+        void let_Picture([In][MarshalAs(UnmanagedType.Interface)][ComAliasName("stdole.IPictureDisp")] IPictureDisp ppPictureDisp);
+
+        /// <summary>
+        /// With PreserveSig, a failure result from the about box is not raised as an exception.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [TypeLibFunc(64)]
+        [DispId(-552)]
+        void AboutBox();
+
+        /// <summary>
+        /// Get, let and set share DispId 15 as one indexed property. Set assigns by reference, let
+        /// by value.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [SpecialName]
+        [TypeLibFunc(1024)]
+        [DispId(15)]
+        [return: ComAliasName("stdole.IPictureDisp")]
+        [return: MarshalAs(UnmanagedType.Interface)]
+        IPictureDisp get_GraphicCell([In] short sIndex);
+
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [SpecialName]
+        [TypeLibFunc(1024)]
+        [DispId(15)]
+        void let_GraphicCell([In] short sIndex, [In][MarshalAs(UnmanagedType.Interface)][ComAliasName("stdole.IPictureDisp")] IPictureDisp ppPictureDisp);
+
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [SpecialName]
+        [TypeLibFunc(1024)]
+        [DispId(15)]
+        void set_GraphicCell([In] short sIndex, [In][MarshalAs(UnmanagedType.Interface)][ComAliasName("stdole.IPictureDisp")] IPictureDisp ppPictureDisp);
+    }
+}

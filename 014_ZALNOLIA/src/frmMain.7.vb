@@ -1,0 +1,505 @@
+Imports System.Windows.Forms
+Imports System.Array
+Imports System.IO
+Imports System.IO.Ports
+Imports System.Text
+Imports System.Math
+Imports System.Net.Dns
+Imports System.Net
+Imports VB = Microsoft.VisualBasic
+Imports Microsoft.Win32
+
+Partial Public Class frmMain
+	Inherits System.Windows.Forms.Form
+
+#Region "Form Variables"
+
+#End Region
+
+#Region "Form Functions"
+    Private Sub tmrRecieveData_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles tmrRecieveData.Elapsed
+        Try
+            If tmrCallModems.Enabled = False Then
+                timeOutCheck()
+            End If
+
+            If timeOutControl = 0 And downloadingSoftware = False Then
+                timeOutControl = DateAndTime.Timer
+            End If
+
+            Dim data As Integer
+            Dim pktstate As Integer
+
+            Do While (ibufLen() > 0)
+
+                If downloadingSoftware = False Then
+                    timeOutControl = DateAndTime.Timer
+                End If
+
+                data = readIbuf()
+
+                Select Case state
+                    Case 0
+                        If data = &HAA Then
+                            cs = data
+                            state = 1
+                        End If
+                    Case 1 ' ln
+                        If data <= 66 Then
+                            state = 2
+                            pktstate = cs + data
+                            If pktstate > 255 Then
+                                cs = CLng("&H" & Hex(pktstate).Substring(CStr(Hex(pktstate).Length - 2), 2))
+                            Else
+                                cs = pktstate
+                            End If
+                            len = data
+                        Else
+                            state = 0
+                        End If
+                    Case 2 ' dest
+                        state = 3
+                        pktstate = cs + data
+                        If pktstate > 255 Then
+                            cs = CLng("&H" & Hex(pktstate).Substring(CStr(Hex(pktstate).Length - 2), 2))
+                        Else
+                            cs = pktstate
+                        End If
+                        dest = data
+                    Case 3 ' src
+                        state = 4
+                        pktstate = cs + data
+                        If pktstate > 255 Then
+                            cs = CLng("&H" & Hex(pktstate).Substring(CStr(Hex(pktstate).Length - 2), 2))
+                        Else
+                            cs = pktstate
+                        End If
+                        src = data
+                    Case 4 ' code
+                        state = 5
+                        pktstate = cs + data
+                        If pktstate > 255 Then
+                            cs = CLng("&H" & Hex(pktstate).Substring(CStr(Hex(pktstate).Length - 2), 2))
+                        Else
+                            cs = pktstate
+                        End If
+                        code = data
+                        ptr = 0
+                        If len = 0 Then
+                            state = 6
+                        End If
+                    Case 5 ' message
+                        mesbuf(ptr) = data
+                        pktstate = cs + data
+                        If pktstate > 255 Then
+                            cs = CLng("&H" & Hex(pktstate).Substring(CStr(Hex(pktstate).Length - 2), 2))
+                        Else
+                            cs = pktstate
+                        End If
+                        ptr += 1
+                        If ptr >= len Then
+                            state = 6
+                        End If
+                    Case 6 ' checksum
+                        If cs = data Then
+                            If display = True Then
+                                Log(" ", True)
+                            End If
+                            messageService()
+                        Else
+                            If display = True Then
+                                Log("CS_ERROR")
+                            End If
+                        End If
+                        state = 0
+                    Case Else
+                        state = 0
+                End Select
+            Loop
+
+            If Not tmrLogXML.Enabled Then
+                tmrLogXML.Enabled = True
+            End If
+
+            If downloadingSoftware = False Then
+                If (DateAndTime.Timer - timeOutControl) > 11 Then
+                    System.Diagnostics.Debug.Write("kesildi" & (DateAndTime.Timer - timeOutControl) & vbCrLf)
+                    If isGaugeFromOpen Then
+                        gaugeForm.Close()
+                        Me.Focus()
+                    End If
+                    WriteMessage(LocRM.GetString("strDisconnected") + " : " + FormatDateTime(Date.Now, DateFormat.GeneralDate))
+                    closeConnection()
+                    Dim baglantiKesildi As String
+                    baglantiKesildi = LocRM.GetString("strDisconnected") + " : " + FormatDateTime(Date.Now, DateFormat.GeneralDate)
+                    timeOutControl = 0
+                End If
+            End If
+
+            data = 0
+            pktstate = 0
+
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub FormatAlarm(ByVal alarm As Integer, ByVal index As Integer, Optional ByVal alarmTipi As String = "")
+        Dim strAlarm As String
+        Dim i As Integer
+        Dim alarmHeader As String
+        strAlarm = StrReverse(make8BitString(alarm))
+        alarmHeader = ""
+
+        If alarmTipi = "STOP" Then
+            alarmHeader = LocRM.GetString("strAlrmStop")
+        End If
+        If alarmTipi = "LOADDUMP" Then
+            alarmHeader = LocRM.GetString("strAlrmLOADDUMP")
+        End If
+        If alarmTipi = "WARNING" Then
+            alarmHeader = LocRM.GetString("strAlrmWARNING")
+        End If
+
+        Select Case index
+            Case 1
+                For i = 0 To 7
+                    If CDbl(strAlarm.Substring(i, 1)) = 1 Then
+                        alarmString = alarmString & alarmHeader & ": " & indefDefinitions(MarkIndefDefinitions(i)) & ","
+                    End If
+                Next
+            Case 2, 3, 4
+                For i = 0 To 7
+                    If CDbl(strAlarm.Substring(i, 1)) = 1 Then
+                        alarmString = alarmString & alarmHeader & ": " & internalAlarmDefinitions(((index - 2) * 8 + i)) & ","
+                        Debug.WriteLine("ALARM STRINGI :  Þu bitte" & i & "  : Þu numarada" & (index - 2) * 8 + i)
+                    End If
+                Next
+            Case 5
+            Case 9
+                For i = 0 To 7
+                    If CDbl(strAlarm.Substring(i, 1)) = 1 Then
+                        alarmString = alarmString & alarmHeader & ": " & internalAlarmDefinitions(((index - 2) * 8 + i)) & ","
+                        Debug.WriteLine("ALARM STRINGI :  Þu bitte" & i & "  : Þu numarada" & (index - 2) * 8 + i)
+                    End If
+                Next
+
+        End Select
+
+    End Sub
+    Private Sub connectToWebServer()
+        Dim addresslist() As IPAddress
+        Dim result As IPHostEntry
+
+        Dim proxy As WebProxy
+        Dim response As Stream
+        Dim readStream As StreamReader
+
+        Dim responseText As String
+
+        Dim request As WebRequest
+
+        Try
+            If SendInfintern Then
+
+                result = GetHostEntry(GetHostName)
+                addresslist = result.AddressList
+
+                If addresslist(0).ToString <> "" Then
+                    request = WebRequest.Create("http://" + webServer + "?operation=loginServer&company_id=" + company_id + "&computer_name=" + GetHostName + "&computer_ip=" + addresslist(0).ToString + "&password=" + getDecrypted(networkPassword))
+                    proxy = New WebProxy("myproxy", 80)
+                    proxy.BypassProxyOnLocal = True
+                    request.Proxy = proxy
+                    request.Proxy = System.Net.WebRequest.DefaultWebProxy
+
+                    response = request.GetResponse.GetResponseStream
+                    readStream = New StreamReader(response)
+
+                    responseText = ""
+                    Do While Not (responseText Is Nothing)
+                        responseText = (readStream.ReadLine())
+                        If responseText <> "0" Then
+                            serverId = Convert.ToInt16(responseText)
+                            If serverId <> 0 Then
+                                sbpStatus.Text = LocRM.GetString("strWebServerCon")
+                                Exit Do
+                            End If
+                        End If
+                    Loop
+                Else
+                    MsgBox(LocRM.GetString("errWebIpError"))
+                    sbpStatus.Text = LocRM.GetString("errWebServerConErr")
+                    Exit Sub
+                End If
+            End If
+        Catch ex As Exception
+            WriteMessage(" Invalid parameter set in connectToWebServer: " & ex.Message, True)
+        End Try
+    End Sub
+    Private Sub disconnectFromWebServer()
+        Dim proxy As WebProxy
+        Dim response As Stream
+        Dim readStream As StreamReader
+        Dim responseText As String
+
+        Dim request As WebRequest
+
+        If serverId <> 0 And SendInfintern Then
+            request = WebRequest.Create("http://" + webServer + "?operation=logoutServer&id=" & serverId)
+            proxy = New WebProxy("myproxy", 80)
+            proxy.BypassProxyOnLocal = True
+            request.Proxy = proxy
+            request.Proxy = System.Net.WebRequest.DefaultWebProxy
+
+            response = request.GetResponse.GetResponseStream
+            readStream = New StreamReader(response)
+
+            responseText = ""
+            Do While Not (responseText Is Nothing)
+                responseText = (readStream.ReadLine())
+                If responseText = "1" Then
+                    serverId = 0
+                    sbpStatus.Text = LocRM.GetString("strDisconnectedServer")
+                    Exit Do
+                End If
+            Loop
+
+        End If
+    End Sub
+    Private Function askForPassword(ByVal company_id As String, ByVal computer_name As String) As String
+        Dim addresslist() As IPAddress
+        Dim result As IPHostEntry
+
+        Dim proxy As WebProxy
+        Dim response As Stream
+        Dim readStream As StreamReader
+
+        Dim responseText As String
+        Dim responseArray() As String
+
+        Dim request As WebRequest
+        Dim password As String = Nothing
+
+        result = GetHostEntry(GetHostName)
+        addresslist = result.AddressList
+
+        If addresslist(0).ToString <> "" Then
+            request = WebRequest.Create("http://" + webServer + "?operation=askForPassword" + "&company_id=" + company_id + "&computer_name=" + computer_name)
+            proxy = New WebProxy("myproxy", 80)
+            proxy.BypassProxyOnLocal = True
+            request.Proxy = proxy
+            request.Proxy = System.Net.WebRequest.DefaultWebProxy
+
+            response = request.GetResponse.GetResponseStream
+            readStream = New StreamReader(response)
+
+            responseText = ""
+            responseText = (readStream.ReadLine())
+            responseArray = Split(responseText, "|")
+            password = responseArray(0)
+            remoteServerId = responseArray(1)
+        Else
+            MsgBox(LocRM.GetString("errWebIpError"))
+            sbpStatus.Text = LocRM.GetString("errWebServerConErr")
+            Exit Function
+        End If
+
+        Return (password)
+    End Function
+    Private Sub writeServerData(ByVal server_id As Integer, ByVal data As String, Optional ByVal clear_table As Boolean = False)
+        Dim proxy As WebProxy
+        Dim response As Stream
+        Dim request As WebRequest
+        Dim result As IPHostEntry
+        Dim addresslist() As IPAddress
+
+        result = GetHostEntry(GetHostName)
+        addresslist = result.AddressList
+
+        If addresslist(0).ToString <> "" Then
+            request = WebRequest.Create("http://" + webServer + "?operation=writeData&server_id=" & CInt(server_id) & "&data=" & data.Substring(0, data.Length - 1) & "&clear_table=" & clear_table & "&type=1")
+            proxy = New WebProxy("myproxy", 80)
+            proxy.BypassProxyOnLocal = True
+            request.Proxy = proxy
+            request.Proxy = System.Net.WebRequest.DefaultWebProxy
+
+            response = request.GetResponse.GetResponseStream
+        Else
+            MsgBox(LocRM.GetString("errWebIpError"))
+            sbpStatus.Text = LocRM.GetString("errWebServerConErr")
+            Exit Sub
+        End If
+    End Sub
+    Private Function askForData(ByVal server_id As Integer) As String
+        Dim addresslist() As IPAddress
+        Dim result As IPHostEntry
+
+        Dim proxy As WebProxy
+        Dim response As Stream
+        Dim readStream As StreamReader
+
+        Dim responseText As String
+
+        Dim request As WebRequest
+
+        Dim data As String = ""
+
+        result = GetHostEntry(GetHostName)
+        addresslist = result.AddressList
+
+        If addresslist(0).ToString <> "" Then
+            request = WebRequest.Create("http://" + webServer + "?operation=askForData&server_id=" & server_id & "&type=1")
+            proxy = New WebProxy("myproxy", 80)
+            proxy.BypassProxyOnLocal = True
+            request.Proxy = proxy
+            request.Proxy = System.Net.WebRequest.DefaultWebProxy
+
+            response = request.GetResponse.GetResponseStream
+            readStream = New StreamReader(response)
+
+            responseText = ""
+            Do While Not (responseText Is Nothing)
+                responseText = (readStream.ReadLine())
+                If responseText <> "0" Then
+                    data += responseText
+                End If
+            Loop
+        Else
+            MsgBox(LocRM.GetString("errWebIpError"))
+            sbpStatus.Text = LocRM.GetString("errWebServerConErr")
+        End If
+        Return data
+    End Function
+
+    Public Sub downloadParameters()
+        Dim limit As Integer
+        Cursor.Current = Cursors.WaitCursor
+
+
+        WriteMessage(LocRM.GetString("strAskData"), True)
+
+        startTim = instantTmr()
+        partNo = 16
+        endPart = 23
+        downloadSta = 3
+        failCnt = 0
+        totalFail = 0
+        sendMessage51()
+        message_sent = True
+
+        If btnModem.Checked = True Then
+            tmrDownloadSW.Interval = 500
+            tmrDownloadSW.Enabled = True
+        Else
+            tmrDownloadSW.Interval = 10
+            tmrDownloadSW.Enabled = True
+        End If
+
+        Application.DoEvents()
+        Do While message_sent = True And (isDeviceConnected Or connectedToRemoteComputer)
+            Application.DoEvents()
+            limit += 1
+        Loop
+
+        WriteMessage(LocRM.GetString("strFinished"), True)
+
+        WriteMessage(LocRM.GetString("strAskData"), True)
+
+        startTim = instantTmr()
+        partNo = &HFF00
+        endPart = &HFF04
+        downloadSta = 2
+        failCnt = 0
+        totalFail = 0
+        sendMessage51()
+        message_sent = True
+
+        If btnModem.Checked = True Then
+            tmrDownloadSW.Interval = 500
+            tmrDownloadSW.Enabled = True
+        Else
+            tmrDownloadSW.Interval = 10
+            tmrDownloadSW.Enabled = True
+        End If
+
+
+        WriteMessage(LocRM.GetString("strFinished"), True)
+    End Sub
+
+    Private Sub saveToDevice()
+        Try
+            startTim = instantTmr()
+
+            startPart = 16
+            partNo = startPart
+            endPart = 23
+            downloadSta = 4 ' is the parameter saving process
+            failCnt = 0
+            totalFail = 0
+            parameterStep = 0
+
+            sendMessage51()
+            message_sent = True
+            tmrDownloadSW.Enabled = True
+
+
+        Catch ex As Exception
+            MsgBox("Sorun saveToDevice ta")
+        End Try
+    End Sub
+
+    Private Function saveToFile() As Boolean
+        Try
+W:          While 1
+                dlgSave.Filter = "PRM " & LocRM.GetString("strFiles") & "(*.prm)|*.prm"
+                dlgSave.ShowDialog()
+                saveFileName = dlgSave.FileName
+                If saveFileName = "" Then
+                    Exit Function
+                End If
+                Dim i As Short
+                For i = 0 To UBound(programBufFile, 1)
+                    toplamBuf(i) = programBufFile(i)
+                Next i
+                For i = 0 To UBound(eepromBuf, 1)
+                    toplamBuf(i + 1023) = eepromBuf(i)
+                Next i
+                If File.Exists(saveFileName) Then File.Delete(saveFileName)
+                My.Computer.FileSystem.WriteAllBytes(saveFileName, toplamBuf, True)
+
+                sayac = sayac + 1
+                If sayac = 5 Then
+                    dlgSave.Dispose()
+                    sayac = 0
+                    Exit Function
+                End If
+
+                System.Threading.Thread.Sleep(1500)
+                eepromCheck = My.Computer.FileSystem.ReadAllBytes(saveFileName)
+
+                For i = 0 To UBound(toplamBuf, 1)
+                    If toplamBuf(i) = eepromCheck(i) Then
+                        saveToFileCheck(i) = True
+                    End If
+                Next
+
+                For i = 0 To UBound(toplamBuf, 1)
+                    If Not saveToFileCheck(i) Then
+                        MsgBox(LocRM.GetString("paramWriteFailFile"))
+                        GoTo W
+                    End If
+                Next
+                Exit While
+            End While
+            saveFileName = ""
+            saveToFile = True
+        Catch ex As Exception
+            If Not GaugeAcik Then
+                txtStatus.Text = "Invalid parameter set in saveToFile: " & ex.Message
+            End If
+        End Try
+    End Function
+
+#End Region
+
+End Class

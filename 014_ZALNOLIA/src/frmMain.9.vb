@@ -1,0 +1,573 @@
+Imports System.Data.OleDb
+Imports System.Data.Odbc
+Imports System.Data.SqlClient
+Imports System.Threading
+Imports System.Security.Cryptography
+Imports System.IO
+Imports System.IO.Ports
+Imports System.Xml
+Imports System.Data
+Imports System.Text
+Imports System.Drawing.Drawing2D
+
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Fills lstNoktalar either from the site list or from the outgoing report for the picker's
+    ''' date. The caller clears the list first, because items are only added here.
+    ''' </summary>
+    Public Sub listele()
+        Try
+            Dim Read As XmlDocument = New XmlDocument
+            If Not ChkBoxArsiv.Checked Then
+                Read.Load(Application.StartupPath & "\BASELIST.xml")
+            Else
+                Dim gun As String = DateTimePicker1.Value.Day.ToString
+                Dim ay As String = DateTimePicker1.Value.Month.ToString
+                Dim yil As String = DateTimePicker1.Value.Year.ToString
+                ' Day and month are padded to two digits to match the file names. Day 7 becomes
+                ' "07", so the name is OG + year + month + day + ".xml".
+                If gun.Length = 1 Then
+                    gun = "0" & gun
+                End If
+                If ay.Length = 1 Then
+                    ay = "0" & ay
+                End If
+                If yil.Length = 1 Then
+                    yil = "0" & yil
+                End If
+                If File.Exists(Application.StartupPath & "\reports\OUTGOING\OG" & yil & ay & gun & ".xml") Then
+                    Read.Load(Application.StartupPath & "\reports\OUTGOING\OG" & yil & ay & gun & ".xml")
+                Else
+                    MsgBox(LocRM.GetString("FileNotFound"), MsgBoxStyle.OkOnly)
+                    Exit Sub
+                End If
+            End If
+
+            Dim rootNode As XmlElement = Read.DocumentElement
+            Dim node1 As XmlNode = rootNode.FirstChild
+            Dim Text = GetAttributesAndNames(node1)
+            Dim bolunen() = Text.Split("|")
+            Dim node As XmlNode
+            ' The loop covers every child, including the first.
+            For Each node In rootNode.ChildNodes 'node1 = baslık
+                Text = GetAttributeAndNameValues(node)
+                Dim eleman() = Text.Split("|")
+                Dim itm, sitm
+                If eleman.Length > 0 Then
+                    itm = New ListViewItem(eleman(0))
+                    For i As Integer = 1 To eleman.Length - 1
+                        sitm = New ListViewItem.ListViewSubItem(itm, eleman(i))
+                        itm.SubItems.Add(sitm)
+                        ' The second field becomes the item's Tag. Edit and delete use it as the
+                        ' record number, so rows with a single field get no Tag.
+                        itm.Tag = eleman(1)
+                        ' Checks every field. When a row holds more than one status word, the last
+                        ' one found sets the colour.
+                        If eleman(i) = "Alarm !" Then
+                            itm.ForeColor = Color.Red
+                        ElseIf eleman(i) = "Normal" Then
+                            itm.ForeColor = Color.Green
+                        ElseIf eleman(i) = "Modem Error" Then
+                            itm.ForeColor = Color.DarkGoldenrod
+                        ElseIf eleman(i) = "Device Error" Then
+                            itm.ForeColor = Color.OrangeRed
+                        End If
+                    Next
+                    lstNoktalar.Items.Add(itm)
+                End If
+            Next node
+            For Each colm As ColumnHeader In lstNoktalar.Columns
+                ' A width of -2 sizes each column to fit both header and content.
+                colm.Width = -2
+            Next
+        Catch ex As Exception
+            ' Any failure while loading or parsing shows the same file-not-found message.
+            MsgBox(LocRM.GetString("FileNotFound"), MsgBoxStyle.OkOnly)
+            Exit Sub
+        End Try
+
+
+    End Sub
+
+    ''' <summary>
+    ''' Without archive mode this reads today's incoming report; with it, the picker's date. Parse
+    ''' errors are ignored silently, and the list keeps whatever was added before the error.
+    ''' </summary>
+    Private Sub listeleGelenler()
+        Try
+            Dim Read As XmlDocument = New XmlDocument
+            If Not ChkBoxArsiv.Checked Then
+                Dim gun As String = Now.Day.ToString
+                Dim ay As String = Now.Month.ToString
+                Dim yil As String = Now.Year.ToString
+                If gun.Length = 1 Then
+                    gun = "0" & gun
+                End If
+                If ay.Length = 1 Then
+                    ay = "0" & ay
+                End If
+                If yil.Length = 1 Then
+                    yil = "0" & yil
+                End If
+                If File.Exists(Application.StartupPath & "\Reports\INCOMING\RECEIVE" & yil & ay & gun & ".xml") Then
+                    Read.Load(Application.StartupPath & "\Reports\INCOMING\RECEIVE" & yil & ay & gun & ".xml")
+                Else
+                    MsgBox(LocRM.GetString("FileNotFound"), MsgBoxStyle.OkOnly)
+                    Exit Sub
+                End If
+            Else
+                Dim gun As String = DateTimePicker1.Value.Day.ToString
+                Dim ay As String = DateTimePicker1.Value.Month.ToString
+                Dim yil As String = DateTimePicker1.Value.Year.ToString
+                If gun.Length = 1 Then
+                    gun = "0" & gun
+                End If
+                If ay.Length = 1 Then
+                    ay = "0" & ay
+                End If
+                If yil.Length = 1 Then
+                    yil = "0" & yil
+                End If
+                If File.Exists(Application.StartupPath & "\Reports\INCOMING\RECEIVE" & yil & ay & gun & ".xml") Then
+                    Read.Load(Application.StartupPath & "\Reports\INCOMING\RECEIVE" & yil & ay & gun & ".xml")
+                Else
+                    MsgBox(LocRM.GetString("FileNotFound"), MsgBoxStyle.OkOnly)
+                    Exit Sub
+                End If
+            End If
+
+            Dim rootNode As XmlElement = Read.DocumentElement
+            Dim node1 As XmlNode = rootNode.FirstChild
+            Dim Text = GetAttributesAndNames(node1)
+            Dim bolunen() = Text.Split("|")
+            Dim node As XmlNode
+            For Each node In rootNode.ChildNodes
+                Text = GetAttributeAndNameValues(node)
+                Dim eleman() = Text.Split("|")
+                Dim itm, sitm
+                If eleman.Length > 0 Then
+                    itm = New ListViewItem(eleman(0))
+                    For i As Integer = 1 To eleman.Length - 1
+                        sitm = New ListViewItem.ListViewSubItem(itm, eleman(i))
+                        itm.SubItems.Add(sitm)
+                        itm.Tag = eleman(1)
+                    Next
+                    lstGelenAramalar.Items.Add(itm)
+                End If
+            Next node
+            For Each colm As ColumnHeader In lstGelenAramalar.Columns
+                colm.Width = -2
+            Next
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+    Private Sub lstNoktalar_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstNoktalar.SelectedIndexChanged
+        ' With several items selected, the highest selected index wins. With none selected,
+        ' secilen keeps its previous value.
+        For IndexI As Integer = 0 To lstNoktalar.Items.Count - 1
+            If lstNoktalar.Items(IndexI).Selected Then
+                secilen = IndexI
+            End If
+        Next
+    End Sub
+
+    Sub lstNoktalar_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstNoktalar.DoubleClick
+        For IndexI As Integer = 0 To lstNoktalar.Items.Count - 1
+            If lstNoktalar.Items(IndexI).Selected Then
+                secilen = IndexI
+            End If
+        Next
+        ' Subitems 2, 3 and 6 give centre, area and phone, so the list needs at least seven
+        ' columns.
+        updateProgramParameters(lstNoktalar.Items(secilen).SubItems(2).Text, lstNoktalar.Items(secilen).SubItems(3).Text, lstNoktalar.Items(secilen).SubItems(6).Text)
+    End Sub
+    Private Sub updateProgramParameters(ByVal merkez As String, ByVal alan As String, ByVal tel As String)
+        Dim tmpDS As New DataSet
+        ' This path is relative to the current directory, not StartupPath.
+        If System.IO.File.Exists("J89Y01A.xml") Then
+            tmpDS.ReadXml("J89Y01A.xml")
+            Dim ArrayDR As DataRow()
+            Dim TmpDR As DataRow
+            Dim TmpDT As DataTable
+            TmpDT = tmpDS.Tables(1)
+            Dim Filter As String
+
+            ' "1=1" selects every row of the second table, so all rows get the same values.
+            Filter = "1=1"
+            ArrayDR = TmpDT.Select(Filter)
+
+            If ArrayDR.Length >= 1 Then
+                For Each TmpDR In ArrayDR
+                    TmpDR("merkez") = merkez
+                    TmpDR("alan") = alan
+                    TmpDR("tel") = tel
+                    txtMerkez.Text = merkez
+                    txtMainAlan.Text = alan
+                    txtMainTel.Text = tel
+                Next
+                tmpDS.AcceptChanges()
+            End If
+            tmpDS.Clear()
+            tmpDS = Nothing
+        End If
+    End Sub
+
+    Private Sub updateProgramParametersSaat()
+        Dim tmpDS As New DataSet
+        If System.IO.File.Exists("J89Y01A.xml") Then
+            tmpDS.ReadXml("J89Y01A.xml")
+            Dim ArrayDR As DataRow()
+            Dim TmpDR As DataRow
+            Dim TmpDT As DataTable
+            TmpDT = tmpDS.Tables(1)
+            Dim Filter As String
+
+            Filter = "1=1"
+            ArrayDR = TmpDT.Select(Filter)
+
+            If ArrayDR.Length >= 1 Then
+                For Each TmpDR In ArrayDR
+                    ' The routine call time is only taken when the file exists and its table has
+                    ' rows.
+                    modemRutinAraSaat = cmbSaat.Text
+                    modemRutinAraDakika = cmbDakika.Text
+                    ' Stored as hour and minute joined by a colon: "08" and "30" give "08:30".
+                    TmpDR("saat") = cmbSaat.Text & ":" & cmbDakika.Text
+                    If chkMainPeryodik.Checked Then
+                        TmpDR("peryodikAra") = "True"
+                    Else
+                        TmpDR("peryodikAra") = "False"
+                    End If
+                Next
+                tmpDS.AcceptChanges()
+            End If
+            tmpDS.Clear()
+            tmpDS = Nothing
+        End If
+    End Sub
+
+    Private Sub btnIptal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIptal.Click
+        grpChanges.Visible = False
+    End Sub
+
+    Private Sub btnTamam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTamam.Click
+        Try
+            Dim MyDs As New DataSet
+            Dim i As Integer
+            MyDs.ReadXml(Application.StartupPath & "\BASELIST.xml")
+            ' Booleans start False, so each flag is True only when its box has text.
+            Dim sehir, alan, seri, Tel, model, peryodik, gsm1no, gsm2no, gsm3no, kurulus, santral, aciklama As Boolean
+            If txtSehir.Text <> "" Then
+                sehir = True
+            End If
+            If txtAlan.Text <> "" Then
+                alan = True
+            End If
+            If txtSeri.Text <> "" Then
+                seri = True
+            End If
+            If txtTel.Text <> "" Then
+                Tel = True
+            End If
+            If txtModel.Text <> "" Then
+                model = True
+            End If
+            If txtKurulus.Text <> "" Then
+                kurulus = True
+            End If
+            If txtSantral.Text <> "" Then
+                santral = True
+            End If
+            If txtAciklama.Text <> "" Then
+                aciklama = True
+            End If
+            If txtGSM1.Text <> "" Then
+                gsm1no = True
+            End If
+            If txtGSM2.Text <> "" Then
+                gsm2no = True
+            End If
+            If txtGSM3.Text <> "" Then
+                gsm3no = True
+            End If
+            ' Every field except SiteID and durum must be filled before anything is saved.
+            If sehir = True And alan = True And seri = True And Tel = True And model = True And kurulus = True And santral = True And aciklama = True And gsm1no = True And gsm2no = True Then
+                If gsm3no = True Then
+                    peryodik = True
+                End If
+            End If
+            If peryodik Then
+                If MyDs.Tables(0).Rows.Count > 0 Then
+                    For i = 0 To MyDs.Tables(0).Rows.Count - 1
+                        ' The row whose No matches the selected item's Tag is overwritten with the
+                        ' form values.
+                        If MyDs.Tables(0).Rows(i)("No") = lstNoktalar.Items(secilen).Tag Then
+                            MyDs.Tables(0).Rows(i)("sehir") = txtSehir.Text
+                            MyDs.Tables(0).Rows(i)("alan") = txtAlan.Text
+                            MyDs.Tables(0).Rows(i)("seri") = txtSeri.Text
+                            MyDs.Tables(0).Rows(i)("SiteID") = txtSiteID.Text
+                            MyDs.Tables(0).Rows(i)("tel") = txtTel.Text
+                            MyDs.Tables(0).Rows(i)("model") = txtModel.Text
+                            MyDs.Tables(0).Rows(i)("kurulus") = txtKurulus.Text
+                            MyDs.Tables(0).Rows(i)("santral") = txtSantral.Text
+                            MyDs.Tables(0).Rows(i)("aciklama") = txtAciklama.Text
+                            MyDs.Tables(0).Rows(i)("durum") = txtDurum.Text
+                            If chkPeryodik.Checked Then
+                                MyDs.Tables(0).Rows(i)("peryodikAra") = "True"
+                            Else
+                                MyDs.Tables(0).Rows(i)("peryodikAra") = "False"
+                            End If
+                            MyDs.Tables(0).Rows(i)("GSM1no") = txtGSM1.Text
+                            If chkGSM1.Checked Then
+                                MyDs.Tables(0).Rows(i)("GSM1Ara") = "True"
+                            Else
+                                MyDs.Tables(0).Rows(i)("GSM1Ara") = "False"
+                            End If
+                            MyDs.Tables(0).Rows(i)("GSM2no") = txtGSM2.Text
+                            If chkGSM2.Checked Then
+                                MyDs.Tables(0).Rows(i)("GSM2Ara") = "True"
+                            Else
+                                MyDs.Tables(0).Rows(i)("GSM2Ara") = "False"
+                            End If
+                            MyDs.Tables(0).Rows(i)("GSM3no") = txtGSM3.Text
+                            If chkGSM3.Checked Then
+                                MyDs.Tables(0).Rows(i)("GSM3Ara") = "True"
+                            Else
+                                MyDs.Tables(0).Rows(i)("GSM3Ara") = "False"
+                            End If
+                        End If
+                    Next
+                End If
+                ' The whole DataSet is written back, and the list is then reloaded from the saved
+                ' file.
+                MyDs.WriteXml(Application.StartupPath & "\BASELIST.xml")
+                grpChanges.Visible = False
+                lstNoktalar.Items.Clear()
+                listele()
+                MsgBox(LocRM.GetString("strModemUpdated"), MsgBoxStyle.OkOnly)
+                MyDs.Clear()
+                MyDs = Nothing
+                Exit Sub
+            End If
+            ' Reached only when a required field is empty. Exceptions are swallowed without a
+            ' message.
+            MsgBox(LocRM.GetString("strModemFillAll"), MsgBoxStyle.OkOnly)
+        Catch er As Exception
+
+        End Try
+    End Sub
+
+    Private Sub btnKapat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKapat.Click
+        lstNoktalar.Visible = False
+        lstGelenAramalar.Visible = False
+        grpChanges.Visible = False
+    End Sub
+
+    Private Sub SilToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SilToolStripMenuItem.Click
+        If lstNoktalar.SelectedItems.Count = 1 Then
+            Dim MyValue As Object = MsgBox(LocRM.GetString("strAreYouSure"), MsgBoxStyle.YesNo, LocRM.GetString("strDeletePoint"))
+            If MyValue = MsgBoxResult.Yes Then
+                ' The Tag holds text and is converted to Integer by this call.
+                deleteNokta(lstNoktalar.SelectedItems(0).Tag)
+                lstNoktalar.Items.Clear()
+                listele()
+            End If
+        End If
+    End Sub
+
+    Private Sub deleteNokta(ByVal indexNo As Integer)
+        Dim MyDs As New DataSet
+        Dim i As Integer
+        MyDs.ReadXml(Application.StartupPath & "\BASELIST.xml")
+        ' Nothing is deleted while the table holds a single row, so the last record always stays.
+        If MyDs.Tables(0).Rows.Count > 1 Then
+            For i = 0 To MyDs.Tables(0).Rows.Count - 1
+                If MyDs.Tables(0).Rows(i)("no") = indexNo Then
+                    MyDs.Tables(0).Rows(i).Delete()
+                    ' Only the first row with a matching number is removed.
+                    Exit For
+                End If
+            Next
+        End If
+        ' Rows marked by Delete are left out of the written XML. The file is rewritten even when
+        ' no row matched.
+        MyDs.WriteXml(Application.StartupPath & "\BASELIST.xml")
+    End Sub
+
+    Private Sub btnKaydet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKaydet.Click
+        'Modem parametreleri save ediliyor.
+        updateProgramParametersSaat()
+    End Sub
+
+    ''' <summary>
+    ''' The timer starts before any command is sent, so the 40-tick limit includes the echo-off wait
+    ''' and the dialing itself.
+    ''' </summary>
+    Private Sub btnCall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCall.Click
+        If SerialPortOne.IsOpen Then
+            txtMainTel.Enabled = False
+            btnCall.Enabled = False
+            tmrReceiveSendModem.Start()
+            ' ATE0 turns off command echo, so later replies hold only modem responses. The 1200 ms
+            ' pause gives the modem time to answer before the dial command.
+            SerialPortOne.Write("ATE0" & vbCr)
+            Thread.Sleep(1200)
+            WriteMessage("********************************************************************", True)
+            SerialPortOne.Write("ATDT" & txtMainTel.Text & vbCr)
+            ' The last 8 characters of the general date format are the time part. A string ending
+            ' in 14:05:09 gives "14:05:09".
+            WriteMessage(LocRM.GetString("strCalling") & " " & txtMerkez.Text & " -- " & txtMainAlan.Text & " -- " & txtMainTel.Text & " : " & FormatDateTime(Now, DateFormat.GeneralDate).Substring(FormatDateTime(Now, DateFormat.GeneralDate).Length - 8, 8), True)
+            WriteMessage("********************************************************************", True)
+            Thread.Sleep(100)
+            If Not GaugeAcik Then
+                WriteMessage(LocRM.GetString("strModemStarted"), True)
+                sbpStatus.Text = LocRM.GetString("strModemStarted")
+            End If
+        Else
+            MsgBox("First you should connect to modem!")
+        End If
+
+
+    End Sub
+
+
+    Private Function ConvertByteArrayToString(ByVal bt() As Byte) As String
+        Return (New UnicodeEncoding).GetString(bt)
+    End Function
+
+    Private Function ConvertByteArrayToStringUTF8(ByVal bt() As Byte) As String
+        Return (New UTF8Encoding).GetString(bt)
+    End Function
+
+    ''' <summary>
+    ''' UnicodeEncoding is UTF-16 little-endian, two bytes per character, so "AB" gives 4 bytes.
+    ''' ConvertByteArrayToString reverses it.
+    ''' </summary>
+    Public Shared Function ConvertStringToByteArray(ByVal stringToConvert As String) As Byte()
+
+        Dim myEncoder As New UnicodeEncoding
+        'Convert the string into a byte array.
+        Dim mybytearray As Byte() = myEncoder.GetBytes(stringToConvert)
+        Return (mybytearray)
+    End Function
+
+    ''' <summary>
+    ''' Runs while a dial is in progress. modemTimeout counts ticks and gives up at 40. Once a reply
+    ''' containing CON arrives, modemSayaci counts further ticks, and the link is declared up on the
+    ''' seventh, so the modem gets a few ticks to settle after the connect report.
+    ''' </summary>
+    Private Sub tmrReceiveSendModem_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrReceiveSendModem.Tick
+        modemTimeout += 1
+        ' The bar wraps with Mod MAX_FAIL, so it shows activity rather than the real share of the
+        ' 40-tick limit.
+        ProgressBar1.Value = modemTimeout Mod MAX_FAIL
+        Debug.WriteLine("tmrReceiveSendModem")
+        If modemTimeout >= 40 Then
+            modemNoCarrier = True
+            modemSayaci = 0
+            WriteMessage(LocRM.GetString("strModemFail"), True)
+            sbpStatus.Text = LocRM.GetString("strModemFail")
+            tmrReceiveSendModem.Stop()
+            tmrReceiveSendModem.Enabled = False
+            closeNokta()
+            ' A disabled btnKaydet together with tmrCallModemShouldCont makes the call loop go on
+            ' through tmrCallModems. An enabled btnKaydet instead resets every dial flag and
+            ' re-enables the manual controls, but only while btnModem is checked.
+            If Not btnKaydet.Enabled And tmrCallModemShouldCont Then
+                tmrCallModems.Start()
+                Thread.Sleep(500)
+            ElseIf btnKaydet.Enabled Then
+                modemTimeout = 0
+                modemSayaci = 0
+                modemSayaciMantiksal = False
+                modemAcildi = False
+                comAcildi = False
+                If btnModem.Checked Then
+                    grpModem.Enabled = True
+                    txtMainTel.Enabled = True
+                    btnCall.Enabled = True
+                    btnKaydet.Enabled = True
+                    btnDailyCall.Enabled = True
+                    btnDailyStop.Enabled = False
+                End If
+            End If
+            ' tmrInternetModem is restarted on every timeout, in both branches above.
+            tmrInternetModem.Enabled = True
+            tmrInternetModem.Start()
+            Exit Sub
+        End If
+        If Not modemSayaciMantiksal Then
+            Dim bytesToRead As Integer = SerialPortOne.BytesToRead
+            ' VB array bounds are inclusive, so this buffer holds bytesToRead + 1 bytes.
+            Dim buffer(bytesToRead) As Byte
+            If bytesToRead > 0 Then
+                SerialPortOne.Read(buffer, 0, buffer.Length)
+                Thread.Sleep(1200)
+                Dim received As String = ConvertByteArrayToStringUTF8(buffer)
+                ' Any reply containing CON, such as CONNECT, starts the settle count. From then on
+                ' the port is no longer read in this handler.
+                If received.Contains("CON") Or received.Contains("CONN") Then
+                    modemSayaciMantiksal = True
+                    WriteMessage(LocRM.GetString("strModemConnecting"), True)
+                    sbpStatus.Text = LocRM.GetString("strModemConnecting")
+                End If
+            End If
+        End If
+        If modemSayaciMantiksal Then
+            modemSayaci += 1
+        End If
+        If modemSayaci >= 6 Then
+            If SerialPortOne.IsOpen Then
+                Application.DoEvents()
+                ' Tick 6 only pumps messages. The switch to the data timers happens once, on tick
+                ' 7, after which modemSayaci goes back to 0.
+                If modemSayaci = 7 Then
+                    Application.DoEvents()
+                    modemAcildi = True
+                    comAcildi = True
+                    tmrInternetModem.Stop()
+                    tmrInternetModem.Enabled = False
+                    tmrRS232.Enabled = True
+                    tmrRS232.Start()
+                    Debug.WriteLine("tmrReceiveSendModem")
+                    tmrRecieveData.Enabled = True
+                    tmrRecieveData.Start()
+                    ProgressBar1.Value = 0
+                    WriteMessage(LocRM.GetString("strModemConnected") & " : " & FormatDateTime(Now, DateFormat.GeneralDate).Substring(FormatDateTime(Now, DateFormat.GeneralDate).Length - 8, 8), True)
+                    sbpStatus.Text = LocRM.GetString("strModemConnected")
+                    downloadingSoftware = True
+                    isDeviceConnected = True
+                    connectedToRemoteComputer = False
+                    modemSayaci = 0
+                    tmrReceiveSendModem.Stop()
+                    tmrReceiveSendModem.Enabled = False
+                    modemSayaciMantiksal = False
+                    btnStartSoftware.Enabled = True
+                    ' callModemsTimeOut is set before tmrCallModems restarts, so the call loop
+                    ' picks up with that value for a connected site.
+                    If Not btnKaydet.Enabled And tmrCallModemShouldCont Then
+                        callModemsTimeOut = 4
+                        Thread.Sleep(100)
+                        tmrCallModems.Start()
+                        Thread.Sleep(200)
+                    End If
+                End If
+            End If
+            ' Hang-up is only acted on after a connection was made, once carrier detect has
+            ' dropped and the last received text holds a failure word. It is skipped while
+            ' tmrReceiveAlarmModem is running.
+            If modemAcildi AndAlso Not SerialPortOne.CDHolding AndAlso (receivedTextString.Contains("ERROR") Or receivedTextString.Contains("NO") Or receivedTextString.Contains("BUSY") Or receivedTextString.Contains("CARRI") Or receivedTextString.Contains("DIAL")) AndAlso Not tmrReceiveAlarmModem.Enabled Then
+                tmrReceiveSendModem.Stop()
+                tmrReceiveSendModem.Enabled = False
+                modemAcildi = False
+                closeNokta()
+            End If
+        End If
+    End Sub
+
+End Class

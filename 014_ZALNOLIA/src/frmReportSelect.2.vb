@@ -1,0 +1,35 @@
+Option Strict Off
+Option Explicit On
+Imports VB = Microsoft.VisualBasic
+Partial Public Class frmReportSelect
+	Inherits System.Windows.Forms.Form
+	
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        '--- if no items are selected give a warning.
+        Dim selectedNum As Integer
+
+        For Each ctl In Controls
+            '-- these are the groupboxes
+            If ctl.GetType.ToString = "System.Windows.Forms.GroupBox" Then
+                ' Every child is cast to RadioButton, so these group boxes must hold only radio
+                ' buttons; any other control throws InvalidCastException.
+                For Each ctl2 In ctl.Controls
+                    If ctl2.Checked Then selectedNum = selectedNum + 1
+                Next
+            End If
+        Next
+        If selectedNum = 0 Then
+            MsgBox(LocRM.GetString("errGraphSelect"))
+            Exit Sub
+        Else
+            Dim chartForm As New frmChart
+            ' The chart window opens modeless, and this dialog stays open behind it.
+            chartForm.Visible = True
+        End If
+    End Sub
+
+    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        Me.Close()
+    End Sub
+
+End Class
