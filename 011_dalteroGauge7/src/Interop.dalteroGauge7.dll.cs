@@ -4,7 +4,7 @@ namespace dalteroGauge7
     using System.Runtime.InteropServices;
     using System.Runtime.InteropServices.ComTypes;
 
-    internal sealed class __ctlGauge_EventProvider : __ctlGauge_Event, IDisposable
+    internal sealed partial class __ctlGauge_EventProvider : __ctlGauge_Event, IDisposable
     {
         private IConnectionPointContainer m_ConnectionPointContainer;
         private System.Collections.ArrayList m_aEventSinkHelpers;

@@ -1,0 +1,9 @@
+namespace AxmireRio
+{
+    /// <summary>
+    /// The gauge as a managed Windows Forms control (Mono has no ActiveX host).
+    /// </summary>
+    public class AxctlGauge : System.Windows.Forms.Control
+    {
+    }
+}
