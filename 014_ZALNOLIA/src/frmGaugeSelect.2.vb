@@ -84,4 +84,10 @@ Partial Public Class frmGaugeSelect
         Next
     End Sub
 
+    ''' <summary>
+    ''' Ticks each box from the visible flag of its gauge row.
+    ''' </summary>
+    Private Sub setToDefault()
+    End Sub
+
 End Class

@@ -38,4 +38,7 @@ Partial Class frmGaugeSelect
 	Friend WithEvents chkboxStatus As System.Windows.Forms.CheckBox
 	Friend WithEvents chkboxDigitalDate As System.Windows.Forms.CheckBox
 	Friend WithEvents chkboxDigitalClock As System.Windows.Forms.CheckBox
+	Private Sub InitializeComponent()
+	End Sub
+
 End Class

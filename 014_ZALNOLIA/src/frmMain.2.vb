@@ -52,7 +52,7 @@ Partial Public Class frmMain
         ' Each language flag is read in turn: tr, then en, then de. If several are set, the last
         ' one wins for both the UI culture and reg_language. A missing value reads as 0 and leaves
         ' the language as it was.
-        myKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\\NORBETEC", True)
+        myKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC")
         If myKey.GetValue("l_tr", 0) Then
             Threading.Thread.CurrentThread.CurrentUICulture = New CultureInfo("tr")
             myKey.Close()
@@ -61,14 +61,14 @@ Partial Public Class frmMain
             reg_language = ""
         End If
         Dim objKey As RegistryKey
-        objKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\\NORBETEC", True)
+        objKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC")
         If objKey.GetValue("l_en", 0) Then
             Threading.Thread.CurrentThread.CurrentUICulture = New CultureInfo("en")
             objKey.Close()
             reg_language = "_en"
         End If
         Dim myObjKey As RegistryKey
-        myObjKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\\NORBETEC", True)
+        myObjKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC")
         If myObjKey.GetValue("l_de", 0) Then
             Threading.Thread.CurrentThread.CurrentUICulture = New CultureInfo("de")
             myObjKey.Close()

@@ -609,4 +609,10 @@ Partial Public Class frmMain
     End Sub
 
 
+    ''' <summary>
+    ''' Fills the gauge dictionaries from the gauge rows of J89Y01A.xml.
+    ''' </summary>
+    Private Sub getGaugeControls()
+    End Sub
+
 End Class

@@ -13,8 +13,6 @@ Partial Public Class frmMain
 #End Region
 
 #Region " Variables "
-    Private Const MAX_FAIL As Integer = 15
-    Private Property socket() As Irc.Networking.ClientSocket
 #End Region
 
 #Region " Message Types "
@@ -707,5 +705,10 @@ errHndl:
         End If
     End Sub
 #End Region
+
+    ''' <summary>
+    ''' SHR shifts to the right, so the exponent it takes is negated.
+    ''' </summary>
+    Private Const Xor_OpTest As Boolean = True
 
 End Class

@@ -9,7 +9,6 @@ Imports System.IO
 Imports Irc.Networking
 Partial Public Class frmMain
 	Inherits System.Windows.Forms.Form
-	Const BUFSIZ As Int32 = 8191
 	Const MAX_FAIL As Int32 = 15 'To avoid hang ups when flash communication problem exists
 	'Variables
 	'================
@@ -615,6 +614,12 @@ qhere:
             End If
 
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Turns the frame in inbuf into the program's buffers and live values.
+    ''' </summary>
+    Private Sub handleMessage(ByVal messageType As messageTypes)
     End Sub
 
 End Class

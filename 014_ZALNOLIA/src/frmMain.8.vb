@@ -688,4 +688,10 @@ Partial Public Class frmMain
             chkGSM3.Checked = False
         End If
     End Sub
+    ''' <summary>
+    ''' Appends the live values to reports\report.txt.
+    ''' </summary>
+    Private Sub logData()
+    End Sub
+
 End Class

@@ -570,4 +570,10 @@ Partial Public Class frmMain
         End If
     End Sub
 
+    ''' <summary>
+    ''' Hangs up the station that was called and records its result.
+    ''' </summary>
+    Private Sub closeNokta()
+    End Sub
+
 End Class

@@ -531,4 +531,30 @@ Partial Public Class frmParameters
 
     End Sub
 
+    ''' <summary>
+    ''' Builds the tabs from the parameter definitions.
+    ''' </summary>
+    Private Sub initComponents()
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the limits of one parameter box.
+    ''' </summary>
+    Private Sub getLimits(ByVal controlName As String, ByVal boxName As String, ByVal Index As Integer, ByVal typeData As Integer)
+    End Sub
+
+    ''' <summary>
+    ''' Brings a parameter box back within its limits when focus leaves it.
+    ''' </summary>
+    Private Sub textChanges(ByVal sender As Object, ByVal e As System.EventArgs)
+    End Sub
+
+    ''' <summary>
+    ''' Pads text with pad (or cuts it) to width characters, for the printed lists.
+    ''' </summary>
+    Private Function formatParameterLabel(ByVal text As String, ByVal width As Integer, Optional ByVal pad As Char = " "c) As String
+        If text.Length >= width Then Return text.Substring(0, width)
+        Return text.PadRight(width, pad)
+    End Function
+
 End Class

@@ -18,4 +18,7 @@ Partial Class frmReportSelect
 	Friend WithEvents Label3 As System.Windows.Forms.Label
 	Friend WithEvents Label2 As System.Windows.Forms.Label
 	Friend WithEvents Label1 As System.Windows.Forms.Label
+	Private Sub InitializeComponent()
+	End Sub
+
 End Class

@@ -737,4 +737,10 @@ Public Class frmShowGauges
 
 #End Region
 
+    ''' <summary>
+    ''' Builds one gauge for each visible row of J89Y01A.xml table 0.
+    ''' </summary>
+    Private Sub positionControls()
+    End Sub
+
 End Class

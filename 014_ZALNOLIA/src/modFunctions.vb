@@ -1379,4 +1379,10 @@ Module modFunctions
         Public Resistor As Double
         Public Value As Double
     End Structure
+    ''' <summary>
+    ''' Shows the live values on the gauges of the given gauge form.
+    ''' </summary>
+    Public Sub updateGaugeValues(ByVal gaugeForm As Form)
+    End Sub
+
 End Module

@@ -1,0 +1,2 @@
+Public Class frmChart
+End Class

@@ -1,0 +1,2 @@
+Public Class frmControlStatus
+End Class
