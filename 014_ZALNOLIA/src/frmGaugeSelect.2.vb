@@ -88,6 +88,35 @@ Partial Public Class frmGaugeSelect
     ''' Ticks each box from the visible flag of its gauge row.
     ''' </summary>
     Private Sub setToDefault()
+        Dim active_data As New DataSet
+        If System.IO.File.Exists("J89Y01A.xml") Then
+            active_data.ReadXml("J89Y01A.xml")
+            ' Rows with no box of their own (boxAlarms) find nothing and are skipped.
+            For Each row As DataRow In active_data.Tables(0).Rows
+                For Each ctl2 In Me.Controls.Find("chk" & row("name"), True)
+                    ctl2.Checked = CBool(row("visible"))
+                Next
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Writes each box's state into the visible column of its gauge row; the gauge screen builds
+    ''' only the visible rows.
+    ''' </summary>
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        Dim active_data As New DataSet
+        If System.IO.File.Exists("J89Y01A.xml") Then
+            active_data.ReadXml("J89Y01A.xml")
+            For Each row As DataRow In active_data.Tables(0).Rows
+                For Each ctl2 In Me.Controls.Find("chk" & row("name"), True)
+                    row("visible") = ctl2.Checked
+                Next
+            Next
+            active_data.AcceptChanges()
+            active_data.WriteXml("J89Y01A.xml")
+        End If
+        Me.Close()
     End Sub
 
 End Class

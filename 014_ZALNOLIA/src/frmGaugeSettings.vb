@@ -390,9 +390,9 @@ Public Class frmGaugeSettings
     Private Sub refreshGauges()
 
         Try
-            ctlTestGauge1.drawGauge(Convert.ToInt16(ctlTestGauge1.minimumValue), Convert.ToInt16(ctlTestGauge1.maximumValue), Convert.ToInt16(ctlTestGauge1.unitOfMeasure))
-            ctlTestGauge2.drawGauge(Convert.ToInt16(ctlTestGauge2.minimumValue), Convert.ToInt16(ctlTestGauge2.maximumValue), Convert.ToInt16(ctlTestGauge3.unitOfMeasure))
-            ctlTestGauge3.drawGauge(Convert.ToInt16(ctlTestGauge3.minimumValue), Convert.ToInt16(ctlTestGauge3.maximumValue), Convert.ToInt16(ctlTestGauge3.unitOfMeasure))
+            ctlTestGauge1.drawGauge(Convert.ToInt16(ctlTestGauge1.minimumValue), Convert.ToInt16(ctlTestGauge1.maximumValue), ctlTestGauge1.unitOfMeasure)
+            ctlTestGauge2.drawGauge(Convert.ToInt16(ctlTestGauge2.minimumValue), Convert.ToInt16(ctlTestGauge2.maximumValue), ctlTestGauge2.unitOfMeasure)
+            ctlTestGauge3.drawGauge(Convert.ToInt16(ctlTestGauge3.minimumValue), Convert.ToInt16(ctlTestGauge3.maximumValue), ctlTestGauge3.unitOfMeasure)
 
         Catch ex As Exception
 
