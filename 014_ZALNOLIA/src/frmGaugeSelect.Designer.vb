@@ -38,6 +38,7 @@ Partial Class frmGaugeSelect
 	Friend WithEvents chkboxStatus As System.Windows.Forms.CheckBox
 	Friend WithEvents chkboxDigitalDate As System.Windows.Forms.CheckBox
 	Friend WithEvents chkboxDigitalClock As System.Windows.Forms.CheckBox
+
 	'NOTE: The following procedure is required by the Windows Form Designer
 	'It can be modified using the Windows Form Designer.  
 	'Do not modify it using the code editor.
