@@ -1,14 +1,28 @@
 #!/usr/bin/env bash
 # Builds and starts the program from its output folder under Mono (Xvfb when no screen is set).
+# --device: the device stand-in answers on COM1 (a socat pty pair, the serialshim preloaded for the program).
 set -euo pipefail
 root="$(cd "$(dirname "$0")" && pwd)"
 dotnet build "$root/ZALNOLIA.sln" -v q -nologo >/dev/null
 out="$root/014_ZALNOLIA/src/bin/Debug/net48"
+pids=()
+trap 'kill ${pids[@]+"${pids[@]}"} 2>/dev/null || true' EXIT
 if [ -z "${DISPLAY:-}" ]; then
   Xvfb :90 -screen 0 1280x1024x24 >/dev/null 2>&1 &
-  trap 'kill $! 2>/dev/null || true' EXIT
+  pids+=($!)
   export DISPLAY=:90
   sleep 2
 fi
 cd "$out"
-MONO_IOMAP=all mono ZALNOLIA.exe "$@"
+shim=""
+if [ "${1:-}" = --device ]; then
+  shift
+  gcc -shared -fPIC -o serialshim.so "$root/stubs/serialshim/serialshim.c" -ldl
+  socat pty,raw,echo=0,link=COM1 pty,raw,echo=0,link=device.pty &
+  pids+=($!)
+  sleep 1
+  mono "$root/stubs/DeviceStandIn/bin/Debug/net48/DeviceStandIn.exe" device.pty device.state >device.log 2>&1 &
+  pids+=($!)
+  shim="$PWD/serialshim.so"
+fi
+LD_PRELOAD="$shim" MONO_IOMAP=all mono ZALNOLIA.exe "$@"

@@ -300,19 +300,14 @@ Partial Public Class frmMain
                     size = SerialPortOne.BytesToRead()
 
                     ' Create a new array to hold the waiting data
-                    ' to read from the serial port.  We're creating an array
-                    ' that is one larger than we need, in order to allow space
-                    ' for the null terminating character.
-                    ReDim received_buffer(size)
+                    ' to read from the serial port.
+                    ReDim received_buffer(size - 1)
 
                     ' Read the waiting data in the serial port
                     SerialPortOne.Read(received_buffer, 0, size)
                     ' This text is kept for the modem result check further down.
                     receivedTextString = ConvertByteArrayToStringUTF8(received_buffer)
 
-                    ' The loop covers every element, including the extra trailing zero from the
-                    ' ReDim. Each read therefore passes one more zero byte into inbuf and to the
-                    ' clients than the port delivered.
                     For i As Integer = 0 To received_buffer.Length - 1
                         Application.DoEvents()
                         recieveHandler = CByte(received_buffer(i))

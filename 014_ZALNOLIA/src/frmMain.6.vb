@@ -617,9 +617,149 @@ qhere:
     End Sub
 
     ''' <summary>
-    ''' Turns the frame in inbuf into the program's buffers and live values.
+    ''' Turns the frame in mesbuf into the program's buffers and live values. 0x36: mesbuf(0..1) the part, (2..65) its
+    ''' 64 bytes. The live frames (LEN 66, sent so by stubs/DeviceStandIn) hold the module's live values in the order
+    ''' of their declarations from mesbuf(0): signed words, low byte first, in whole units unless a scale is named;
+    ''' D a double word (CDouble, low word first); B a byte.
+    ''' 0x1F genset basic: generatorVoltagePhaseU, V, W, UV, VW, WU (V), generatorCurrentPhaseU, V, W (A),
+    '''   generatorFrequency (x10 Hz), synchronoscopePhaseAngle (degrees), voltageHarmony (x10 %), engineRPM,
+    '''   batteryVoltage (x10 V), waterTemperature (C), oilPressure (x10 bar), oilTemperature (C), fuelLevel (%);
+    '''   B led1, led2, relOut1, relOut2, status (mode bits 10 Auto, 20 Off, 40 Test, 80 Load test, as the 0x2A command),
+    '''   B alarm1-4, loaddump1-4, warning1-4 (bit 0 first: byte 1 the inputs, 2-4 the internal alarms 0-23),
+    '''   B warningOnOf, visualWarnings, B deviceDate, deviceMonth, deviceYear (2000 +), deviceHour, deviceMinute, deviceSecond.
+    ''' 0x20 mains basic: networkVoltagePhaseR, S, T, RS, ST, TR (V), networkCurrentPhaseR, S, T (A), networkFrequency (x10 Hz).
+    ''' 0x21 genset power: generatorKWPhaseU, V, W (kW), generatorKVAPhaseU, V, W (kVA), generatorKVArPhaseU, V, W (kVAr),
+    '''   generatorCosPhiPhaseU, V, W (x100), generatorKW, generatorKVA, generatorKVAr, generatorCosPhi (x100),
+    '''   D totalKW, D totalKVA, D totalKVAr (kWh, kVAh, kVArh), KWRequest (kW), KVARRequest (kVAr), GOVControl,
+    '''   AVRControl (%), totalEngineCranks, totalGensetRuns, totalGensetOnLoads, D totalEngineHours,
+    '''   timeToServiceEngineHours (h), timeToServiceDays.
+    ''' 0x22 mains power: as the first 32 bytes of 0x21, networkKWPhaseR to networkCosPhi.
     ''' </summary>
     Private Sub handleMessage(ByVal messageType As messageTypes)
+        Dim i As Integer
+        Select Case messageType
+            Case messageTypes.message_memory_read_data
+                i = CWord(mesbuf(0), mesbuf(1))
+                If i >= &HFF00 Then
+                    Array.Copy(mesbuf, 2, eepromBuf, (i - &HFF00) * 64, 64)
+                Else
+                    Array.Copy(mesbuf, 2, programBuf, (i - &H10) * 64, 64)
+                End If
+            Case messageTypes.message_genset_basic_parameters
+                generatorVoltagePhaseU = mesWord(0)
+                generatorVoltagePhaseV = mesWord(2)
+                generatorVoltagePhaseW = mesWord(4)
+                generatorVoltagePhaseUV = mesWord(6)
+                generatorVoltagePhaseVW = mesWord(8)
+                generatorVoltagePhaseWU = mesWord(10)
+                generatorCurrentPhaseU = mesWord(12)
+                generatorCurrentPhaseV = mesWord(14)
+                generatorCurrentPhaseW = mesWord(16)
+                generatorFrequency = mesWord(18, 10)
+                synchronoscopePhaseAngle = mesWord(20)
+                voltageHarmony = mesWord(22, 10)
+                engineRPM = mesWord(24)
+                batteryVoltage = mesWord(26, 10)
+                waterTemperature = mesWord(28)
+                oilPressure = mesWord(30, 10)
+                oilTemperature = mesWord(32)
+                fuelLevel = mesWord(34)
+                led1 = mesbuf(36)
+                led2 = mesbuf(37)
+                relOut1 = mesbuf(38)
+                relOut2 = mesbuf(39)
+                modFunctions.status = mesbuf(40)
+                alarm1 = mesbuf(41)
+                alarm2 = mesbuf(42)
+                alarm3 = mesbuf(43)
+                alarm4 = mesbuf(44)
+                loaddump1 = mesbuf(45)
+                loaddump2 = mesbuf(46)
+                loaddump3 = mesbuf(47)
+                loaddump4 = mesbuf(48)
+                warning1 = mesbuf(49)
+                warning2 = mesbuf(50)
+                warning3 = mesbuf(51)
+                warning4 = mesbuf(52)
+                warningOnOf = mesbuf(53)
+                visualWarnings = mesbuf(54)
+                deviceDate = mesbuf(55)
+                deviceMonth = mesbuf(56)
+                deviceYear = mesbuf(57)
+                deviceHour = mesbuf(58)
+                deviceMinute = mesbuf(59)
+                deviceSecond = mesbuf(60)
+                alarmString = ""
+                For i = 0 To 11
+                    FormatAlarm(mesbuf(41 + i), i Mod 4 + 1, Choose(i \ 4 + 1, "STOP", "LOADDUMP", "WARNING"))
+                Next
+            Case messageTypes.message_mains_basic_parameters
+                networkVoltagePhaseR = mesWord(0)
+                networkVoltagePhaseS = mesWord(2)
+                networkVoltagePhaseT = mesWord(4)
+                networkVoltagePhaseRS = mesWord(6)
+                networkVoltagePhaseST = mesWord(8)
+                networkVoltagePhaseTR = mesWord(10)
+                networkCurrentPhaseR = mesWord(12)
+                networkCurrentPhaseS = mesWord(14)
+                networkCurrentPhaseT = mesWord(16)
+                networkFrequency = mesWord(18, 10)
+            Case messageTypes.message_genset_power_parameters
+                generatorKWPhaseU = mesWord(0)
+                generatorKWPhaseV = mesWord(2)
+                generatorKWPhaseW = mesWord(4)
+                generatorKVAPhaseU = mesWord(6)
+                generatorKVAPhaseV = mesWord(8)
+                generatorKVAPhaseW = mesWord(10)
+                generatorKVArPhaseU = mesWord(12)
+                generatorKVArPhaseV = mesWord(14)
+                generatorKVArPhaseW = mesWord(16)
+                generatorCosPhiPhaseU = mesWord(18, 100)
+                generatorCosPhiPhaseV = mesWord(20, 100)
+                generatorCosPhiPhaseW = mesWord(22, 100)
+                generatorKW = mesWord(24)
+                generatorKVA = mesWord(26)
+                generatorKVAr = mesWord(28)
+                generatorCosPhi = mesWord(30, 100)
+                totalKW = mesDouble(32)
+                totalKVA = mesDouble(36)
+                totalKVAr = mesDouble(40)
+                KWRequest = mesWord(44)
+                KVARRequest = mesWord(46)
+                GOVControl = mesWord(48)
+                AVRControl = mesWord(50)
+                totalEngineCranks = mesWord(52)
+                totalGensetRuns = mesWord(54)
+                totalGensetOnLoads = mesWord(56)
+                totalEngineHours = mesDouble(58)
+                timeToServiceEngineHours = mesWord(62)
+                timeToServiceDays = mesWord(64)
+            Case messageTypes.message_mains_power_parameters
+                networkKWPhaseR = mesWord(0)
+                networkKWPhaseS = mesWord(2)
+                networkKWPhaseT = mesWord(4)
+                networkKVAPhaseR = mesWord(6)
+                networkKVAPhaseS = mesWord(8)
+                networkKVAPhaseT = mesWord(10)
+                networkKVArPhaseR = mesWord(12)
+                networkKVArPhaseS = mesWord(14)
+                networkKVArPhaseT = mesWord(16)
+                networkCosPhiPhaseR = mesWord(18, 100)
+                networkCosPhiPhaseS = mesWord(20, 100)
+                networkCosPhiPhaseT = mesWord(22, 100)
+                networkKW = mesWord(24)
+                networkKVA = mesWord(26)
+                networkKVAr = mesWord(28)
+                networkCosPhi = mesWord(30, 100)
+        End Select
     End Sub
+
+    Private Function mesWord(ByVal i As Integer, Optional ByVal scale As Double = 1) As Double
+        Return CWord(mesbuf(i), mesbuf(i + 1), True) / scale
+    End Function
+
+    Private Function mesDouble(ByVal i As Integer) As Double
+        Return CDouble(CWord(mesbuf(i), mesbuf(i + 1)), CWord(mesbuf(i + 2), mesbuf(i + 3)))
+    End Function
 
 End Class

@@ -394,7 +394,7 @@ Partial Public Class frmMain
 
             Dim oReg As RegistryKey
             'Local machine registry
-            oReg = Registry.LocalMachine.OpenSubKey("SOFTWARE\\NORBETEC", True)
+            oReg = Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC")
             oReg.SetValue("s_con", True)
             oReg.Close()
             commandButtonsState(True)
@@ -413,6 +413,15 @@ Partial Public Class frmMain
             DateTimePicker1.Enabled = False
             sbpComNo.Text = LocRM.GetString("strConnected") & " : " & tempItemDataPort.Name
         End If
+    End Sub
+
+    Private Sub btnLocal_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLocal.CheckedChanged
+        frmMainLocal = btnLocal.Checked
+    End Sub
+
+    Private Sub btnModem_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModem.CheckedChanged
+        frmMainModem = btnModem.Checked
+        grpModem.Enabled = btnModem.Checked
     End Sub
 
     Private Sub btnDisconnect_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisconnect.Click
