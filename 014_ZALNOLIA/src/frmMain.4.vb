@@ -610,9 +610,23 @@ Partial Public Class frmMain
 
 
     ''' <summary>
-    ''' Fills the gauge dictionaries from the gauge rows of J89Y01A.xml.
+    ''' Fills the gauge dictionaries from the gauge rows of J89Y01A.xml (type above 0), keyed by
+    ''' gauge name: caption, live-value variable, gauge type, unit, and a value of 0 until the
+    ''' first update.
     ''' </summary>
     Private Sub getGaugeControls()
+        Dim xmlDataset As New DataSet()
+        If File.Exists(ggsFile) Then
+            xmlDataset.ReadXml(ggsFile)
+            For Each yRow As DataRow In xmlDataset.Tables(0).Select("type > 0")
+                gaugeNames(yRow("name")) = yRow("text" & reg_language)
+                gaugeVariables(yRow("name")) = yRow("variable")
+                gaugeControls(yRow("name")) = CInt(yRow("type"))
+                gaugeUnits(yRow("name")) = yRow("unit")
+                gaugeValues(yRow("name")) = 0
+            Next
+        End If
+        xmlDataset.Dispose()
     End Sub
 
 End Class

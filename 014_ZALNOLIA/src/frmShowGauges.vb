@@ -66,6 +66,7 @@ Public Class frmShowGauges
         End If
         Me.Cursor = Cursors.Arrow
         isGaugeFromOpen = True
+        GaugeAcik = True
         tmrUpdateGaugeValues.Enabled = True
         picCurtain.SendToBack()
         Me.AutoScroll = True
@@ -112,9 +113,9 @@ Public Class frmShowGauges
                 yFilter = "name='boxAlarms'"
                 xRow = yTable.Select(yFilter)
                 If xRow.Length >= 1 Then
-                    ' The bar's maximum is the number of matching rows, not the number of gauges.
-                    ProgressBar1.Maximum = xRow.Length
-                    sbpText.Text = xRow.Length & LocRM.GetString("strGaugesLoading")
+                    ' positionControls steps the bar once for each row of the table.
+                    ProgressBar1.Maximum = yTable.Rows.Count
+                    sbpText.Text = yTable.Rows.Count & LocRM.GetString("strGaugesLoading")
                     For Each yRow In xRow
                         boxAlarms.Text = yRow("text" & reg_language)
                         boxAlarms.Left = yRow("left")
@@ -244,7 +245,7 @@ Public Class frmShowGauges
         activeGauge.Visible = True
         ' Every other gauge needs companion controls named "lbl" and "pic" plus its Name. The
         ' label is centred 10 px below the gauge, and the frame wraps it by 7 px.
-        If activeGauge.GetType.ToString <> "System.Windows.Forms.GroupBox" And activeGauge.GetType.ToString <> "dalteroGauge8.ctlStatus" And activeGauge.GetType.ToString <> "dalteroDigitalClock.ctlDigitalClock" And activeGauge.GetType.ToString <> "dalteroDigitalDate.ctlDigitalDate" Then
+        If activeGauge.GetType.ToString <> "System.Windows.Forms.GroupBox" And activeGauge.GetType.ToString <> "daltero705Gauge8.ctl705Status" And activeGauge.GetType.ToString <> "dalteroDigitalClock.ctlDigitalClock" And activeGauge.GetType.ToString <> "dalteroDigitalDate.ctlDigitalDate" Then
             Dim myLabel As Control = GetControl(Me, "lbl" & activeGauge.Name)
             myLabel.Left = activeGauge.Left + (activeGauge.Width - myLabel.Width) / 2
             myLabel.Top = activeGauge.Top + activeGauge.Height + 10
@@ -533,6 +534,8 @@ Public Class frmShowGauges
         ' the control is disposed.
         activeGauge.Dispose()
         deleteGauge()
+        activeGauge = Nothing
+        activeGaugeName = ""
     End Sub
 
 #Region "Detect Collision"
@@ -647,8 +650,8 @@ Public Class frmShowGauges
             End If
             activeGauge = sender
             hasActiveGauge = True
-            ' A control named ctlStatus stays visible while it is held.
-            If activeGauge.Name = "ctlStatus" Then
+            ' The status control stays visible while it is held.
+            If activeGauge.Name = "CtlStatus2" Then
             Else
                 activeGauge.Visible = False
             End If
@@ -738,9 +741,75 @@ Public Class frmShowGauges
 #End Region
 
     ''' <summary>
-    ''' Builds one gauge for each visible row of J89Y01A.xml table 0.
+    ''' Builds one gauge for each visible row of J89Y01A.xml table 0, typed by the row's type, with
+    ''' its caption "lbl" plus name centred 10 px below and its black frame "pic" plus name 7 px
+    ''' around it (hidden for types 2 and 7, as releaseGauge does). Rows of type 0 place and show
+    ''' the boxes of the same name. Zones are set on types 1 to 3 only; a flag of 1 draws the zone.
     ''' </summary>
     Private Sub positionControls()
+        Dim xmlDataset As New DataSet()
+        Dim yRow As DataRow
+        Dim ctlGauge As Object
+        Dim myLabel As Label
+        Dim myPicture As PictureBox
+        Try
+            If System.IO.File.Exists(Application.StartupPath + "/J89Y01A.xml") = True Then
+                xmlDataset.ReadXml(Application.StartupPath + "/J89Y01A.xml")
+                For Each yRow In xmlDataset.Tables(0).Rows
+                    ProgressBar1.PerformStep()
+                    If CBool(yRow("visible")) = False Then Continue For
+                    Select Case CInt(yRow("type"))
+                        Case 1 : ctlGauge = New AxpelnoNo.AxctlGauge()
+                        Case 2 : ctlGauge = New AxrenveBex.AxctlGauge()
+                        Case 3 : ctlGauge = New AxminoDor.AxctlGauge()
+                        Case 5 : ctlGauge = New AxmireRio.AxctlGauge()
+                        Case 6 : ctlGauge = New AxmelvoLio.AxctlGauge()
+                        Case 7 : ctlGauge = New AxdtkmGauge7.AxctlGauge()
+                        Case Else
+                            ctlGauge = GetControl(Me, yRow("name"))
+                            ctlGauge.Text = yRow("text" & reg_language)
+                            ctlGauge.SetBounds(yRow("left"), yRow("top"), yRow("width"), yRow("height"))
+                            ctlGauge.Visible = True
+                            Continue For
+                    End Select
+                    ctlGauge.Name = yRow("name")
+                    ctlGauge.SetBounds(yRow("left"), yRow("top"), yRow("width"), yRow("height"))
+                    ctlGauge.drawGauge(yRow("minimum"), yRow("maximum"), yRow("unit"))
+                    If CInt(yRow("type")) <= 3 Then
+                        ctlGauge.setGreenRegionMinimum(CDbl(yRow("greenminimum")))
+                        ctlGauge.setGreenRegionMaximum(CDbl(yRow("greenmaximum")))
+                        ctlGauge.setYellowRegionMinimum(CDbl(yRow("yellowminimum")))
+                        ctlGauge.setYellowRegionMaximum(CDbl(yRow("yellowmaximum")))
+                        ctlGauge.setUpperRedRegionMinimum(CDbl(yRow("upperredminimum")))
+                        ctlGauge.setLowerRedRegionMaximum(CDbl(yRow("lowerredmaximum")))
+                        ctlGauge.drawGreenRegionColor(yRow("drawgreen") = 1)
+                        ctlGauge.drawYellowRegionColor(yRow("drawyellow") = 1)
+                        ctlGauge.drawUpperRedRegionColor(yRow("drawupperred") = 1)
+                        ctlGauge.drawLowerRedRegionColor(yRow("drawlowerred") = 1)
+                    End If
+                    AddHandler CType(ctlGauge, Control).Enter, AddressOf ctlTestGauge_Enter
+                    Me.Controls.Add(ctlGauge)
+
+                    myLabel = New Label()
+                    myLabel.Name = "lbl" & ctlGauge.Name
+                    myLabel.AutoSize = True
+                    myLabel.Text = yRow("text" & reg_language)
+                    myLabel.Left = ctlGauge.Left + (ctlGauge.Width - myLabel.Width) / 2
+                    myLabel.Top = ctlGauge.Top + ctlGauge.Height + 10
+                    Me.Controls.Add(myLabel)
+
+                    myPicture = New PictureBox()
+                    myPicture.Name = "pic" & ctlGauge.Name
+                    myPicture.BackColor = Color.Black
+                    myPicture.SetBounds(ctlGauge.Left - 7, ctlGauge.Top - 7, ctlGauge.Width + 14, ctlGauge.Height + 14)
+                    myPicture.Visible = CInt(yRow("type")) <> 2 And CInt(yRow("type")) <> 7
+                    Me.Controls.Add(myPicture)
+                Next
+            End If
+            xmlDataset.Dispose()
+        Catch ex As Exception
+            MsgBox("XML Error")
+        End Try
     End Sub
 
 End Class

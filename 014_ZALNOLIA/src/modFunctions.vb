@@ -1380,9 +1380,27 @@ Module modFunctions
         Public Value As Double
     End Structure
     ''' <summary>
-    ''' Shows the live values on the gauges of the given gauge form.
+    ''' Shows the live values on the gauges of the given gauge form. Each gauge's value is read from
+    ''' the module variable that gaugeVariables names and kept in gaugeValues; type 5 takes it
+    ''' through setValue, the others through setNeedleValue. Gauges not on the form are skipped.
     ''' </summary>
     Public Sub updateGaugeValues(ByVal gaugeForm As Form)
+        Dim frmGauges As frmShowGauges = gaugeForm
+        Dim gauge As Object
+        For Each gaugeName As Object In gaugeNames.Keys
+            gaugeValues(gaugeName) = GetType(modFunctions).GetField(gaugeVariables(gaugeName)).GetValue(Nothing)
+            gauge = GetControl(gaugeForm, gaugeName)
+            If gauge Is Nothing Then
+            ElseIf gaugeControls(gaugeName) = 5 Then
+                gauge.setValue(CDbl(gaugeValues(gaugeName)))
+            Else
+                gauge.setNeedleValue(gaugeValues(gaugeName))
+            End If
+        Next
+        frmGauges.ctlDigitalClock.setTime(deviceHour, deviceMinute, deviceSecond)
+        frmGauges.ctlDigitalDate.setDate(deviceDate, deviceMonth, deviceYear)
+        frmGauges.CtlStatus2.setStatus(status, led1, led2)
+        frmGauges.txtAlarms.Text = Replace(alarmString, ",", vbCrLf)
     End Sub
 
 End Module
