@@ -689,9 +689,18 @@ Partial Public Class frmMain
         End If
     End Sub
     ''' <summary>
-    ''' Appends the live values to reports\report.txt.
+    ''' Appends the live values to reports\report.txt, one row per gauge of gaugeVariables (gauge
+    ''' name to modFunctions variable): data_name|data_value|data_date, the value in invariant
+    ''' form (Str), the date as yyyyMMddHHmmss; rows end in vbNewLine, which reduceReportFileSize cuts at.
     ''' </summary>
     Private Sub logData()
+        Dim sw As StreamWriter = File.AppendText(reportFile)
+        Dim dateStr As String = Format(Now, "yyyyMMddHHmmss")
+        For Each key In gaugeVariables.Keys
+            Dim fld As Reflection.FieldInfo = GetType(modFunctions).GetField(CStr(gaugeVariables(key)))
+            If Not fld Is Nothing Then sw.Write(key & "|" & Trim(Str(fld.GetValue(Nothing))) & "|" & dateStr & vbNewLine)
+        Next
+        sw.Close()
     End Sub
 
 End Class

@@ -28,6 +28,24 @@ Partial Public Class frmReportSelect
         End If
     End Sub
 
+    ''' <summary>
+    ''' Each radio shows its gauge's text from J89Y01A.xml (column "text" plus reg_language) and is
+    ''' tagged with the gauge's name, the data_name of its rows in report.txt. None starts checked
+    ''' and OK is the default button, so OK with no choice gives errGraphSelect.
+    ''' </summary>
+    Private Sub frmReportSelect_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim xmlDataset As New DataSet()
+        xmlDataset.ReadXml(ggsFile)
+        gaugeNames = New Scripting.Dictionary
+        For Each row As DataRow In xmlDataset.Tables(0).Rows
+            gaugeNames(row("name")) = row("text" & reg_language)
+        Next
+        For Each ctl2 In GroupBox1.Controls
+            ctl2.Tag = Mid(ctl2.Name, 4)
+            ctl2.Text = gaugeNames(ctl2.Tag)
+        Next
+    End Sub
+
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Me.Close()
     End Sub
