@@ -97,7 +97,7 @@ Public Class frmGraph
         Dim ds As New DataSet
         Dim dr() As DataRow
 
-        If System.IO.File.Exists(Application.StartupPath + "/" + "J89Y01A.xml") Then
+        If System.IO.File.Exists("J89Y01A.xml") Then
             ds.ReadXml("J89Y01A.xml")
 
             ' Settings come from the second table; every row is applied, so the last row wins.
@@ -114,24 +114,24 @@ Public Class frmGraph
                         ' Each list needs six entries in the row order above; fewer makes the
                         ' indexing throw, and extra entries are ignored.
                         outputs = Split(parameter, ",")
-                        AxctlGraph1.KWMax = outputs(0)
-                        AxctlGraph1.TargetKWRequestMax = outputs(1)
-                        AxctlGraph1.GOVMax = outputs(2)
-                        AxctlGraph1.KVARMax = outputs(3)
-                        AxctlGraph1.TargetKVARRequestMax = outputs(4)
-                        AxctlGraph1.AVRMax = outputs(5)
+                        AxctlGraph1.KWMax = Val(outputs(0))
+                        AxctlGraph1.TargetKWRequestMax = Val(outputs(1))
+                        AxctlGraph1.GOVMax = Val(outputs(2))
+                        AxctlGraph1.KVARMax = Val(outputs(3))
+                        AxctlGraph1.TargetKVARRequestMax = Val(outputs(4))
+                        AxctlGraph1.AVRMax = Val(outputs(5))
                     End If
 
                     'minvalues
                     parameter = CStr(row("dualminvalues"))
                     If parameter <> "" Then
                         outputs = Split(parameter, ",")
-                        AxctlGraph1.KWMin = outputs(0)
-                        AxctlGraph1.TargetKWRequestMin = outputs(1)
-                        AxctlGraph1.GOVMin = outputs(2)
-                        AxctlGraph1.KVARMin = outputs(3)
-                        AxctlGraph1.TargetKVARRequestMin = outputs(4)
-                        AxctlGraph1.AVRMin = outputs(5)
+                        AxctlGraph1.KWMin = Val(outputs(0))
+                        AxctlGraph1.TargetKWRequestMin = Val(outputs(1))
+                        AxctlGraph1.GOVMin = Val(outputs(2))
+                        AxctlGraph1.KVARMin = Val(outputs(3))
+                        AxctlGraph1.TargetKVARRequestMin = Val(outputs(4))
+                        AxctlGraph1.AVRMin = Val(outputs(5))
                     End If
 
                     'showvalues
@@ -178,9 +178,9 @@ Public Class frmGraph
                     tmp = AxctlGraph1.giveMeValues(0)
                     For i = 0 To UBound(tmp)
                         If i > 0 Then
-                            parameter = parameter & "," & CStr(tmp(i))
+                            parameter = parameter & "," & tmp(i).ToString(Globalization.CultureInfo.InvariantCulture)
                         Else
-                            parameter = CStr(tmp(i))
+                            parameter = tmp(i).ToString(Globalization.CultureInfo.InvariantCulture)
                         End If
                     Next
                     row("dualmaxvalues") = parameter
@@ -190,9 +190,9 @@ Public Class frmGraph
                     tmp = AxctlGraph1.giveMeValues(1)
                     For i = 0 To UBound(tmp)
                         If i > 0 Then
-                            parameter = parameter & "," & CStr(tmp(i))
+                            parameter = parameter & "," & tmp(i).ToString(Globalization.CultureInfo.InvariantCulture)
                         Else
-                            parameter = CStr(tmp(i))
+                            parameter = tmp(i).ToString(Globalization.CultureInfo.InvariantCulture)
                         End If
                     Next
                     row("dualminvalues") = parameter
@@ -201,7 +201,7 @@ Public Class frmGraph
                     parameter = ""
                     Dim b As Boolean()
                     b = AxctlGraph1.giveMeValues(2)
-                    For i = 0 To UBound(tmp)
+                    For i = 0 To UBound(b)
                         If i > 0 Then
                             parameter = parameter & "," & CStr(b(i))
                         Else
@@ -216,6 +216,20 @@ Public Class frmGraph
             ds.Clear()
             ds = Nothing
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Options: the graph's scales and show flags, edited in place; btnClose writes them back.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim frmOptions As New Form, grid As New PropertyGrid
+        grid.Dock = DockStyle.Fill
+        grid.BrowsableAttributes = New System.ComponentModel.AttributeCollection(New System.ComponentModel.CategoryAttribute("Graph"))
+        grid.SelectedObject = AxctlGraph1
+        frmOptions.Text = Button1.Text
+        frmOptions.Controls.Add(grid)
+        frmOptions.ShowDialog(Me)
+        AxctlGraph1.setOptions()
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
