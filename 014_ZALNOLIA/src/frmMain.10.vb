@@ -114,7 +114,7 @@ Partial Public Class frmMain
             ' This branch asks with a message box instead of PrintDialog, so no printer choice is
             ' offered here.
             If MsgBox(LocRM.GetString("strPrint"), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                Call yazdir("c:\blackScreen.txt", txtGaruda)
+                Call yazdir("blackScreen.txt", txtGaruda)
                 txtGaruda = ""
             Else
                 txtGaruda = ""
@@ -134,7 +134,7 @@ Partial Public Class frmMain
                     ' Every row needs at least 12 subitems, because SubItems(11) is read directly.
                     txtGaruda &= lstNoktalar.Items(m).SubItems(1).Text & ")   " & sunaTamamla(lstNoktalar.Items(m).SubItems(2).Text, 17) & sunaTamamla(lstNoktalar.Items(m).SubItems(3).Text, 17) & sunaTamamla(lstNoktalar.Items(m).SubItems(5).Text, 20) & lstNoktalar.Items(m).SubItems(11).Text & vbCrLf
                 Next
-                Call yazdir("c:\list.txt", txtGaruda)
+                Call yazdir("list.txt", txtGaruda)
                 txtGaruda = ""
             End If
 
@@ -148,10 +148,9 @@ Partial Public Class frmMain
 
                 For m = 0 To lstGelenAramalar.Items.Count - 1
 
-                    ' Index 0 emits the alarm header line in place of that row's own cells.
                     If m = 0 Then
                         txtGaruda &= LocRM.GetString("strPrintAlarmHead") & vbCrLf
-                    Else
+                    End If
                         gelenNesneCount = lstGelenAramalar.Items(m).SubItems(0).Text & ")   " & sunaTamamla(lstGelenAramalar.Items(m).SubItems(1).Text, 22) & sunaTamamla(lstGelenAramalar.Items(m).SubItems(2).Text, 8)
                         Dim gelenNesneUzunluk As Integer
                         gelenNesneUzunluk = gelenNesneCount.Length
@@ -175,10 +174,9 @@ Partial Public Class frmMain
                         txtGaruda &= gelenNesneCount
 
 
-                    End If
                 Next
 
-                Call yazdir("c:\alarms.txt", txtGaruda)
+                Call yazdir("alarms.txt", txtGaruda)
                 gelenNesneCount = ""
                 txtGaruda = ""
             End If

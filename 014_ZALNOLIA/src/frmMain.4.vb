@@ -35,6 +35,7 @@ Partial Public Class frmMain
         If Me.WindowState = FormWindowState.Minimized Then
             Me.ShowInTaskbar = False
             Me.NotifyIcon1.ContextMenu = notifyMenu1
+            NotifyIconMessage(Me.Text, notifyMessage.info)
         Else
             Me.ShowInTaskbar = True
             Me.NotifyIcon1.ContextMenu = Nothing

@@ -596,6 +596,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub MenuItem36_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem36.Click
+        ' Mono's shell open on Linux never reaches its xdg-open fallback, so the opener is named there.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", "RAINBOW705.CHM") : Exit Sub
         Process.Start("RAINBOW705.CHM")
     End Sub
 
