@@ -133,6 +133,8 @@ Partial Public Class frmMain
                 End If
 
 
+                ' The 11 s link check starts afresh, not from the data of an earlier connection.
+                timeOutControl = 0
                 tmrRecieveData.Enabled = True
 
             End If

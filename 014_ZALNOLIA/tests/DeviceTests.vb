@@ -3,6 +3,10 @@ Imports System.IO
 Imports System.Linq
 Imports System.Reflection
 
+' Test classes that build frmMain must not run side by side: Mono's printer list (frmMain's PrintDocument) is not
+' thread-safe.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Device frames go in as the serial read handler puts them (into inbuf at inwpt) and are taken out by the
 ''' receive timer's handler, tmrRecieveData_Elapsed, as the running program does.

@@ -1,10 +1,15 @@
-/* Stands in for the modem-control lines of a real serial port. Mono's SerialPort reads and sets
- * DTR/RTS/CD with the TIOCM* ioctls, which a pseudo-terminal refuses (ENOTTY). Preloaded
- * (LD_PRELOAD), this shim answers those four ioctls on a terminal with success: TIOCMGET gives the
- * lines last set plus CTS and DSR (CD stays low); everything else goes to the real ioctl. */
+/* Stands in for a real serial port's driver where Mono's SerialPort meets a pseudo-terminal. Preloaded
+ * (LD_PRELOAD) for the program:
+ * - the modem-line ioctls TIOCMGET/TIOCMSET/TIOCMBIS/TIOCMBIC, which a pty refuses (ENOTTY), succeed on a
+ *   terminal: TIOCMGET gives the lines last set plus CTS and DSR (CD stays low);
+ * - Mono's SerialPort.Read waits for data before reading even when asked for 0 bytes (.NET returns at once), so
+ *   a wait without limit for input on one terminal returns at once: a read of 0 bytes gives 0, a longer one
+ *   finds what has come or nothing (the port is non-blocking).
+ * Everything else goes to the real calls. */
 #define _GNU_SOURCE
 #include <dlfcn.h>
 #include <errno.h>
+#include <poll.h>
 #include <stdarg.h>
 #include <sys/ioctl.h>
 #include <unistd.h>
@@ -31,4 +36,17 @@ int ioctl(int fd, unsigned long req, ...)
     }
     errno = ENOTTY;
     return -1;
+}
+
+int poll(struct pollfd *fds, nfds_t n, int timeout)
+{
+    static int (*real)(struct pollfd *, nfds_t, int);
+    if (!real)
+        real = (int (*)(struct pollfd *, nfds_t, int))dlsym(RTLD_NEXT, "poll");
+    if (n != 1 || timeout >= 0 || fds->events != POLLIN || !isatty(fds->fd))
+        return real(fds, n, timeout);
+    int r = real(fds, n, 0);
+    if (r == 0)
+        fds->revents = POLLIN, r = 1;
+    return r;
 }
