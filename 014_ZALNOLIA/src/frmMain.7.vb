@@ -462,7 +462,7 @@ W:          While 1
                     toplamBuf(i) = programBufFile(i)
                 Next i
                 For i = 0 To UBound(eepromBuf, 1)
-                    toplamBuf(i + 1023) = eepromBuf(i)
+                    toplamBuf(i + 1024) = eepromBuf(i)
                 Next i
                 If File.Exists(saveFileName) Then File.Delete(saveFileName)
                 My.Computer.FileSystem.WriteAllBytes(saveFileName, toplamBuf, True)

@@ -301,7 +301,7 @@ Partial Public Class frmParameters
 
     End Function
     ''' <summary>
-    ''' Turns a displayed value back into a raw value for masks 0-7. For example, 23.5 with mask 4
+    ''' Turns a displayed value back into a raw value for masks 0-8. For example, 23.5 with mask 4
     ''' gives 235. The divider nibble is not reversed here.
     ''' </summary>
     Private Function formatDataValueReverse(ByVal data As Double, ByVal dataType As Integer) As Double
@@ -329,6 +329,8 @@ Partial Public Class frmParameters
                 ff = 1
             Case 7
                 ff = 1
+            Case 8  '20
+                ff = 0.05
         End Select
 
         formatDataValueReverse = ff * data

@@ -318,11 +318,11 @@ Partial Public Class frmParameters
 
                             bWeekday = ctrl.Text   'load weekday value
                         bWeekday = cBIN(bWeekday)   'convert to binary
-                        'CHECK IF WEEKDAY IS EQUAL TO "0",  THEN WRITE WEEKDAY AS "00".
-                        If bWeekday = "0" Then
-                            ' A weekday of 0 is widened to two digits so that a zero still takes
+                        'CHECK IF WEEKDAY HAS ONE DIGIT,  THEN WRITE IT WITH TWO.
+                        If bWeekday.Length = 1 Then
+                            ' A weekday of 0 or 1 is widened to two digits so that it still takes
                             ' two bit positions in the word packed at box 34.
-                            bWeekday = "00"
+                            bWeekday = "0" & bWeekday
                         End If
 
 
@@ -468,11 +468,11 @@ Partial Public Class frmParameters
                         ElseIf cntValue = 45 Then
 
                             'load factory configuration data to generator program coding.
-                            'check if the text is higher than 255 ,then it will be subtracted by 255 for input to low byte .else it will go to the highbyte , and it will be less than zero ,also will be deducted.
-                            If Convert.ToByte(Convert.ToInt32(ctrl.Text.Trim)) > 255 Then
+                            'the text is stored times ten as a word: when that passes 255 it is split into the low byte and the high byte.
+                            If Convert.ToInt32(ctrl.Text.Trim) * 10 > 255 Then
 
-                                externalDClowLimitLowByte = Convert.ToByte(Convert.ToInt32(ctrl.Text.Trim) * 10) Mod 255
-                                externalDClowLimitHighByte = Convert.ToByte(Convert.ToInt32(ctrl.Text.Trim) * 10 - 256) Mod 255
+                                externalDClowLimitLowByte = (Convert.ToInt32(ctrl.Text.Trim) * 10) Mod 256
+                                externalDClowLimitHighByte = (Convert.ToInt32(ctrl.Text.Trim) * 10) \ 256
                             Else
                                 externalDClowLimitLowByte = Convert.ToByte(Convert.ToInt32(ctrl.Text.Trim) * 10)
                                 externalDClowLimitHighByte = CLng("&H00")
@@ -484,15 +484,14 @@ Partial Public Class frmParameters
                         ElseIf cntValue = 46 Then
 
                             'load factory configuration data to generator program coding.
-                            'check if the text is higher than 255 ,then it will be subtracted by 255 for input to low byte .else it will go to the highbyte , and it will be less than zero ,also will be deducted.
-                            If Convert.ToInt32(ctrl.Text.Trim) > 255 Then
+                            'the text is stored times ten as a word: when that passes 255 it is split into the low byte and the high byte.
+                            If Convert.ToInt32(ctrl.Text.Trim) * 10 > 255 Then
 
-                                externalDChighLimitLowByte = Convert.ToByte(Convert.ToInt32(ctrl.Text.Trim) * 10) Mod 255
-                                externalDChighLimitHighByte = Convert.ToByte(Convert.ToInt32(ctrl.Text.Trim) * 10 - 256) Mod 255
+                                externalDChighLimitLowByte = (Convert.ToInt32(ctrl.Text.Trim) * 10) Mod 256
+                                externalDChighLimitHighByte = (Convert.ToInt32(ctrl.Text.Trim) * 10) \ 256
                             Else
                                 ' The entry is stored times ten, so 12 gives 120 in the low byte
-                                ' and 0 in the high byte. Entries of 26 or more exceed 255 and
-                                ' throw OverflowException.
+                                ' and 0 in the high byte.
                                 externalDChighLimitLowByte = Convert.ToByte(Convert.ToInt32(ctrl.Text.Trim) * 10)
                                 externalDChighLimitHighByte = CLng("&H00")
 

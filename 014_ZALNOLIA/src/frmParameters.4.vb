@@ -224,7 +224,7 @@ Partial Public Class frmParameters
 
         End If
 
-        'Desactive le menu "Write to device" si le niveau de password est niveau 0
+        'Desactive le menu "Imprimer" si le niveau de password est niveau 0
         If passwordNo = 0 Then
             MenuItem4.Enabled = False
         Else
@@ -234,6 +234,13 @@ Partial Public Class frmParameters
 #End Region
 
 #Region "Printer Management"
+    '*********************************
+    ' Imprime les paramètres affichés
+    '*********************************
+    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
+        sendToPrinter()
+    End Sub
+
     '*********************************
     ' Mise sous forme imprimable
     '*********************************
@@ -273,11 +280,11 @@ Partial Public Class frmParameters
             If ctl.GetType.ToString = "System.Windows.Forms.TextBox" Then
 
                 ' Text boxes are labelled by their position in TabPage1.Controls, not by name.
-                ' Positions 0 to 24 use generatorParameters and generatorProgramTypes, 25 to 27
-                ' the site identifier and two telephone fields, and 28 to 30 the three passwords.
-                ' Reordering the controls relabels the report, and a text box met when item is
-                ' past 30 is not printed.
-                If (item < 25) Then
+                ' Positions 0 to 26 use generatorParameters and generatorProgramTypes, 27 to 29
+                ' the site identifier and two telephone fields, and 30 to 32 the three passwords.
+                ' Reordering the controls relabels the report. After the last password item
+                ' steps back to 31, as in restoreParameters, so the combos start at 31.
+                If (item < 27) Then
                     printBuffer = printBuffer & vbNewLine
                     printBuffer = printBuffer & formatParameterLabel(generatorParameters(item), 30)
                     printBuffer = printBuffer & vbTab
@@ -285,50 +292,50 @@ Partial Public Class frmParameters
                     printBuffer = printBuffer & " "
                     printBuffer = printBuffer & formatDataUnit(generatorProgramTypes(item))
                     item = item + 1
-                ElseIf (item = 25) Then
+                ElseIf (item = 27) Then
                     printBuffer = printBuffer & vbNewLine
                     printBuffer = printBuffer & formatParameterLabel("300:" & LocRM.GetString("strGenSiteId"), 30)
                     printBuffer = printBuffer & vbTab
                     printBuffer = printBuffer & ctl.Text
                     item = item + 1
-                ElseIf (item = 26) Then
+                ElseIf (item = 28) Then
                     printBuffer = printBuffer & vbNewLine
                     printBuffer = printBuffer & formatParameterLabel("416:" & LocRM.GetString("strGenTel"), 30)
                     printBuffer = printBuffer & vbTab
                     printBuffer = printBuffer & ctl.Text
                     item = item + 1
-                ElseIf (item = 27) Then
+                ElseIf (item = 29) Then
                     printBuffer = printBuffer & vbNewLine
                     printBuffer = printBuffer & formatParameterLabel("432:" & LocRM.GetString("strGenTel") & "2", 30)
                     printBuffer = printBuffer & vbTab
                     printBuffer = printBuffer & ctl.Text
                     item = item + 1
-                ElseIf (item = 28) Then
-                    ' item advances even when a password line is withheld, so positions 29 and 30
+                ElseIf (item = 30) Then
+                    ' item advances even when a password line is withheld, so positions 31 and 32
                     ' keep their labels whatever the password value.
-                    If (CDbl(devicePassword) >= 1) Then
+                    If (passwordNo >= 1) Then
                         printBuffer = printBuffer & vbNewLine
                         printBuffer = printBuffer & formatParameterLabel("200:" & LocRM.GetString("strGenPassword") & "1", 30)
                         printBuffer = printBuffer & vbTab
                         printBuffer = printBuffer & ctl.Text
                     End If
                     item = item + 1
-                ElseIf (item = 29) Then
-                    If (CDbl(devicePassword) >= 2) Then
+                ElseIf (item = 31) Then
+                    If (passwordNo >= 2) Then
                         printBuffer = printBuffer & vbNewLine
                         printBuffer = printBuffer & formatParameterLabel("200:" & LocRM.GetString("strGenPassword") & "2", 30)
                         printBuffer = printBuffer & vbTab
                         printBuffer = printBuffer & ctl.Text
                     End If
                     item = item + 1
-                ElseIf (item = 30) Then
-                    If (CDbl(devicePassword) >= 3) Then
+                ElseIf (item = 32) Then
+                    If (passwordNo >= 3) Then
                         printBuffer = printBuffer & vbNewLine
                         printBuffer = printBuffer & formatParameterLabel("200:" & LocRM.GetString("strGenPassword") & "3", 30)
                         printBuffer = printBuffer & vbTab
                         printBuffer = printBuffer & ctl.Text
                     End If
-                    item = item + 1
+                    item = item - 1
                 End If
 
             End If
@@ -339,8 +346,8 @@ Partial Public Class frmParameters
             If ctl.GetType.ToString = "System.Windows.Forms.ComboBox" Then
 
                 ' item is shared with the text box count above. The six-combo grouping therefore
-                ' holds only if exactly 31 text boxes come before the first combo in Controls
-                ' order; any other count shifts every ON/OFF line.
+                ' holds only if exactly 33 text boxes come before the first combo in Controls
+                ' order (item is then back at 31); any other count shifts every ON/OFF line.
                 If (item = 31) Then
                     printBuffer = printBuffer & vbNewLine & vbNewLine & "************************************************************"
                     printBuffer = printBuffer & vbNewLine & LocRM.GetString("strPrintWeeklyOp")

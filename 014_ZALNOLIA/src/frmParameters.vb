@@ -532,21 +532,114 @@ Partial Public Class frmParameters
     End Sub
 
     ''' <summary>
-    ''' Builds the tabs from the parameter definitions.
+    ''' Builds the tabs from the parameter definitions and the values read from the device or file,
+    ''' in the order restoreParameters and sendToPrinter walk them back.
     ''' </summary>
     Private Sub initComponents()
+        Dim I As Integer
+        Dim values() As Integer
+        Dim sensor As sensorType
+        Dim sensorNames() As String = {"lblCoolantTemp", "lblOilTemp", "lblOilPress", "lblFuelLevel"}
+        Dim sensorUnits() As String = {"°C", "°C", "bar", "%"}
+        Dim sensorTypes() As Integer = {&H400, &H400, &H304, &HF00}
+        Dim counters() As Double = {RUNCNT, SERCNT_R, SERCNT_D, TOTAL_KW, TOTAL_KVA, TOTAL_KVAR, ENG_CRANK, GEN_RUN, GEN_LOAD}
+        Dim counterUnits() As String = {formatDataUnit(&HA00), formatDataUnit(&HA00), formatDataUnit(&HB00), "kWh", "kVAh", "kVArh", "", "", ""}
+
+        getParameters()
+
+        'general settings page: GEN low and high bytes, the second language, strings, passwords
+        For I = 0 To UBound(generatorParameters) - 1
+            createTabControl("gen", generatorParameters(I), generatorProgramTypes(I), 0, 185 + (I \ 25) * 270, I, If(I > 25, secLangEnable, If(I Mod 2 = 0, GEN(I \ 2).LowByte, GEN(I \ 2).HighByte)))
+        Next
+        createTabControl("str", "300:" & LocRM.GetString("strGenSiteId"), &HC00, 0, 455, 27, SITE_ID)
+        createTabControl("str", "416:" & LocRM.GetString("strGenTel"), &HC00, 0, 455, 28, TELNO1)
+        createTabControl("str", "432:" & LocRM.GetString("strGenTel") & "2", &HC00, 0, 455, 29, TELNO2)
+        For I = 1 To 3
+            createTabControl("pass", "200:" & LocRM.GetString("strGenPassword") & I, &HC00, 0, 455, 29 + I, PASS(I).Value)
+        Next
+        'workout plan: on and off times in turn
+        For I = 0 To UBound(WORKOUT)
+            createTabControlWorkout("work", (400 + I) & If(I Mod 2 = 0, " ON", " OFF"), 0, 620 + (I \ 23) * 220, I, WORKOUT(I).Value)
+        Next
+
+        'factory configuration page, in the order of the box numbers restoreParameters reads
+        values = New Integer() {CON(15).HighByte, CURR_T, CON(0).HighByte, CON(1).LowByte, CON(1).HighByte, CON(2).LowByte, CON(2).HighByte, _
+            CON(3).LowByte, CON(3).HighByte, CON(4).LowByte, CON(4).HighByte, CON(5).LowByte, CON(5).HighByte, CON(6).Value, CON(7).Value, _
+            CON(8).Value, CON(9).Value, CON(10).Value, CON(11).LowByte, CON(12).LowByte, CON(12).HighByte, CON(13).LowByte And 3, _
+            CON(13).HighByte, CON(14).LowByte, CON(14).HighByte, CON(15).LowByte, CON(13).LowByte, CON(13).LowByte, CON(13).LowByte, _
+            CON(13).LowByte, CON(16).LowByte, CON(17).Value, CON(18).Value, CON(13).LowByte, CON(13).LowByte, exerciserStart, _
+            excersizerDuraiton, exerciserPeriod, exerciserType, SMSenable, exerciseOn, modemCall, warningOn, InternalModem, externalDC, _
+            CWord(externalDClowLimitLowByte, externalDClowLimitHighByte) \ 10, CWord(externalDChighLimitLowByte, externalDChighLimitHighByte) \ 10, _
+            j1939enable, j1939brand, j1939model, modbusAddress, maxRunTime, gasDelay \ 2, psiOilPressure, Ftemp, voltageTransforRatio}
+        For I = 0 To UBound(values)
+            createTabControl("con", factoryConfiguration(I), factoryConfigTypes(I), 1, 185 + (I \ 25) * 270, I, values(I))
+        Next
+
+        'input definitions, then relay definitions in two columns below them
+        For I = 0 To UBound(INDEF)
+            createTabControlInDef("indef", "INDEF" & I, 2, 70, I, INDEF(I))
+        Next
+        For I = 0 To UBound(RELDEF)
+            createTabControlRelDef("reldef" & I, "RELDEF" & I, 2, 70 + (I \ 12) * 330, 9 + I Mod 12, RELDEF(I))
+        Next
+
+        'sensor curves: per sensor eight resistance and value pairs
+        For I = 0 To 63
+            sensor = If(I < 32, SENSOR1, SENSOR2)((I Mod 32) \ 2)
+            If I Mod 2 = 0 Then
+                createTabControlSensor("SENSOR" & (I \ 16 + 1) & "_R", CStr((I Mod 16) \ 2 + 1), If(I Mod 16 = 0, LocRM.GetString("lblResValue"), ""), &HD00, "ohm", 3, 80 + (I \ 16) * 250, (I Mod 16) \ 2 + 1, CStr(sensor.Resistor))
+            Else
+                createTabControlSensor("SENSOR" & (I \ 16 + 1) & "_V", "", If(I Mod 16 = 1, LocRM.GetString(sensorNames(I \ 16)), ""), sensorTypes(I \ 16), sensorUnits(I \ 16), 3, 165 + (I \ 16) * 250, (I Mod 16) \ 2 + 1, CStr(sensor.Value))
+            End If
+        Next
+
+        'operating mode page, in the order of the box numbers restoreParameters reads
+        values = New Integer() {OP_MODE.LowByte, OP_MODE.LowByte, OP_MODE.LowByte, OP_MODE.LowByte, OP_MODE.LowByte, OP_MODE.LowByte, _
+            OP_MODE.LowByte, OP_MODE.HighByte, SOFT_TMR.LowByte, FRQ_LIM.LowByte, FRQ_LIM.HighByte, SYN_LIM.LowByte, SYN_LIM.HighByte, _
+            FRQ_STR.LowByte, FRQ_STR.HighByte, FRQ_GAIN.LowByte, FRQ_GAIN.HighByte, SOFT_TMR.HighByte, KW_RAMP.LowByte, KW_RAMP.HighByte, _
+            KW_GAIN.LowByte, KW_GAIN.HighByte, OPMOD_00.LowByte, PAR_TIM.LowByte, REVERSE.LowByte, PAR_TIM.HighByte, VECTOR.LowByte, _
+            OP_MODE.LowByte, MAINS_POW.LowByte, ENG_START.LowByte, ENG_STOP.LowByte, VECTOR.HighByte, VECTOR.HighByte, VECTOR.HighByte, _
+            VECTOR.HighByte, DUAL_START.LowByte, DUAL_START.HighByte, DUAL_STOP.LowByte, DUAL_STOP.HighByte, FRQ_GAIN_2.LowByte, _
+            FRQ_GAIN_2.HighByte, parWithMains, OutputPower, OutputPowerFactor}
+        For I = 0 To UBound(values)
+            createTabControl("op_mode", operatingMode(I), operatingModeTypes(I), 4, 185 + (I \ 25) * 270, I, values(I))
+        Next
+
+        'counters, then the journal
+        For I = 0 To UBound(counters)
+            createTabControlCounters(5, "cnt", generalCounters(I), CStr(counters(I)), I, 160, counterUnits(I))
+        Next
+        For I = 0 To UBound(JOURNALS) - 1
+            With JOURNALS(I)
+                createTabControlCounters(5, "jr", "JOURNAL" & I, .Day & "." & .Month & "." & .Year & " " & .Hour & ":" & .Minute & ":" & .Second & Space(10) & .Type & " " & .Definition, I, 560, "")
+            End With
+        Next
     End Sub
 
     ''' <summary>
-    ''' Keeps the limits of one parameter box.
+    ''' Keeps the limit of one parameter box in limitsByName as "limit_type", the form assignLimits
+    ''' reads. Boxes of other pages keep none.
     ''' </summary>
     Private Sub getLimits(ByVal controlName As String, ByVal boxName As String, ByVal Index As Integer, ByVal typeData As Integer)
+        Dim limits() As Integer = Nothing
+
+        Select Case controlName
+            Case "gen"
+                limits = generatorParameterLimits
+            Case "con"
+                limits = factoryConfigLimits
+            Case "op_mode"
+                limits = operatingModeLimits
+        End Select
+        If Not IsNothing(limits) Then limitsByName(boxName) = limits(Index) & "_" & typeData
     End Sub
 
     ''' <summary>
-    ''' Brings a parameter box back within its limits when focus leaves it.
+    ''' Brings a parameter box back within its limits when focus leaves it. A box without a kept
+    ''' limit reads Nothing, which assignLimits passes through.
     ''' </summary>
     Private Sub textChanges(ByVal sender As Object, ByVal e As System.EventArgs)
+        sender.Text = assignLimits(limitsByName(sender.Name), sender.Text)
     End Sub
 
     ''' <summary>

@@ -188,9 +188,9 @@ Module modFunctions
     Public programBuf(1023) As Byte
     Public eepromBufFile(255) As Byte
     Public programBufFile(1023) As Byte
-    Public toplamBuf(1278) As Byte
+    Public toplamBuf(1279) As Byte
     Public eepromCheck(1278) As Byte
-    Public saveToFileCheck(1278) As Boolean
+    Public saveToFileCheck(1279) As Boolean
     Public sifreTamamStatus As Byte
     Public parameterModified As Boolean
     Public tempItemDataPort As New Mylist("COM1", CStr(0))
@@ -208,7 +208,7 @@ Module modFunctions
     Public ENG_CRANK As Double
     Public GEN_RUN As Double
     Public GEN_LOAD As Double
-    Public DATETIM As Double
+    Public DATETIM As String
     Public LAST_JR As Integer
     Public JOURNALS(32) As Alarm
     Public alarmDefinitions() As String
@@ -1209,6 +1209,8 @@ Module modFunctions
         programBufFile(245) = DUAL_STOP.HighByte
         programBufFile(246) = FRQ_GAIN_2.LowByte
         programBufFile(247) = FRQ_GAIN_2.HighByte
+        programBufFile(248) = OutputPower
+        programBufFile(249) = OutputPowerFactor
 
         For i = 0 To 15
             If TELNO1 = "" Or TELNO1 = "0" Then
