@@ -15,14 +15,17 @@ Public Class RawPrinterHelper
         Dim format As New StringFormat
         Dim doc As New PrintDocument
 
-        format.SetTabStops(0, New Single() {48})
+        format.SetTabStops(0, New Single() {36})
         doc.PrinterSettings.PrinterName = printerName
         If Not doc.PrinterSettings.IsValid Then Return False
         AddHandler doc.PrintPage, Sub(sender As Object, e As PrintPageEventArgs)
-                                      Dim y As Single = e.MarginBounds.Top
+                                      ' Drawn in points (the margins are in hundredths of an inch): Mono places text
+                                      ' on a CUPS page in points whatever the page unit.
+                                      e.Graphics.PageUnit = GraphicsUnit.Point
+                                      Dim y As Single = e.MarginBounds.Top * 0.72F
                                       Dim lineHeight As Single = printFont.GetHeight(e.Graphics)
-                                      While lineIndex <= UBound(lines) AndAlso y + lineHeight <= e.MarginBounds.Bottom
-                                          e.Graphics.DrawString(lines(lineIndex), printFont, Brushes.Black, e.MarginBounds.Left, y, format)
+                                      While lineIndex <= UBound(lines) AndAlso y + lineHeight <= e.MarginBounds.Bottom * 0.72F
+                                          e.Graphics.DrawString(lines(lineIndex), printFont, Brushes.Black, e.MarginBounds.Left * 0.72F, y, format)
                                           y += lineHeight
                                           lineIndex += 1
                                       End While

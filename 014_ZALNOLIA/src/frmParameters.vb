@@ -587,7 +587,7 @@ Partial Public Class frmParameters
         For I = 0 To 63
             sensor = If(I < 32, SENSOR1, SENSOR2)((I Mod 32) \ 2)
             If I Mod 2 = 0 Then
-                createTabControlSensor("SENSOR" & (I \ 16 + 1) & "_R", CStr((I Mod 16) \ 2 + 1), If(I Mod 16 = 0, LocRM.GetString("lblResValue"), ""), &HD00, "ohm", 3, 80 + (I \ 16) * 250, (I Mod 16) \ 2 + 1, CStr(sensor.Resistor))
+                createTabControlSensor("SENSOR" & (I \ 16 + 1) & "_R", If(I < 16, CStr(I \ 2 + 1), ""), If(I Mod 16 = 0, LocRM.GetString("lblResValue"), ""), &HD00, "ohm", 3, 80 + (I \ 16) * 250, (I Mod 16) \ 2 + 1, CStr(sensor.Resistor))
             Else
                 createTabControlSensor("SENSOR" & (I \ 16 + 1) & "_V", "", If(I Mod 16 = 1, LocRM.GetString(sensorNames(I \ 16)), ""), sensorTypes(I \ 16), sensorUnits(I \ 16), 3, 165 + (I \ 16) * 250, (I Mod 16) \ 2 + 1, CStr(sensor.Value))
             End If
