@@ -321,7 +321,7 @@ Partial Public Class frmMain
         If DATA_NAME = "" Then Exit Sub
         ' The text goes out only when the server has at least one client. downloadSoftware still
         ' runs when there are none.
-        If server.GetAllClients.Count > 0 Then socket.SendText("message_memory_write|")
+        If server.GetAllClients.Count > 0 Then server.SendToAllClients("message_memory_write|")
         ' The counter is cleared before every new download so that an earlier run's count does not
         ' carry over.
         timeOutControl = 0

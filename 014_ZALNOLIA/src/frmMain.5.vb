@@ -397,7 +397,7 @@ errHndl:
         schMonth = dummy(1)
         schYear = dummy(0)
 
-        daysDiff = CLng(schDay & schMonth & schYear)
+        daysDiff = CLng(schYear & schMonth & schDay)
 
         schYear = CStr(Now.Year)
         schMonth = "00" & CStr(Now.Month)
@@ -621,6 +621,7 @@ errHndl:
         myWebResource = myWebRequest.GetResponse().GetResponseStream()
         myStreamReader = New StreamReader(myWebResource)
         line = myStreamReader.ReadLine()
+        myStreamReader.Close()
         ' An empty first line is reported as "0".
         If line = "" Then line = CStr(0)
         getWebMessage = line

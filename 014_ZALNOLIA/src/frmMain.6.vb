@@ -66,7 +66,7 @@ Partial Public Class frmMain
                 ProgressBar1.Value = 0
                 firmWareDownloadEdiyor = False
                 If (server.GetAllClients.Count > 0) Then
-                    socket.SendText("message_memory_write_error" & "|")
+                    server.SendToAllClients("message_memory_write_error" & "|")
                 End If
                 'Realy should terminate the download process
                 message_sent = False
@@ -405,7 +405,7 @@ qhere:
                     downloadingSoftware = False
                     ProgressBar1.Value = 0
                     If (server.GetAllClients.Count > 0) Then
-                        socket.SendText("message_memory_write_finished" & "|")
+                        server.SendToAllClients("message_memory_write_finished" & "|")
                     End If
                 End If
 
@@ -449,7 +449,7 @@ qhere:
                     sbpStatus.Text = LocRM.GetString("strDLOK")
                     ProgressBar1.Value = 0
                     If (server.GetAllClients.Count > 0) Then
-                        socket.SendText("message_memory_write_finished" & "|")
+                        server.SendToAllClients("message_memory_write_finished" & "|")
                     End If
                 End If
 

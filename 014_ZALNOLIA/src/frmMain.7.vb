@@ -226,6 +226,7 @@ Partial Public Class frmMain
                             End If
                         End If
                     Loop
+                    readStream.Close()
                 Else
                     MsgBox(LocRM.GetString("errWebIpError"))
                     sbpStatus.Text = LocRM.GetString("errWebServerConErr")
@@ -263,6 +264,7 @@ Partial Public Class frmMain
                     Exit Do
                 End If
             Loop
+            readStream.Close()
 
         End If
     End Sub
@@ -324,6 +326,7 @@ Partial Public Class frmMain
             request.Proxy = System.Net.WebRequest.DefaultWebProxy
 
             response = request.GetResponse.GetResponseStream
+            response.Close()
         Else
             MsgBox(LocRM.GetString("errWebIpError"))
             sbpStatus.Text = LocRM.GetString("errWebServerConErr")
@@ -370,6 +373,26 @@ Partial Public Class frmMain
         End If
         Return data
     End Function
+
+    Private Sub tmrInternetModem_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrInternetModem.Tick
+        webServerExchange()
+    End Sub
+
+    ''' <summary>
+    ''' The web server's share of the idle timer: every 10 ticks, with SendInfintern set, logs in when
+    ''' not logged in, else sends the device's bytes gathered since the last batch.
+    ''' </summary>
+    Private Sub webServerExchange()
+        internetRutini = internetRutini + 1
+        If internetRutini < 10 Or Not SendInfintern Then Exit Sub
+        internetRutini = 0
+        If serverId = 0 Then
+            connectToWebServer()
+        ElseIf data_to_transfer <> "" Then
+            writeServerData(serverId, data_to_transfer)
+            data_to_transfer = ""
+        End If
+    End Sub
 
     Public Sub downloadParameters()
         Dim limit As Integer

@@ -372,6 +372,14 @@ Partial Public Class frmMain
         helpAboutForm.ShowDialog()
     End Sub
 
+    Private Sub MenuItem37_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem37.Click
+        Try
+            checkForUpdates()
+        Catch ex As Exception
+            MsgBox(LocRM.GetString("errWebServerConErr"))
+        End Try
+    End Sub
+
 #End Region
 
 
