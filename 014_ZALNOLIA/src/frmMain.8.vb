@@ -365,6 +365,8 @@ Partial Public Class frmMain
 
     Private Sub MenuItem3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         Me.WindowState = FormWindowState.Normal
+        ' Under Mono the window stays iconic until it is activated.
+        Me.Activate()
     End Sub
 
     Private Sub MenuItem38_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem38.Click

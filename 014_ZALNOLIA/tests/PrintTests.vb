@@ -1,6 +1,9 @@
 Imports System.IO
 Imports System.Drawing.Printing
 
+' The forms' tests share Mono's printer list and the one main form: they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' File > Print of each list, through the program's own path: the text file it writes in the
 ''' working folder and the pages PrintDocument1 draws (to a preview, not to the printer).
@@ -8,16 +11,18 @@ Imports System.Drawing.Printing
 Public Class PrintTests
     Public Sub New()
         Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
+        ' init stops before it makes LocRM when it cannot write reports/report.txt.
+        Directory.CreateDirectory("reports")
     End Sub
 
-    ''' <summary>Clicks Print, answers its dialog with OK/Yes, returns the printed text.</summary>
+    ''' <summary>Clicks Print, answers its dialog with OK (Yes to the message box), returns the printed text.</summary>
     Private Shared Function Print(form As ZALNOLIA.frmMain, file As String) As String
         Dim preview As New PreviewPrintController
         form.PrintDocument1.PrintController = preview
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms
-                                   If f IsNot form Then t.Stop() : f.DialogResult = If(f.AcceptButton Is Nothing, DialogResult.Yes, DialogResult.OK) : Exit For
+                                   If f IsNot form Then t.Stop() : f.DialogResult = If(f.GetType.Name = "MessageBoxForm", DialogResult.Yes, DialogResult.OK) : Exit For
                                Next
                            End Sub
         t.Start()
@@ -38,11 +43,13 @@ Public Class PrintTests
         form.txtStatus.Items.AddRange({"first message", "second message"})
         Assert.Equal("Message screen " & d & vbCrLf & New String("*"c, 76) & vbCrLf & "first message" & vbCrLf & "second message" & vbCrLf, Print(form, "blackScreen.txt"))
 
-        form.btnChange.PerformClick()
-        Dim text = Print(form, "list.txt").Split({vbCrLf}, StringSplitOptions.None)
-        Assert.Equal({"Station list " & d, "No)   City              Area              Site ID              Status"}, {text(0), text(2)})
-        Assert.Equal("1)   Ankara            Merkez            SITE0001             Normal", text(3))
-        Assert.Equal(form.lstNoktalar.Items.Count + 4, text.Length)
+        form.lstNoktalar.Visible = True
+        form.lstNoktalar.Items.Add(New ListViewItem({"1", "1", "Ankara", "Merkez", "1001", "SITE0001", "5550001", "705", "2020", "Santral 1", "Station 1", "Normal"}))
+        form.lstNoktalar.Items.Add(New ListViewItem({"2", "2", "Izmir", "Bornova", "1002", "SITE0002", "5550002", "705", "2021", "Santral 2", "Station 2", "Alarm !"}))
+        Assert.Equal("Station list " & d & vbCrLf & New String("*"c, 76) & vbCrLf &
+                     "No)   City              Area              Site ID              Status" & vbCrLf &
+                     "1)   Ankara            Merkez            SITE0001             Normal" & vbCrLf &
+                     "2)   Izmir             Bornova           SITE0002             Alarm !" & vbCrLf, Print(form, "list.txt"))
 
         form.lstNoktalar.Visible = False
         form.lstGelenAramalar.Visible = True
