@@ -22,7 +22,7 @@ Public Class PrintTests
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms
-                                   If f IsNot form Then t.Stop() : f.DialogResult = If(f.GetType.Name = "MessageBoxForm", DialogResult.Yes, DialogResult.OK) : Exit For
+                                   If f.Modal Then t.Stop() : f.DialogResult = If(f.GetType.Name = "MessageBoxForm", DialogResult.Yes, DialogResult.OK) : Exit For
                                Next
                            End Sub
         t.Start()
