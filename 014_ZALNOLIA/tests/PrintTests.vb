@@ -1,9 +1,6 @@
 Imports System.IO
 Imports System.Drawing.Printing
 
-' The forms' tests share Mono's printer list and the one main form: they run one at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' File > Print of each list, through the program's own path: the text file it writes in the
 ''' working folder and the pages PrintDocument1 draws (to a preview, not to the printer).
