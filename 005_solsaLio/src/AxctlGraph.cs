@@ -33,24 +33,24 @@ namespace AxsolsaLio
         public void BeginInit() { }
         public void EndInit() { }
 
-        [Category("Graph")] public double KWMax { get { return max[0]; } set { max[0] = value; } }
-        [Category("Graph")] public double TargetKWRequestMax { get { return max[1]; } set { max[1] = value; } }
-        [Category("Graph")] public double GOVMax { get { return max[2]; } set { max[2] = value; } }
-        [Category("Graph")] public double KVARMax { get { return max[3]; } set { max[3] = value; } }
-        [Category("Graph")] public double TargetKVARRequestMax { get { return max[4]; } set { max[4] = value; } }
-        [Category("Graph")] public double AVRMax { get { return max[5]; } set { max[5] = value; } }
-        [Category("Graph")] public double KWMin { get { return min[0]; } set { min[0] = value; } }
-        [Category("Graph")] public double TargetKWRequestMin { get { return min[1]; } set { min[1] = value; } }
-        [Category("Graph")] public double GOVMin { get { return min[2]; } set { min[2] = value; } }
-        [Category("Graph")] public double KVARMin { get { return min[3]; } set { min[3] = value; } }
-        [Category("Graph")] public double TargetKVARRequestMin { get { return min[4]; } set { min[4] = value; } }
-        [Category("Graph")] public double AVRMin { get { return min[5]; } set { min[5] = value; } }
-        [Category("Graph")] public bool plotKW { get { return plot[0]; } set { plot[0] = value; } }
-        [Category("Graph")] public bool plotTargetKWRequest { get { return plot[1]; } set { plot[1] = value; } }
-        [Category("Graph")] public bool plotGOV { get { return plot[2]; } set { plot[2] = value; } }
-        [Category("Graph")] public bool plotKVAR { get { return plot[3]; } set { plot[3] = value; } }
-        [Category("Graph")] public bool plotTargetKVARRequest { get { return plot[4]; } set { plot[4] = value; } }
-        [Category("Graph")] public bool plotAVR { get { return plot[5]; } set { plot[5] = value; } }
+        public double KWMax { get { return max[0]; } set { max[0] = value; } }
+        public double TargetKWRequestMax { get { return max[1]; } set { max[1] = value; } }
+        public double GOVMax { get { return max[2]; } set { max[2] = value; } }
+        public double KVARMax { get { return max[3]; } set { max[3] = value; } }
+        public double TargetKVARRequestMax { get { return max[4]; } set { max[4] = value; } }
+        public double AVRMax { get { return max[5]; } set { max[5] = value; } }
+        public double KWMin { get { return min[0]; } set { min[0] = value; } }
+        public double TargetKWRequestMin { get { return min[1]; } set { min[1] = value; } }
+        public double GOVMin { get { return min[2]; } set { min[2] = value; } }
+        public double KVARMin { get { return min[3]; } set { min[3] = value; } }
+        public double TargetKVARRequestMin { get { return min[4]; } set { min[4] = value; } }
+        public double AVRMin { get { return min[5]; } set { min[5] = value; } }
+        public bool plotKW { get { return plot[0]; } set { plot[0] = value; } }
+        public bool plotTargetKWRequest { get { return plot[1]; } set { plot[1] = value; } }
+        public bool plotGOV { get { return plot[2]; } set { plot[2] = value; } }
+        public bool plotKVAR { get { return plot[3]; } set { plot[3] = value; } }
+        public bool plotTargetKVARRequest { get { return plot[4]; } set { plot[4] = value; } }
+        public bool plotAVR { get { return plot[5]; } set { plot[5] = value; } }
         public string KWStr { get { return names[0]; } set { names[0] = value; } }
         public string TargetKWRequestStr { get { return names[1]; } set { names[1] = value; } }
         public string GOVStr { get { return names[2]; } set { names[2] = value; } }

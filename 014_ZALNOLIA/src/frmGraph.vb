@@ -219,16 +219,10 @@ Public Class frmGraph
     End Sub
 
     ''' <summary>
-    ''' Options: the graph's scales and show flags, edited in place; btnClose writes them back.
+    ''' Reads the scales and show flags from the settings file again and applies them.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim frmOptions As New Form, grid As New PropertyGrid
-        grid.Dock = DockStyle.Fill
-        grid.BrowsableAttributes = New System.ComponentModel.AttributeCollection(New System.ComponentModel.CategoryAttribute("Graph"))
-        grid.SelectedObject = AxctlGraph1
-        frmOptions.Text = Button1.Text
-        frmOptions.Controls.Add(grid)
-        frmOptions.ShowDialog(Me)
+        Me.getProgramParameters()
         AxctlGraph1.setOptions()
     End Sub
 

@@ -4,7 +4,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' frmGraph: the live values reach the graph on its own timer, and the three stored lists of table 1
-''' are read into the graph and written back by btnClose.
+''' are read into the graph (on load and by Button1) and written back by btnClose.
 ''' </summary>
 Public Class GraphTests
     Public Sub New()
@@ -42,6 +42,8 @@ Public Class GraphTests
         File.Copy("J89Y01A.xml", "J89Y01A.xml.bak", True)
         Dim culture As CultureInfo = Thread.CurrentThread.CurrentCulture
         Try
+            Dim form As New ZALNOLIA.frmGraph
+            form.Show()
             Dim ds As New System.Data.DataSet
             ds.ReadXml("J89Y01A.xml")
             ds.Tables(1).Rows(0)("dualmaxvalues") = "250.5,300,100,400,450,80"
@@ -51,8 +53,7 @@ Public Class GraphTests
             Dim stored As String = File.ReadAllText("J89Y01A.xml")
             ' The program's culture writes decimal commas; the lists must keep points.
             Thread.CurrentThread.CurrentCulture = New CultureInfo("tr-TR")
-            Dim form As New ZALNOLIA.frmGraph
-            form.Show()
+            form.Button1.PerformClick()
             Assert.Equal(New Double() {250.5, 300, 100, 400, 450, 80}, CType(form.AxctlGraph1.giveMeValues(0), Double()))
             Assert.Equal(New Double() {-10.25, 0, 5, 0, 0, 1.5}, CType(form.AxctlGraph1.giveMeValues(1), Double()))
             Assert.Equal(New Boolean() {True, False, True, False, False, True}, CType(form.AxctlGraph1.giveMeValues(2), Boolean()))
