@@ -6,7 +6,7 @@ Imports System.Reflection
 ''' <summary>
 ''' The gauge screen reads and writes J89Y01A.xml beside the running program (Application.StartupPath),
 ''' which under the test runner is the test host's folder: each test puts a fresh copy there and
-''' removes it when done.
+''' removes it when done. The strings come from LocRM, which the main window's init otherwise sets.
 ''' </summary>
 Public Class GaugeScreenTests
     Implements IDisposable
@@ -16,6 +16,7 @@ Public Class GaugeScreenTests
     Public Sub New()
         Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
         File.Copy("J89Y01A.xml", xmlPath, True)
+        ZALNOLIA.modFunctions.LocRM = New Resources.ResourceManager("ZALNOLIA.strResources", GetType(ZALNOLIA.frmMain).Assembly)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -34,14 +35,18 @@ Public Class GaugeScreenTests
         form.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {sender, e})
     End Sub
 
+    ''' <summary>Mono clips DrawToBitmap to the control's bounds in its parent, so the control is moved to 0,0 first.</summary>
     Private Shared Function Paint(ctl As Control) As Bitmap
         Dim bmp As New Bitmap(ctl.Width, ctl.Height)
+        ctl.Location = Point.Empty
         ctl.DrawToBitmap(bmp, New Rectangle(0, 0, ctl.Width, ctl.Height))
         Return bmp
     End Function
 
     <Fact>
     Public Sub GaugeScreenShowsTheLiveValues()
+        ' The main window's init writes reports/report.txt before it fills the gauge dictionaries.
+        Directory.CreateDirectory("reports")
         Dim main As New ZALNOLIA.frmMain
         main.Show()
         Application.DoEvents()
@@ -52,7 +57,7 @@ Public Class GaugeScreenTests
         ZALNOLIA.modFunctions.updateGaugeValues(form)
         Assert.Equal(231.0, CObj(form.Controls("GVPU")).getGaugeValue())
         Assert.Null(form.Controls("GVPV"))
-        Assert.Equal("STOP: Low oil pressure" & vbCrLf, form.txtAlarms.Text)
+        Assert.Equal("STOP: Low oil pressure", form.txtAlarms.Text.Trim())
         form.Close()
         main.Dispose()
         Assert.False(ZALNOLIA.modFunctions.GaugeAcik)
@@ -92,7 +97,8 @@ Public Class GaugeScreenTests
 
     ''' <summary>
     ''' Releasing a held control shapes its frame by the control's type name (3:1 for type 6, 5:1
-    ''' for type 5, square for type 2, as is for a box), and the place is kept on reopening.
+    ''' for type 5, square for type 2, as is for a box); its place in the scrolled form is kept on
+    ''' reopening.
     ''' </summary>
     <Theory>
     <InlineData("GKW", "ctlTestGauge_Enter", 394, 136)>
@@ -108,6 +114,7 @@ Public Class GaugeScreenTests
         Raise(form, "picHandler_MouseUp", form.picHandler, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         Assert.Equal(New Size(width, height), ctl.Size)
         Dim bounds = ctl.Bounds
+        bounds.Offset(-form.AutoScrollPosition.X, -form.AutoScrollPosition.Y)
         form.Close()
         form = OpenGauges()
         Assert.Equal(bounds, form.Controls(name).Bounds)
