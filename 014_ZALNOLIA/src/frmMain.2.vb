@@ -28,9 +28,8 @@ Partial Public Class frmMain
         Dim c As CultureInfo = us.Clone
         c.DateTimeFormat.AMDesignator = "AM"
         c.DateTimeFormat.PMDesignator = "PM"
-        c.NumberFormat.NumberDecimalSeparator = "."
         c.NumberFormat.NumberDecimalSeparator = ","
-        c.DateTimeFormat.ShortDatePattern = "dd/mm/yyyy"
+        c.DateTimeFormat.ShortDatePattern = "dd/MM/yyyy"
         ' This culture applies only to the current thread. Other threads keep their default
         ' formatting.
         Thread.CurrentThread.CurrentCulture = c

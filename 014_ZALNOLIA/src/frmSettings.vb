@@ -14,6 +14,8 @@ Public Class frmSettings
             ' The port combos must be filled before getProgramParameters runs, or the stored ports
             ' cannot be matched and selected.
             Dim portNames As String() = System.IO.Ports.SerialPort.GetPortNames()
+            ' Mono gives /dev/tty* names; the COMn names that the settings store stand beside them.
+            portNames = portNames.Union(Enumerable.Range(1, Math.Max(portNames.Length, Math.Max(serialport, GSMserialport))).Select(Function(n) "COM" & n)).ToArray()
             Dim a As Integer
             For Each itemName As String In portNames
                 cmbComPort.Items.Add(New Mylist(itemName, a))
@@ -139,8 +141,8 @@ Public Class frmSettings
                     myDR("language") = itemDataLanguages.ItemData
                     ' Load matches on "COM" + this value, so only the part after COM may be
                     ' stored.
-                    myDR("serialport") = cmbComPort.Text.Trim("COM")
-                    myDR("GSMserialport") = cmbGSMport.Text.Trim("COM")
+                    myDR("serialport") = cmbComPort.Text.Trim("COM".ToCharArray)
+                    myDR("GSMserialport") = cmbGSMport.Text.Trim("COM".ToCharArray)
                     myDR("GSMseriBagli") = chkGSM.Checked
                     myDR("webserver") = txtWebServer.Text
                     myDR("updatetime") = numUpdateTime.Value
@@ -151,8 +153,7 @@ Public Class frmSettings
                     ' getDecrypted.
                     myDR("networkpassword") = getEncrypted(txtNetworkPassword.Text)
                     myDR("companyid") = getEncrypted(txtCompanyId.Text)
-                    ' wakeup is never taken from chkWakeUp; the stored value is kept and copied
-                    ' back.
+                    myDR("wakeup") = chkWakeUp.Checked
                     wakeUp = myDR("wakeup")
                     maxDataSize = myDR("maxdatasize")
                     autoAdjust = myDR("autoadjust")
@@ -167,11 +168,12 @@ Public Class frmSettings
                     SendInfintern = myDR("SendInfinternet")
                     ' Opens HKLM for writing. If this fails, the XML below is never written,
                     ' because WriteXml runs after the loop.
-                    Dim regKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\NORBETEC", True)
+                    ' Named as frmMain names it: Mono keeps each spelling of a key name apart.
+                    Dim regKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\\NORBETEC", True)
                     Dim counter As Integer
-                    ' Only the first two languages get a flag. For SelectedIndex 1, item 0 gets
-                    ' False and item 1 gets True, stored as the text of the Boolean.
-                    For counter = 0 To 1
+                    ' Every language gets a flag: True for the selected one, stored as the text
+                    ' of the Boolean.
+                    For counter = 0 To cmbLanguages.Items.Count - 1
                         itemDataLanguages = cmbLanguages.Items(counter)
                         regKey.SetValue("l_" & itemDataLanguages.ItemData, counter = cmbLanguages.SelectedIndex)
                     Next counter
@@ -180,7 +182,6 @@ Public Class frmSettings
                 ' Always written to the working directory, even when it was read from StartupPath.
                 myDS.WriteXml("J89Y01A.xml")
             End If
-            mainForm = Nothing
             myDS.Clear()
             myDS = Nothing
             MsgBox(LocRM.GetString("strParamUpdate"), MsgBoxStyle.Information)
@@ -253,6 +254,7 @@ Public Class frmSettings
                     ' loaded.
                     numUpdateTime.Value = myDR("updatetime")
                     chkNetworkEnable.Checked = myDR("networkenable")
+                    chkSendInfInternet.Checked = myDR("SendInfinternet")
                 Next
                 ' myDR still holds the last row from the loop.
                 chkInternetUpdate.Checked = myDR("internetupdate")

@@ -451,6 +451,7 @@ Module modFunctions
             Application.Run(mainForm)
             If saveOptions Then
                 mainForm = New frmMain 'Re-initialise a new frmMain
+                newForm = New frmParameters
                 saveOptions = False
             Else
                 Exit Do
