@@ -19,8 +19,8 @@ Public Class RawPrinterHelper
         doc.PrinterSettings.PrinterName = printerName
         If Not doc.PrinterSettings.IsValid Then Return False
         AddHandler doc.PrintPage, Sub(sender As Object, e As PrintPageEventArgs)
-                                      ' Drawn in points (the margins are in hundredths of an inch): Mono places text
-                                      ' on a CUPS page in points whatever the page unit.
+                                      ' Drawn in points from the margins (hundredths of an inch): in the default unit
+                                      ' Mono puts text on a CUPS page 100/72 times too far from the corner.
                                       e.Graphics.PageUnit = GraphicsUnit.Point
                                       Dim y As Single = e.MarginBounds.Top * 0.72F
                                       Dim lineHeight As Single = printFont.GetHeight(e.Graphics)
