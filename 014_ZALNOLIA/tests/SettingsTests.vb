@@ -18,6 +18,8 @@ Public Class SettingsTests
     Public Sub New()
         Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
         File.Copy("J89Y01A.xml", "J89Y01A.xml.bak", True)
+        ' The main window's init writes reports/report.txt before it sets LocRM.
+        Directory.CreateDirectory("reports")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -56,7 +58,7 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub SavedSettingsAreWhatTheRestartedMainFormReads()
-        Dim first As New frmMain
+        Dim before As frmMain = modFunctions.mainForm, first As New frmMain
         modFunctions.mainForm = first
         Dim stage As Integer, seen As Object() = Nothing
         Drive(AddressOf modFunctions.main,
@@ -83,8 +85,8 @@ Public Class SettingsTests
                     s.BeginInvoke(New MethodInvoker(AddressOf s.cmdClose.PerformClick))
                 End If
             End Sub)
+        modFunctions.mainForm = before
 
-        System.Console.Error.WriteLine("DBG stage " & stage & " " & saveOptions & " " & String.Join(",", ReadFlags()) & " " & (seen IsNot Nothing))
         Assert.Equal(New Object() {2, "COM2", "en", "_en", 45, True, True, "Firma 7", False}, seen)
         Using again As New frmSettings
             again.Show()
