@@ -13,6 +13,12 @@ if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:90
   sleep 2
 fi
+# Printing goes to CUPS: start it and make the PDF queue (cups-pdf) the default where it can.
+if command -v cupsd >/dev/null; then
+  pgrep -x cupsd >/dev/null || { cupsd && sleep 2; } || true
+  lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd || true
+  lpadmin -d PDF 2>/dev/null || true
+fi
 cd "$out"
 shim=""
 if [ "${1:-}" = --device ]; then
