@@ -291,15 +291,15 @@ Partial Public Class frmMain
     End Sub
 
 #Region "Reset Et Cmd, Background Start Cmd, Start Download Mode Cmd, Download Software Cmd"
-    Private Sub cmdReset_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdReset_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReset.Click
         SendMessage(messageTypes.message_reset, "")
     End Sub
 
-    Private Sub cmdExecute_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdExecute_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExecute.Click
         SendMessage(messageTypes.message_background_start_command, "")
     End Sub
 
-    Private Sub cmdDownloadMode_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdDownloadMode_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDownloadMode.Click
         ' The flag is set and the receive-data timer is stopped before the command is sent, so the
         ' download timer is already running when a reply can arrive.
         firmWareDownloadEdiyor = True
@@ -310,7 +310,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub cmdDownload_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdDownload_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDownload.Click
         dlgOpen.Filter = "BIN " & LocRM.GetString("strFiles") & "(*.BIN)|*.bin"
         dlgOpen.ShowDialog()
         DATA_NAME = dlgOpen.FileName

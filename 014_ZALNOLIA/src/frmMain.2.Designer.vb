@@ -63,6 +63,10 @@ Partial Class frmMain
         Me.MenuItem3 = New System.Windows.Forms.MenuItem
         Me.GroupBox7 = New System.Windows.Forms.GroupBox
         Me.btnStartSoftware = New System.Windows.Forms.Button
+        Me.cmdReset = New System.Windows.Forms.Button
+        Me.cmdExecute = New System.Windows.Forms.Button
+        Me.cmdDownloadMode = New System.Windows.Forms.Button
+        Me.cmdDownload = New System.Windows.Forms.Button
         Me.MenuItem16 = New System.Windows.Forms.MenuItem
         Me.MenuItem19 = New System.Windows.Forms.MenuItem
         Me.MenuItem18 = New System.Windows.Forms.MenuItem
@@ -556,6 +560,10 @@ Partial Class frmMain
         resources.ApplyResources(Me.GroupBox7, "GroupBox7")
         Me.GroupBox7.BackgroundImage = Nothing
         Me.GroupBox7.Controls.Add(Me.btnStartSoftware)
+        Me.GroupBox7.Controls.Add(Me.cmdReset)
+        Me.GroupBox7.Controls.Add(Me.cmdExecute)
+        Me.GroupBox7.Controls.Add(Me.cmdDownloadMode)
+        Me.GroupBox7.Controls.Add(Me.cmdDownload)
         Me.GroupBox7.Font = Nothing
         Me.GroupBox7.Name = "GroupBox7"
         Me.GroupBox7.TabStop = False
@@ -570,6 +578,26 @@ Partial Class frmMain
         Me.btnStartSoftware.Font = Nothing
         Me.btnStartSoftware.Name = "btnStartSoftware"
         Me.btnStartSoftware.UseVisualStyleBackColor = False
+        '
+        'cmdReset
+        '
+        resources.ApplyResources(Me.cmdReset, "cmdReset")
+        Me.cmdReset.Name = "cmdReset"
+        '
+        'cmdExecute
+        '
+        resources.ApplyResources(Me.cmdExecute, "cmdExecute")
+        Me.cmdExecute.Name = "cmdExecute"
+        '
+        'cmdDownloadMode
+        '
+        resources.ApplyResources(Me.cmdDownloadMode, "cmdDownloadMode")
+        Me.cmdDownloadMode.Name = "cmdDownloadMode"
+        '
+        'cmdDownload
+        '
+        resources.ApplyResources(Me.cmdDownload, "cmdDownload")
+        Me.cmdDownload.Name = "cmdDownload"
         '
         'MenuItem16
         '

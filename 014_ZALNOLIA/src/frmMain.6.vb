@@ -221,7 +221,7 @@ qhere:
                 Loop
             Else
                 tmrDownloadSW.Enabled = False
-                tmrRecieveData.Enabled = True
+                tmrRecieveData.Enabled = Not firmWareDownloadEdiyor
             End If
 
             'End of the loop

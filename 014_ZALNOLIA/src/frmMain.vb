@@ -206,6 +206,7 @@ Partial Public Class frmMain
     Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
     Friend WithEvents imgList As System.Windows.Forms.ImageList
     Friend WithEvents btnStartSoftware As System.Windows.Forms.Button
+    Friend WithEvents cmdReset, cmdExecute, cmdDownloadMode, cmdDownload As System.Windows.Forms.Button
     Friend WithEvents DotNetMenuProvider1 As DotNetWidgets.DotNetMenuProvider
     Friend WithEvents btnLoadSharing As System.Windows.Forms.Button
     ''' <summary>
