@@ -354,7 +354,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub DateTimePicker1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker1.ValueChanged
-
+        If ChkBoxArsiv.Checked Then btnChange_Click(sender, e)
     End Sub
 #End Region
 

@@ -211,6 +211,7 @@ Partial Public Class frmMain
                     txtMainTel.Text = tel
                 Next
                 tmpDS.AcceptChanges()
+                tmpDS.WriteXml("J89Y01A.xml")
             End If
             tmpDS.Clear()
             tmpDS = Nothing
@@ -245,6 +246,7 @@ Partial Public Class frmMain
                     End If
                 Next
                 tmpDS.AcceptChanges()
+                tmpDS.WriteXml("J89Y01A.xml")
             End If
             tmpDS.Clear()
             tmpDS = Nothing
@@ -571,9 +573,61 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Hangs up the station that was called and records its result.
+    ''' Hangs up the station that was called (+++, then ATH; the port stays open for the next call) and records its
+    ''' result in the durum of the stations dialled (tel = txtMainTel) in BASELIST.xml and as their rows in the day's
+    ''' reports\OUTGOING\OG yyyyMMdd .xml that listele reads: Modem Error when no link came or the carrier was lost,
+    ''' Device Error when the device sent no values, Alarm ! with an alarm, else Normal.
     ''' </summary>
     Private Sub closeNokta()
+        tmrRS232.Stop()
+        comAcildi = False
+        modemAcildi = False
+        Dim durum As String = "Modem Error"
+        If isDeviceConnected And Not modemNoCarrier Then durum = If(deviceYear = 0, "Device Error", If(alarmString = "", "Normal", "Alarm !"))
+        isDeviceConnected = False
+        modemNoCarrier = False
+        deviceYear = 0
+        Try
+            Thread.Sleep(1100)
+            SerialPortOne.Write("+++")
+            Thread.Sleep(1100)
+            SerialPortOne.Write("ATH" & vbCr)
+            Dim liste As New XmlDocument, gunluk As New XmlDocument
+            Dim dosya As String = Application.StartupPath & "\reports\OUTGOING\OG" & Format(Now, "yyyyMMdd") & ".xml"
+            liste.Load(Application.StartupPath & "\BASELIST.xml")
+            If File.Exists(dosya) Then gunluk.Load(dosya) Else gunluk.LoadXml("<OUTGOING/>")
+            For Each nokta As XmlNode In liste.SelectNodes("/*/cdata")
+                If nokta("tel").InnerText = txtMainTel.Text Then
+                    nokta("durum").InnerText = durum
+                    gunluk.DocumentElement.AppendChild(gunluk.ImportNode(nokta, True))
+                End If
+            Next
+            liste.Save(Application.StartupPath & "\BASELIST.xml")
+            gunluk.Save(dosya)
+        Catch ex As Exception
+        End Try
+        WriteMessage(LocRM.GetString("strDisconnected") & " : " & txtMerkez.Text & " -- " & txtMainAlan.Text & " -- " & durum, True)
+        sbpStatus.Text = LocRM.GetString("strDisconnected")
+        ProgressBar1.Value = 0
+        txtMainTel.Enabled = True
+        btnCall.Enabled = True
+        If lstNoktalar.Visible Then btnChange_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub ChkBoxArsiv_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkBoxArsiv.CheckedChanged
+        ' The archive shows the calls of the picker's day from its outgoing report.
+        DateTimePicker1.Enabled = ChkBoxArsiv.Checked
+        btnChange_Click(sender, e)
+    End Sub
+
+    Private Sub DetayGösterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetayGösterToolStripMenuItem.Click
+        If lstNoktalar.SelectedItems.Count = 1 Then
+            Dim itm As ListViewItem = lstNoktalar.SelectedItems(0), detay As String = ""
+            For i As Integer = 0 To Math.Min(itm.SubItems.Count, lstNoktalar.Columns.Count) - 1
+                detay &= lstNoktalar.Columns(i).Text & ": " & itm.SubItems(i).Text & vbCrLf
+            Next
+            MsgBox(detay, MsgBoxStyle.OkOnly, DetayGösterToolStripMenuItem.Text)
+        End If
     End Sub
 
 End Class

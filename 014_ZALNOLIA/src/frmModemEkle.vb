@@ -99,14 +99,11 @@ Public Class frmModemEkle
             End If
         End If
         If ZortImha = True Then
-            ' Next number: no table gives 0, a single row counts as 1 whatever its id holds, and
-            ' more rows give the largest id. For example, ids 3, 7 and 5 give 7, so the new site
-            ' gets 8.
+            ' Next number: no table gives 0, else the largest id. For example, ids 3, 7 and 5 give
+            ' 7, so the new site gets 8.
             If dataset.Tables.Count = 0 Then
                 modemCount = 0
-            ElseIf dataset.Tables(0).Rows.Count = 1 Then
-                modemCount = 1
-            ElseIf dataset.Tables(0).Rows.Count > 1 Then
+            Else
                 For i = 0 To dataset.Tables(0).Rows.Count - 1
                     ' The id is compared at run time after conversion, so a row whose id is not
                     ' numeric throws here.

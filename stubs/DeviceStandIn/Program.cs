@@ -1,5 +1,6 @@
 // Stand-in for the genset controller on the program's serial line: opens the device end of the pty pair that
-// start.sh makes with socat (the program opens the other end as COM1) and lets Device answer on it.
+// start.sh makes with socat (the program opens the other end as COM1) and lets Device answer on it, through Modem
+// when the program dials.
 // Usage: DeviceStandIn <device end of the line> [file keeping the program image and EEPROM]
 using System;
 using System.IO;
@@ -24,14 +25,14 @@ namespace DeviceStandIn
         static void Main(string[] args)
         {
             output = new FileStream(args[0], FileMode.Open, FileAccess.Write, FileShare.ReadWrite, 1);
-            var device = new Device(args.Length > 1 ? args[1] : null, Write);
-            using (new Timer(_ => device.SendLiveValues(), null, 1000, 1000))
+            var modem = new Modem(new Device(args.Length > 1 ? args[1] : null, Write), Write);
+            using (new Timer(_ => modem.Tick(), null, 1000, 1000))
             using (var input = new FileStream(args[0], FileMode.Open, FileAccess.Read, FileShare.ReadWrite, 1))
             {
                 var buffer = new byte[256];
                 for (int n; (n = input.Read(buffer, 0, buffer.Length)) > 0;)
                     for (int i = 0; i < n; i++)
-                        device.Take(buffer[i]);
+                        modem.Take(buffer[i]);
             }
         }
     }
