@@ -575,17 +575,18 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Hangs up the station that was called (+++, then ATH; the port stays open for the next call) and records its
     ''' result in the durum of the stations dialled (tel = txtMainTel) in BASELIST.xml and as their rows in the day's
-    ''' reports\OUTGOING\OG yyyyMMdd .xml that listele reads: Modem Error when no link came or the carrier was lost,
-    ''' Device Error when the device sent no values, Alarm ! with an alarm, else Normal.
+    ''' reports\OUTGOING\OG yyyyMMdd .xml that listele reads: Modem Error when no link came, Device Error when the
+    ''' device sent no values, Alarm ! with an alarm, else Normal.
     ''' </summary>
     Private Sub closeNokta()
         tmrRS232.Stop()
         comAcildi = False
         modemAcildi = False
+        modemTimeout = 0
+        receivedTextString = ""
         Dim durum As String = "Modem Error"
-        If isDeviceConnected And Not modemNoCarrier Then durum = If(deviceYear = 0, "Device Error", If(alarmString = "", "Normal", "Alarm !"))
+        If isDeviceConnected Then durum = If(deviceYear = 0, "Device Error", If(alarmString = "", "Normal", "Alarm !"))
         isDeviceConnected = False
-        modemNoCarrier = False
         deviceYear = 0
         Try
             Thread.Sleep(1100)

@@ -21,7 +21,7 @@ Public Class DeviceTests
     End Sub
 
     ''' <summary>A frame from the device (LEN 66, the data from lead, then zeros).</summary>
-    Private Shared Function Frame(ByVal code As Byte, ByVal ParamArray lead() As Byte) As Byte()
+    Friend Shared Function Frame(ByVal code As Byte, ByVal ParamArray lead() As Byte) As Byte()
         Dim f As New List(Of Byte)({&HAA, 66, &HFD, 1, code})
         f.AddRange(lead)
         f.AddRange(New Byte(65 - lead.Length) {})
