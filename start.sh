@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Builds and starts the program from its output folder under Mono (Xvfb when no screen is set).
 # --device: the device stand-in answers on COM1 (a socat pty pair, the serialshim preloaded for the program).
+# --web [VERSION]: the web server stand-in on 127.0.0.1:8080 (its latest version VERSION), logging to web.log.
 set -euo pipefail
 root="$(cd "$(dirname "$0")" && pwd)"
 dotnet build "$root/ZALNOLIA.sln" -v q -nologo >/dev/null
@@ -21,14 +22,24 @@ if command -v cupsd >/dev/null; then
 fi
 cd "$out"
 shim=""
-if [ "${1:-}" = --device ]; then
-  shift
-  gcc -shared -fPIC -o serialshim.so "$root/stubs/serialshim/serialshim.c" -ldl
-  socat pty,raw,echo=0,link=COM1 pty,raw,echo=0,link=device.pty &
-  pids+=($!)
-  sleep 1
-  mono "$root/stubs/DeviceStandIn/bin/Debug/net48/DeviceStandIn.exe" device.pty device.state >device.log 2>&1 &
-  pids+=($!)
-  shim="$PWD/serialshim.so"
-fi
+while [ $# -gt 0 ]; do
+  case "$1" in
+  --device)
+    shift
+    gcc -shared -fPIC -o serialshim.so "$root/stubs/serialshim/serialshim.c" -ldl
+    socat pty,raw,echo=0,link=COM1 pty,raw,echo=0,link=device.pty &
+    pids+=($!)
+    sleep 1
+    mono "$root/stubs/DeviceStandIn/bin/Debug/net48/DeviceStandIn.exe" device.pty device.state >device.log 2>&1 &
+    pids+=($!)
+    shim="$PWD/serialshim.so";;
+  --web)
+    shift
+    latest=()
+    if [ -n "${1:-}" ] && [ "${1#-}" = "$1" ]; then latest=(--latest "$1"); shift; fi
+    mono "$root/stubs/WebServerStandIn/bin/Debug/net48/WebServerStandIn.exe" --port 8080 ${latest[@]+"${latest[@]}"} >web.log 2>&1 &
+    pids+=($!);;
+  *) break;;
+  esac
+done
 LD_PRELOAD="$shim" MONO_IOMAP=all mono ZALNOLIA.exe "$@"

@@ -523,9 +523,9 @@ Partial Public Class frmMain
             Dim tempInt As Boolean
 
 
-            ' Missing registry values fall back to 0.
+            ' Missing registry values fall back to 0 (s_upd, the last update check: the date 0.0.0).
             tempInt = CBool(regKey.GetValue("s_con", 0))
-            lastUpDate = CStr(regKey.GetValue("s_upd", 0))
+            lastUpDate = CStr(regKey.GetValue("s_upd", "0.0.0"))
             swVersion2 = CStr(regKey.GetValue("s_ver", 0))
             regKey.Close()
 

@@ -420,6 +420,8 @@ errHndl:
         ' here.
         If daysDiff > updateTime Then
             latestVersion = getWebMessage(webMessageTypes.web_message_update_version)
+            lastUpDate = Now.ToString("yyyy.MM.dd")
+            Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC").SetValue("s_upd", lastUpDate)
 
             If latestVersion > swVersion Then
                 f9 = New frmWarning

@@ -154,26 +154,35 @@ Public Class NetworkTests
     End Sub
 
     <Fact>
-    Public Sub CheckForUpdatesShowsTheHistoryOfANewerVersionPastTheUpdateTime()
+    Public Sub CheckForUpdatesShowsTheHistoryOfANewerVersionOncePerUpdatePeriod()
         StartWeb("2.030")
-        Open()
-        modFunctions.webServer = Web
-        Dim shown As String = Nothing, until = Now.AddSeconds(10)
-        Dim closer As New Timer With {.Interval = 200, .Enabled = True}
-        AddHandler closer.Tick, Sub()
-                                    For Each w In Application.OpenForms.OfType(Of frmWarning)().ToList()
-                                        shown = w.iexpWarning.Controls(0).Text
-                                        If shown.Contains("2.030:") Or Now > until Then w.Close()
-                                    Next
-                                End Sub
-        ' The last check was today: the server is not asked.
-        modFunctions.lastUpDate = Now.ToString("yyyy.MM.dd")
-        form.MenuItem37.PerformClick()
-        Assert.Null(shown)
-        modFunctions.lastUpDate = "2000.01.01"
-        form.MenuItem37.PerformClick()
-        closer.Dispose()
-        Assert.Contains("2.030: the latest version", shown)
+        ' Never checked: no s_upd in the registry.
+        ' Mono gives a key opened after another's Close its own copy: each step opens the key afresh.
+        Dim reg = Function() Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC"), kept = reg().GetValue("s_upd")
+        reg().DeleteValue("s_upd", False)
+        Try
+            Open()
+            modFunctions.webServer = Web
+            Dim shown As String = Nothing, until = Now.AddSeconds(10)
+            Dim closer As New Timer With {.Interval = 200, .Enabled = True}
+            AddHandler closer.Tick, Sub()
+                                        For Each w In Application.OpenForms.OfType(Of frmWarning)().ToList()
+                                            shown = w.iexpWarning.Controls(0).Text
+                                            If shown.Contains("2.030:") Or Now > until Then w.Close()
+                                        Next
+                                    End Sub
+            form.MenuItem37.PerformClick()
+            Assert.Contains("2.030: the latest version", shown)
+            ' The check is kept as today's: the server is not asked again within the update period.
+            Assert.Equal(Now.ToString("yyyy.MM.dd"), reg().GetValue("s_upd"))
+            shown = Nothing
+            form.MenuItem37.PerformClick()
+            closer.Dispose()
+            Assert.Null(shown)
+        Finally
+            If kept Is Nothing Then reg().DeleteValue("s_upd", False) Else reg().SetValue("s_upd", kept)
+            reg().Flush()
+        End Try
     End Sub
 
     ''' <summary>
