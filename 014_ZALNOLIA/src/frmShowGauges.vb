@@ -190,14 +190,14 @@ Public Class frmShowGauges
             m_Dragging = False
         End If
         ' Exactly one of the two tests below fires, fixing the frame to a 3:1 shape from its inner
-        ' size. For example, a 314x150 frame has an inner size of 300x136, so its width becomes
-        ' 408. A minimum of 201x67 is then enforced.
+        ' size. For example, a 314x150 frame has an inner size of 300x136, so the gauge's width
+        ' becomes 408. A minimum of 201x67 is then enforced.
         If activeGauge.GetType.ToString = "AxminoDor.AxctlGauge" Or activeGauge.GetType.ToString = "AxmelvoLio.AxctlGauge" Then
             If picHandler.Width - 14 > 3 * (picHandler.Height - 14) Then
-                picHandler.Height = (picHandler.Width - 14) / 3
+                picHandler.Height = (picHandler.Width - 14) / 3 + 14
             End If
             If picHandler.Width - 14 <= 3 * (picHandler.Height - 14) Then
-                picHandler.Width = (picHandler.Height - 14) * 3
+                picHandler.Width = (picHandler.Height - 14) * 3 + 14
             End If
 
             If picHandler.Width < 201 Then
@@ -211,10 +211,10 @@ Public Class frmShowGauges
         ElseIf activeGauge.GetType.ToString = "AxmireRio.AxctlGauge" Then
             ' The same rule at 5:1, with a minimum of 130x26.
             If picHandler.Width - 14 > 5 * (picHandler.Height - 14) Then
-                picHandler.Height = (picHandler.Width - 14) / 5
+                picHandler.Height = (picHandler.Width - 14) / 5 + 14
             End If
             If picHandler.Width - 14 <= 5 * (picHandler.Height - 14) Then
-                picHandler.Width = (picHandler.Height - 14) * 5
+                picHandler.Width = (picHandler.Height - 14) * 5 + 14
             End If
 
             If picHandler.Width < 130 Then
@@ -794,9 +794,9 @@ Public Class frmShowGauges
                     myLabel.Name = "lbl" & ctlGauge.Name
                     myLabel.AutoSize = True
                     myLabel.Text = yRow("text" & reg_language)
+                    Me.Controls.Add(myLabel)
                     myLabel.Left = ctlGauge.Left + (ctlGauge.Width - myLabel.Width) / 2
                     myLabel.Top = ctlGauge.Top + ctlGauge.Height + 10
-                    Me.Controls.Add(myLabel)
 
                     myPicture = New PictureBox()
                     myPicture.Name = "pic" & ctlGauge.Name

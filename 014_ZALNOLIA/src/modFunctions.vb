@@ -1404,6 +1404,7 @@ Module modFunctions
         frmGauges.ctlDigitalDate.setDate(deviceDate, deviceMonth, deviceYear)
         frmGauges.CtlStatus2.setStatus(status, led1, led2)
         frmGauges.txtAlarms.Text = Replace(alarmString, ",", vbCrLf)
+        frmGauges.picCurtain.Visible = False
     End Sub
 
 End Module

@@ -58,6 +58,9 @@ Public Class GaugeScreenTests
         Assert.Equal(231.0, CObj(form.Controls("GVPU")).getGaugeValue())
         Assert.Null(form.Controls("GVPV"))
         Assert.Equal("STOP: Low oil pressure", form.txtAlarms.Text.Trim())
+        Assert.False(form.picCurtain.Visible)
+        Dim label = form.Controls("lblGVPU"), gauge = form.Controls("GVPU")
+        Assert.InRange(label.Left + label.Width / 2 - gauge.Left - gauge.Width / 2, -1, 1)
         form.Close()
         main.Dispose()
         Assert.False(ZALNOLIA.modFunctions.GaugeAcik)
@@ -101,8 +104,8 @@ Public Class GaugeScreenTests
     ''' reopening.
     ''' </summary>
     <Theory>
-    <InlineData("GKW", "ctlTestGauge_Enter", 394, 136)>
-    <InlineData("GTEH", "ctlTestGauge_Enter", 666, 136)>
+    <InlineData("GKW", "ctlTestGauge_Enter", 408, 136)>
+    <InlineData("GTEH", "ctlTestGauge_Enter", 680, 136)>
     <InlineData("GVPU", "ctlTestGauge_Enter", 300, 300)>
     <InlineData("boxStatus", "boxStatus_Click", 314, 150)>
     Public Sub ReleaseShapesTheControlByItsType(name As String, handler As String, width As Integer, height As Integer)
