@@ -263,6 +263,9 @@ Partial Public Class frmMain
         Dim topMargin As Single = e.MarginBounds.Top
         Dim line As String = Nothing
 
+        ' Mono draws on a CUPS page in points, not hundredths of an inch, and keeps the transform from
+        ' page to page: scaled back here, long rows and full pages stay on the paper.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then e.Graphics.ResetTransform() : e.Graphics.ScaleTransform(0.72F, 0.72F)
         '// calculate the number of lines per page
         linesPerPage = e.MarginBounds.Height / _
             printFont.GetHeight(e.Graphics)

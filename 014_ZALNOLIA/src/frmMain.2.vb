@@ -84,6 +84,9 @@ Partial Public Class frmMain
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If
+            ' Mono's NotifyIcon(container) does not join the container; left to its finalizer, a shown
+            ' tray icon keeps the exiting program spinning.
+            NotifyIcon1.Dispose()
         End If
         MyBase.Dispose(disposing)
     End Sub
