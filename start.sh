@@ -16,7 +16,7 @@ if [ -z "${DISPLAY:-}" ]; then
 fi
 # Printing goes to CUPS: start it and make the PDF queue (cups-pdf) the default where it can.
 if command -v cupsd >/dev/null; then
-  pgrep -x cupsd >/dev/null || { cupsd && sleep 2; } || true
+  lpstat -r 2>/dev/null | grep -q "is running" || { cupsd && sleep 2; } || true
   lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd || true
   lpadmin -d PDF 2>/dev/null || true
 fi
