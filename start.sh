@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Builds and starts the program from its output folder under Mono (Xvfb when no screen is set).
 # --device: the device stand-in answers on COM1 (a socat pty pair, the serialshim preloaded for the program).
+# --device --ring SECONDS: the stand-in also calls the program SECONDS after the start.
 set -euo pipefail
 root="$(cd "$(dirname "$0")" && pwd)"
 dotnet build "$root/ZALNOLIA.sln" -v q -nologo >/dev/null
@@ -23,11 +24,13 @@ cd "$out"
 shim=""
 if [ "${1:-}" = --device ]; then
   shift
+  ring=""
+  if [ "${1:-}" = --ring ]; then ring="--ring $2"; shift 2; fi
   gcc -shared -fPIC -o serialshim.so "$root/stubs/serialshim/serialshim.c" -ldl
   socat pty,raw,echo=0,link=COM1 pty,raw,echo=0,link=device.pty &
   pids+=($!)
   sleep 1
-  mono "$root/stubs/DeviceStandIn/bin/Debug/net48/DeviceStandIn.exe" device.pty device.state >device.log 2>&1 &
+  mono "$root/stubs/DeviceStandIn/bin/Debug/net48/DeviceStandIn.exe" device.pty device.state $ring >device.log 2>&1 &
   pids+=($!)
   shim="$PWD/serialshim.so"
 fi

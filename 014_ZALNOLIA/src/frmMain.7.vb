@@ -374,8 +374,25 @@ Partial Public Class frmMain
         Return data
     End Function
 
+    ''' <summary>
+    ''' The idle timer: the web server exchange, and the modem line while no call is made or taken: the daily round
+    ''' starts once at the saved time when chkMainPeryodik is ticked; a RING hands the call to tmrReceiveAlarmModem.
+    ''' </summary>
     Private Sub tmrInternetModem_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrInternetModem.Tick
         webServerExchange()
+        If Not btnModem.Checked Or Not SerialPortOne.IsOpen Or modemAcildi Or tmrReceiveSendModem.Enabled Or tmrCallModems.Enabled Or tmrReceiveAlarmModem.Enabled Then Exit Sub
+        If Format(Now, "HH:mm") <> modemRutinAraSaat & ":" & modemRutinAraDakika Then
+            callModemsRutini = 0
+        ElseIf chkMainPeryodik.Checked And callModemsRutini = 0 Then
+            callModemsRutini = 1
+            btnDailyCall_Click(sender, e)
+            Exit Sub
+        End If
+        If SerialPortOne.BytesToRead > 0 AndAlso SerialPortOne.ReadExisting.Contains("RING") Then
+            ringDetected = True
+            tmrInternetModem.Stop()
+            tmrReceiveAlarmModem.Start()
+        End If
     End Sub
 
     ''' <summary>

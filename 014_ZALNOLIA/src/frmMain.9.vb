@@ -573,26 +573,15 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Hangs up the station that was called (+++, then ATH; the port stays open for the next call) and records its
-    ''' result in the durum of the stations dialled (tel = txtMainTel) in BASELIST.xml and as their rows in the day's
-    ''' reports\OUTGOING\OG yyyyMMdd .xml that listele reads: Modem Error when no link came, Device Error when the
-    ''' device sent no values, Alarm ! with an alarm, else Normal.
+    ''' Hangs up the station that was called and records its result in the durum of the stations dialled (tel =
+    ''' txtMainTel) in BASELIST.xml and as their rows in the day's reports\OUTGOING\OG yyyyMMdd .xml that listele reads:
+    ''' Modem Error when no link came, Device Error when the device sent no values, Alarm ! with an alarm, else Normal.
     ''' </summary>
     Private Sub closeNokta()
-        tmrRS232.Stop()
-        comAcildi = False
-        modemAcildi = False
-        modemTimeout = 0
-        receivedTextString = ""
         Dim durum As String = "Modem Error"
         If isDeviceConnected Then durum = If(deviceYear = 0, "Device Error", If(alarmString = "", "Normal", "Alarm !"))
-        isDeviceConnected = False
-        deviceYear = 0
+        hangUp()
         Try
-            Thread.Sleep(1100)
-            SerialPortOne.Write("+++")
-            Thread.Sleep(1100)
-            SerialPortOne.Write("ATH" & vbCr)
             Dim liste As New XmlDocument, gunluk As New XmlDocument
             Dim dosya As String = Application.StartupPath & "\reports\OUTGOING\OG" & Format(Now, "yyyyMMdd") & ".xml"
             liste.Load(Application.StartupPath & "\BASELIST.xml")
@@ -608,11 +597,159 @@ Partial Public Class frmMain
         Catch ex As Exception
         End Try
         WriteMessage(LocRM.GetString("strDisconnected") & " : " & txtMerkez.Text & " -- " & txtMainAlan.Text & " -- " & durum, True)
+        If lstNoktalar.Visible Then btnChange_Click(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>Ends the modem link (+++, then ATH; the port stays open for the next call); a call can be made again.</summary>
+    Private Sub hangUp()
+        tmrRS232.Stop()
+        comAcildi = False
+        modemAcildi = False
+        modemTimeout = 0
+        receivedTextString = ""
+        isDeviceConnected = False
+        deviceYear = 0
         sbpStatus.Text = LocRM.GetString("strDisconnected")
         ProgressBar1.Value = 0
         txtMainTel.Enabled = True
         btnCall.Enabled = True
-        If lstNoktalar.Visible Then btnChange_Click(Nothing, Nothing)
+        tmrInternetModem.Start()
+        Try
+            Thread.Sleep(1100)
+            SerialPortOne.Write("+++")
+            Thread.Sleep(1100)
+            SerialPortOne.Write("ATH" & vbCr)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub btnDailyCall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDailyCall.Click
+        ' Without the modem port btnCall says to connect first; nothing starts while a call is made or taken.
+        If Not SerialPortOne.IsOpen Then
+            btnCall_Click(sender, e)
+            Exit Sub
+        ElseIf Not btnCall.Enabled Then
+            Exit Sub
+        End If
+        btnKaydet.Enabled = False
+        btnDailyCall.Enabled = False
+        btnDailyStop.Enabled = True
+        tmrCallModemShouldCont = True
+        peryodikCount = 0
+        callModemsTimeOut = 0
+        tmrCallModems.Start()
+    End Sub
+
+    ''' <summary>Ends the round: a station on the line is hung up and recorded, one being dialled only hung up.</summary>
+    Private Sub btnDailyStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDailyStop.Click
+        tmrCallModems.Stop()
+        tmrCallModemShouldCont = False
+        peryodikCount = 0
+        If callModemsTimeOut > 0 Then closeNokta()
+        If tmrReceiveSendModem.Enabled Then
+            tmrReceiveSendModem.Stop()
+            hangUp()
+        End If
+        callModemsTimeOut = 0
+        modemSayaci = 0
+        modemSayaciMantiksal = False
+        btnKaydet.Enabled = True
+        btnDailyCall.Enabled = True
+        btnDailyStop.Enabled = False
+    End Sub
+
+    ''' <summary>
+    ''' The daily round, a step a tick. While a station is on the line (callModemsTimeOut, set when its link came) its
+    ''' values are awaited until they come, the ticks run out or the carrier drops; then closeNokta hangs up and records
+    ''' it. Then the next station whose peryodikAra is set is dialled with the btnCall steps (tmrReceiveSendModem starts
+    ''' this timer again when the link comes or fails); after the last one, or after Stop, the round ends.
+    ''' </summary>
+    Private Sub tmrCallModems_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCallModems.Tick
+        If callModemsTimeOut > 0 Then
+            callModemsTimeOut -= 1
+            If callModemsTimeOut > 0 And deviceYear = 0 And Not modemNoCarrier Then Exit Sub
+            callModemsTimeOut = 0
+            closeNokta()
+        End If
+        tmrCallModems.Stop()
+        Dim liste As New XmlDocument
+        liste.Load(Application.StartupPath & "\BASELIST.xml")
+        Dim noktalar As XmlNodeList = liste.SelectNodes("/*/cdata[peryodikAra='True']")
+        peryodikCountMax = noktalar.Count
+        If Not tmrCallModemShouldCont Or peryodikCount >= peryodikCountMax Then
+            btnDailyStop_Click(sender, e)
+            Exit Sub
+        End If
+        sehirModem = noktalar(peryodikCount)("sehir").InnerText
+        alanModem = noktalar(peryodikCount)("alan").InnerText
+        telModem = noktalar(peryodikCount)("tel").InnerText
+        peryodikCount += 1
+        txtMerkez.Text = sehirModem
+        txtMainAlan.Text = alanModem
+        txtMainTel.Text = telModem
+        modemNoCarrier = False
+        btnCall_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Takes the call that tmrInternetModem heard ringing, a step a tick: answers (ATA), waits up to 40 ticks for
+    ''' CONNECT, then asks for part 19 (SITE_ID) while the device's values bring its alarms, up to 20 ticks; adds the call
+    ''' to the day's Reports\INCOMING\RECEIVE yyyyMMdd .xml that listeleGelenler reads, notifies and hangs up.
+    ''' </summary>
+    Private Sub tmrReceiveAlarmModem_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrReceiveAlarmModem.Tick
+        receiveModemTimeOut += 1
+        If ringDetected Then
+            ringDetected = False
+            receiveModemTimeOut = 0
+            timeOutAlarm = 0
+            SITE_ID = ""
+            btnCall.Enabled = False
+            SerialPortOne.Write("ATA" & vbCr)
+            WriteMessage("RING : " & Format(Now, "HH:mm:ss"), True)
+        ElseIf Not modemAcildi Then
+            If SerialPortOne.BytesToRead > 0 AndAlso SerialPortOne.ReadExisting.Contains("CON") Then
+                modemAcildi = True
+                comAcildi = True
+                isDeviceConnected = True
+                downloadingSoftware = True
+                connectedToRemoteComputer = False
+                tmrRS232.Start()
+                WriteMessage(LocRM.GetString("strModemConnected") & " : " & Format(Now, "HH:mm:ss"), True)
+            ElseIf receiveModemTimeOut >= 40 Then
+                tmrReceiveAlarmModem.Stop()
+                hangUp()
+            End If
+        Else
+            timeOutAlarm += 1
+            If SITE_ID = "" Then
+                partNo = 19
+                SendMessage(messageTypes.message_memory_read)
+            End If
+            If timeOutAlarm < 20 And (SITE_ID = "" Or deviceYear = 0) Then Exit Sub
+            tmrReceiveAlarmModem.Stop()
+            Dim arama As String = SITE_ID & " : " & alarmString
+            Try
+                Dim dosya As String = Application.StartupPath & "\Reports\INCOMING\RECEIVE" & Format(Now, "yyyyMMdd") & ".xml"
+                Dim gunluk As XElement = If(File.Exists(dosya), XElement.Load(dosya), New XElement("INCOMING"))
+                gunluk.Add(New XElement("cdata", New XElement("dataID", gunluk.Elements.Count + 1), New XElement("siteID", SITE_ID),
+                    New XElement("time", Format(Now, "HH:mm:ss")), New XElement("alarm", alarmString)))
+                gunluk.Save(dosya)
+                WriteMessage(arama, True)
+                NotifyIconMessage(Mid(arama, 1, 63), notifyMessage.warning)
+                If audibleWarning Then My.Computer.Audio.Play(soundFile)
+            Catch ex As Exception
+            End Try
+            hangUp()
+            If lstGelenAramalar.Visible Then btnIncoming_Click(sender, e)
+        End If
+    End Sub
+
+    Private Sub btnIncoming_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIncoming.Click
+        lstGelenAramalar.Items.Clear()
+        lstGelenAramalar.Visible = True
+        lstNoktalar.Visible = False
+        lstGelenAramalar.BringToFront()
+        listeleGelenler()
     End Sub
 
     Private Sub ChkBoxArsiv_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkBoxArsiv.CheckedChanged

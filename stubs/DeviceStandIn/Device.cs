@@ -24,6 +24,8 @@ namespace DeviceStandIn
         int count;
         byte mode = 0x10;
         bool flashMode;
+        /// <summary>Raised when the device calls: alarm byte 4 bit 4 (the internal alarm "Emergency stop").</summary>
+        public bool EmergencyStop;
 
         public Device(string file, Action<byte[]> send)
         {
@@ -131,7 +133,7 @@ namespace DeviceStandIn
                     amps, amps + 5, amps - 5, run * (500 + 3 * s), t * 6 % 360, 30 + 10 * s, run * (1500 + 10 * s), 272 + 3 * s,
                     20 + run * (60 + 10 * s), run * (40 + 5 * s), 20 + run * (70 + 10 * s), fuel);
                 f.AddRange(new[] { (byte)(mode >> 4 | (run > 0 ? 0x10 : 0)), (byte)(warning | alarm << 1), (byte)run, (byte)0, mode,
-                    (byte)0, (byte)0, (byte)0, alarm, (byte)0, (byte)0, (byte)0, (byte)0, (byte)0, (byte)0, (byte)0, warning, warning, (byte)0 });
+                    (byte)0, (byte)0, (byte)0, (byte)(alarm | (EmergencyStop ? 0x10 : 0)), (byte)0, (byte)0, (byte)0, (byte)0, (byte)0, (byte)0, (byte)0, warning, warning, (byte)0 });
                 DateTime now = DateTime.Now;
                 f.AddRange(new[] { (byte)now.Day, (byte)now.Month, (byte)(now.Year - 2000), (byte)now.Hour, (byte)now.Minute, (byte)now.Second });
                 Send(0x1F, Address, f.ToArray());

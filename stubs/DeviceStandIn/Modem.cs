@@ -9,6 +9,8 @@ namespace DeviceStandIn
     /// Until an AT command comes the line goes straight to the device, as on a cable. Commands (AT... CR, echoed until
     /// ATE0) answer OK; ATD with a number answers CONNECT 9600 two seconds later and puts the device on the line, ATD
     /// without one NO CARRIER; ATH hangs up. In a call, +++ after a second's silence goes back to commands (OK).
+    /// From RingAt on, while idle in commands, the device raises its emergency stop and calls: RING every 2 seconds
+    /// until ATA answers (CONNECT 9600 two seconds later, the device on the line); ATA unrung gives NO CARRIER.
     /// </summary>
     public class Modem
     {
@@ -18,6 +20,7 @@ namespace DeviceStandIn
         bool echo = true, command, call;
         int plus;
         DateTime last, connectAt = DateTime.MaxValue;
+        public DateTime RingAt = DateTime.MaxValue;
 
         public Modem(Device device, Action<byte[]> send)
         {
@@ -39,6 +42,7 @@ namespace DeviceStandIn
                     if (call && plus == 3)
                     {
                         command = true;
+                        plus = 0;
                         Reply("OK");
                         return;
                     }
@@ -56,10 +60,12 @@ namespace DeviceStandIn
         {
             Console.WriteLine("{0:HH:mm:ss} {1}", DateTime.Now, cmd);
             command = true;
-            if (cmd.StartsWith("ATD"))
+            if (cmd.StartsWith("ATD") || cmd == "ATA")
             {
-                if (cmd.Substring(3).TrimStart('T', 'P').Length > 0) connectAt = DateTime.Now.AddSeconds(2);
+                if (cmd == "ATA" ? device.EmergencyStop && RingAt < DateTime.MaxValue : cmd.Substring(3).TrimStart('T', 'P').Length > 0)
+                    connectAt = DateTime.Now.AddSeconds(2);
                 else Reply("NO CARRIER");
+                if (cmd == "ATA") RingAt = DateTime.MaxValue;
                 return;
             }
             if (cmd.StartsWith("ATE")) echo = cmd != "ATE0";
@@ -71,11 +77,17 @@ namespace DeviceStandIn
             Reply("OK");
         }
 
-        /// <summary>Each second: a dialled call connects when its time comes; the device sends its values while on the line.</summary>
+        /// <summary>Each second: a dialled or answered call connects when its time comes; the device sends its values while on the line.</summary>
         public void Tick()
         {
             lock (this)
             {
+                if (command && !call && DateTime.Now >= RingAt)
+                {
+                    device.EmergencyStop = true;
+                    RingAt = DateTime.Now.AddSeconds(2);
+                    Reply("RING");
+                }
                 if (DateTime.Now >= connectAt)
                 {
                     connectAt = DateTime.MaxValue;

@@ -1,7 +1,8 @@
 // Stand-in for the genset controller on the program's serial line: opens the device end of the pty pair that
 // start.sh makes with socat (the program opens the other end as COM1) and lets Device answer on it, through Modem
 // when the program dials.
-// Usage: DeviceStandIn <device end of the line> [file keeping the program image and EEPROM]
+// Usage: DeviceStandIn <device end of the line> [file keeping the program image and EEPROM] [--ring SECONDS]
+// (--ring: the device calls the program SECONDS after the start, see Modem)
 using System;
 using System.IO;
 using System.Threading;
@@ -25,7 +26,9 @@ namespace DeviceStandIn
         static void Main(string[] args)
         {
             output = new FileStream(args[0], FileMode.Open, FileAccess.Write, FileShare.ReadWrite, 1);
-            var modem = new Modem(new Device(args.Length > 1 ? args[1] : null, Write), Write);
+            int ring = Array.IndexOf(args, "--ring");
+            var modem = new Modem(new Device(args.Length > 1 && ring != 1 ? args[1] : null, Write), Write);
+            if (ring > 0) modem.RingAt = DateTime.Now.AddSeconds(double.Parse(args[ring + 1]));
             using (new Timer(_ => modem.Tick(), null, 1000, 1000))
             using (var input = new FileStream(args[0], FileMode.Open, FileAccess.Read, FileShare.ReadWrite, 1))
             {
