@@ -718,7 +718,7 @@ Partial Public Class frmMain
         Dim sw As StreamWriter = File.AppendText(reportFile)
         Dim dateStr As String = Format(Now, "yyyyMMddHHmmss")
         For Each key In gaugeVariables.Keys
-            Dim fld As Reflection.FieldInfo = GetType(modFunctions).GetField(CStr(gaugeVariables(key)))
+            Dim fld As Reflection.FieldInfo = liveValueField(key)
             If Not fld Is Nothing Then sw.Write(key & "|" & Trim(Str(fld.GetValue(Nothing))) & "|" & dateStr & vbNewLine)
         Next
         sw.Close()

@@ -1391,7 +1391,7 @@ Module modFunctions
         Dim frmGauges As frmShowGauges = gaugeForm
         Dim gauge As Object
         For Each gaugeName As Object In gaugeNames.Keys
-            gaugeValues(gaugeName) = GetType(modFunctions).GetField(gaugeVariables(gaugeName)).GetValue(Nothing)
+            gaugeValues(gaugeName) = liveValueField(gaugeName).GetValue(Nothing)
             gauge = GetControl(gaugeForm, gaugeName)
             If gauge Is Nothing Then
             ElseIf gaugeControls(gaugeName) = 5 Then
@@ -1406,5 +1406,13 @@ Module modFunctions
         frmGauges.txtAlarms.Text = Replace(alarmString, ",", vbCrLf)
         frmGauges.picCurtain.Visible = False
     End Sub
+
+    ''' <summary>
+    ''' The module variable that gaugeVariables names for a gauge, where its live value is read
+    ''' (Nothing when there is no such variable).
+    ''' </summary>
+    Public Function liveValueField(ByVal gaugeName As Object) As Reflection.FieldInfo
+        Return GetType(modFunctions).GetField(CStr(gaugeVariables(gaugeName)))
+    End Function
 
 End Module
