@@ -33,15 +33,7 @@ Public Class FirmwareTests
         Tick(form)
         Assert.False(form.tmrRecieveData.Enabled)
         form.dlgOpen.FileName = Path.GetFullPath("firmware.bin")
-        Dim t As New Timer With {.Interval = 300}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If f.Modal Then t.Stop() : f.DialogResult = DialogResult.OK : Exit For
-                               Next
-                           End Sub
-        t.Start()
-        form.cmdDownload.PerformClick()
-        t.Dispose()
+        PrintTests.AcceptingDialog(AddressOf form.cmdDownload.PerformClick)
     End Sub
 
     <Fact>

@@ -12,10 +12,8 @@ Public Class PrintTests
         Directory.CreateDirectory("reports")
     End Sub
 
-    ''' <summary>Clicks Print, answers its dialog with OK (Yes to the message box), returns the printed text.</summary>
-    Private Shared Function Print(form As ZALNOLIA.frmMain, file As String) As String
-        Dim preview As New PreviewPrintController
-        form.PrintDocument1.PrintController = preview
+    ''' <summary>Runs click and answers the first modal dialog it opens: Yes to a message box, else OK.</summary>
+    Friend Shared Sub AcceptingDialog(click As Action)
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms
@@ -23,8 +21,15 @@ Public Class PrintTests
                                Next
                            End Sub
         t.Start()
-        form.MenuItem8.PerformClick()
+        click()
         t.Dispose()
+    End Sub
+
+    ''' <summary>Clicks Print, answers its dialog, returns the printed text.</summary>
+    Private Shared Function Print(form As ZALNOLIA.frmMain, file As String) As String
+        Dim preview As New PreviewPrintController
+        form.PrintDocument1.PrintController = preview
+        AcceptingDialog(AddressOf form.MenuItem8.PerformClick)
         Assert.Single(preview.GetPreviewPageInfo())
         Print = System.IO.File.ReadAllText(file)
         System.IO.File.Delete(file)
