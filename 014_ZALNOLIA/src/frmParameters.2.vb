@@ -177,7 +177,7 @@ Partial Public Class frmParameters
 
         newCmb = New System.Windows.Forms.ComboBox
         With newCmb
-            .Name = "cmb" & controlName & Index & "2"
+            .Name = "cmb" & controlName & Index & "3"
             .Left = xPosition + 130
             .Top = ((Index Mod 23) * 22) + 10
             .Font = New Font("Arial", 10, FontStyle.Regular, GraphicsUnit.Pixel)

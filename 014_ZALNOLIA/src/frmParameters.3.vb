@@ -889,7 +889,7 @@ Partial Public Class frmParameters
                             ' Bits 8 to 11 come from boxes 31 to 34, so boxes 31 to 33 must be
                             ' visited before box 34. Values 1, 0, 1 and 1 for bits 8 to 11 give
                             ' 1101 in binary, which is 13.
-                            VECTOR.HighByte = formatDataValueReverse(Convert.ToInt16(cBIN(bit11_dual) & cBIN(bit10_dual) & cBIN(bit9_dual) & cBIN(bit8_dual), 2), factoryConfigTypes(tabIdx))
+                            VECTOR.HighByte = formatDataValueReverse(Convert.ToInt16(cBIN(bit11_dual) & cBIN(bit10_dual) & cBIN(bit9_dual) & cBIN(bit8_dual), 2), operatingModeTypes(tabIdx))
                         ElseIf tabIdx = 35 Then
 
 

@@ -337,7 +337,7 @@ Module modFunctions
     End Function
 
     Public Function hiBytePartNo(ByVal data As Integer) As Byte
-        Dim result As Byte = CByte(CLng(data / 256) And 255L)
+        Dim result As Byte = CByte(data \ 256 And 255L)
         Return result
     End Function
 
