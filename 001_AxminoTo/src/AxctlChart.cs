@@ -67,7 +67,7 @@ namespace AxminoTo
             double lo = values[0], hi = values[0];
             foreach (double v in values) { lo = Math.Min(lo, v); hi = Math.Max(hi, v); }
             if (hi == lo) { lo -= 1; hi += 1; }
-            float fh = Font.GetHeight(g), left = g.MeasureString(hi.ToString("0.##") + "00", Font).Width;
+            float fh = Font.GetHeight(g), left = g.MeasureString(hi.ToString("0.00") + "0", Font).Width;
             var area = new RectangleF(left, fh, Width - left - 2 * fh, Height - 3 * fh);
             if (area.Width < 2 || area.Height < 2) return;
             using (var axis = new Pen(ForeColor))
