@@ -83,7 +83,7 @@ Public Class GaugeSelectTests
         form.cmbShowUpperRed.SelectedIndex = 0
         ' Update ends with a message box: a timer closes it.
         Dim closer As New Timer With {.Interval = 300, .Enabled = True}
-        AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot form).ToList().ForEach(Sub(f) f.Close())
+        AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList().ForEach(Sub(f) f.Close())
         form.cmdUpdate.PerformClick()
         closer.Dispose()
         Assert.Equal(12S, form.ctlTestGauge1.maximumValue)
