@@ -81,11 +81,8 @@ Public Class GaugeSelectTests
         form.txtGreenMaximum.Text = "8"
         form.txtYellowMaximum.Text = "10000"
         form.cmbShowUpperRed.SelectedIndex = 0
-        ' Update ends with a message box: a timer closes it.
-        Dim closer As New Timer With {.Interval = 300, .Enabled = True}
-        AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList().ForEach(Sub(f) f.Close())
-        form.cmdUpdate.PerformClick()
-        closer.Dispose()
+        ' Update ends with a message box.
+        PrintTests.AcceptingDialog(AddressOf form.cmdUpdate.PerformClick)
         Assert.Equal(12S, form.ctlTestGauge1.maximumValue)
         Dim row = GaugeRow("OP")
         Assert.Equal({"12", "2", "8", "0"}, {row("maximum"), row("greenminimum"), row("greenmaximum"), row("drawupperred")})
