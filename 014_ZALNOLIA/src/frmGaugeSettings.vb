@@ -169,48 +169,48 @@ Public Class frmGaugeSettings
     ''' </summary>
     Private Sub updateGauge()
         'Update General Gauge Settings in the User Control
-        If IsNumeric(txtMaximum.Text) And (CDbl(txtMaximum.Text) >= 0 And CDbl(txtMaximum.Text) < 10000) Then
+        If IsNumeric(txtMaximum.Text) AndAlso (CDbl(txtMaximum.Text) >= 0 And CDbl(txtMaximum.Text) < 10000) Then
             ctlTestGauge1.maximumValue = CShort(txtMaximum.Text)
             ctlTestGauge2.maximumValue = CShort(txtMaximum.Text)
             ctlTestGauge3.maximumValue = CShort(txtMaximum.Text)
         End If
 
-        If IsNumeric(txtMinimum.Text) And (CDbl(txtMinimum.Text) >= 0 And CDbl(txtMinimum.Text) < 10000) Then
+        If IsNumeric(txtMinimum.Text) AndAlso (CDbl(txtMinimum.Text) >= 0 And CDbl(txtMinimum.Text) < 10000) Then
             ctlTestGauge1.minimumValue = CShort(txtMinimum.Text)
             ctlTestGauge2.minimumValue = CShort(txtMinimum.Text)
             ctlTestGauge3.minimumValue = CShort(txtMinimum.Text)
         End If
         'Update Green Gauge Settings in the User Control
-        If IsNumeric(txtGreenMaximum.Text) And (CDbl(txtGreenMaximum.Text) >= 0 And CDbl(txtGreenMaximum.Text) < 10000) Then
+        If IsNumeric(txtGreenMaximum.Text) AndAlso (CDbl(txtGreenMaximum.Text) >= 0 And CDbl(txtGreenMaximum.Text) < 10000) Then
             ctlTestGauge1.setGreenRegionMaximum(Convert.ToDouble(txtGreenMaximum.Text))
             ctlTestGauge2.setGreenRegionMaximum(Convert.ToDouble(txtGreenMaximum.Text))
             ctlTestGauge3.setGreenRegionMaximum(Convert.ToDouble(txtGreenMaximum.Text))
 
 
         End If
-        If IsNumeric(txtGreenMinimum.Text) And (CDbl(txtGreenMinimum.Text) >= 0 And CDbl(txtGreenMinimum.Text) < 10000) Then
+        If IsNumeric(txtGreenMinimum.Text) AndAlso (CDbl(txtGreenMinimum.Text) >= 0 And CDbl(txtGreenMinimum.Text) < 10000) Then
             ctlTestGauge1.setGreenRegionMinimum(Convert.ToDouble(txtGreenMinimum.Text))
             ctlTestGauge2.setGreenRegionMinimum(Convert.ToDouble(txtGreenMinimum.Text))
             ctlTestGauge3.setGreenRegionMinimum(Convert.ToDouble(txtGreenMinimum.Text))
         End If
         'Update Yellow Gauge Settings in the User Control
-        If IsNumeric(txtYellowMaximum.Text) And (CDbl(txtYellowMaximum.Text) >= 0 And CDbl(txtYellowMaximum.Text) < 10000) Then
+        If IsNumeric(txtYellowMaximum.Text) AndAlso (CDbl(txtYellowMaximum.Text) >= 0 And CDbl(txtYellowMaximum.Text) < 10000) Then
             ctlTestGauge1.setYellowRegionMaximum(Convert.ToDouble(txtYellowMaximum.Text))
             ctlTestGauge2.setYellowRegionMaximum(Convert.ToDouble(txtYellowMaximum.Text))
             ctlTestGauge3.setYellowRegionMaximum(Convert.ToDouble(txtYellowMaximum.Text))
         End If
-        If IsNumeric(txtYellowMinimum.Text) And (CDbl(txtYellowMinimum.Text) >= 0 And CDbl(txtYellowMinimum.Text) < 10000) Then
+        If IsNumeric(txtYellowMinimum.Text) AndAlso (CDbl(txtYellowMinimum.Text) >= 0 And CDbl(txtYellowMinimum.Text) < 10000) Then
             ctlTestGauge1.setYellowRegionMinimum(Convert.ToDouble(txtYellowMinimum.Text))
             ctlTestGauge2.setYellowRegionMinimum(Convert.ToDouble(txtYellowMinimum.Text))
             ctlTestGauge3.setYellowRegionMinimum(Convert.ToDouble(txtYellowMinimum.Text))
         End If
         ' Update Red Gauge parameters
-        If IsNumeric(txtUpperRedMinimum.Text) And (CDbl(txtUpperRedMinimum.Text) >= 0 And CDbl(txtUpperRedMinimum.Text) < 10000) Then
+        If IsNumeric(txtUpperRedMinimum.Text) AndAlso (CDbl(txtUpperRedMinimum.Text) >= 0 And CDbl(txtUpperRedMinimum.Text) < 10000) Then
             ctlTestGauge1.setUpperRedRegionMinimum(Convert.ToDouble(txtUpperRedMinimum.Text))
             ctlTestGauge2.setUpperRedRegionMinimum(Convert.ToDouble(txtUpperRedMinimum.Text))
             ctlTestGauge3.setUpperRedRegionMinimum(Convert.ToDouble(txtUpperRedMinimum.Text))
         End If
-        If IsNumeric(txtLowerRedMaximum.Text) And (CDbl(txtLowerRedMaximum.Text) >= 0 And CDbl(txtLowerRedMaximum.Text) < 10000) Then
+        If IsNumeric(txtLowerRedMaximum.Text) AndAlso (CDbl(txtLowerRedMaximum.Text) >= 0 And CDbl(txtLowerRedMaximum.Text) < 10000) Then
             ctlTestGauge1.setLowerRedRegionMaximum(Convert.ToDouble(txtLowerRedMaximum.Text))
             ctlTestGauge2.setLowerRedRegionMaximum(Convert.ToDouble(txtLowerRedMaximum.Text))
             ctlTestGauge3.setLowerRedRegionMaximum(Convert.ToDouble(txtLowerRedMaximum.Text))
@@ -246,28 +246,28 @@ Public Class frmGaugeSettings
                     ' Each value is stored only if it is numeric and in range, so a bad field
                     ' keeps its previous saved value. The minimum may be above -100, while the
                     ' other fields must be 0 or more and below 10000.
-                    If IsNumeric(txtMaximum.Text) And (CDbl(txtMaximum.Text) >= 0 And CDbl(txtMaximum.Text) < 10000) Then
+                    If IsNumeric(txtMaximum.Text) AndAlso (CDbl(txtMaximum.Text) >= 0 And CDbl(txtMaximum.Text) < 10000) Then
                         row("maximum") = txtMaximum.Text
                     End If
-                    If IsNumeric(txtMinimum.Text) And (CDbl(txtMinimum.Text) > -100 And CDbl(txtMinimum.Text) < 10000) Then
+                    If IsNumeric(txtMinimum.Text) AndAlso (CDbl(txtMinimum.Text) > -100 And CDbl(txtMinimum.Text) < 10000) Then
                         row("minimum") = txtMinimum.Text
                     End If
-                    If IsNumeric(txtGreenMaximum.Text) And (CDbl(txtGreenMaximum.Text) >= 0 And CDbl(txtGreenMaximum.Text) < 10000) Then
+                    If IsNumeric(txtGreenMaximum.Text) AndAlso (CDbl(txtGreenMaximum.Text) >= 0 And CDbl(txtGreenMaximum.Text) < 10000) Then
                         row("greenmaximum") = txtGreenMaximum.Text
                     End If
-                    If IsNumeric(txtGreenMinimum.Text) And (CDbl(txtGreenMinimum.Text) >= 0 And CDbl(txtGreenMinimum.Text) < 10000) Then
+                    If IsNumeric(txtGreenMinimum.Text) AndAlso (CDbl(txtGreenMinimum.Text) >= 0 And CDbl(txtGreenMinimum.Text) < 10000) Then
                         row("greenminimum") = txtGreenMinimum.Text
                     End If
-                    If IsNumeric(txtYellowMaximum.Text) And (CDbl(txtYellowMaximum.Text) >= 0 And CDbl(txtYellowMaximum.Text) < 10000) Then
+                    If IsNumeric(txtYellowMaximum.Text) AndAlso (CDbl(txtYellowMaximum.Text) >= 0 And CDbl(txtYellowMaximum.Text) < 10000) Then
                         row("yellowmaximum") = txtYellowMaximum.Text
                     End If
-                    If IsNumeric(txtYellowMinimum.Text) And (CDbl(txtYellowMinimum.Text) >= 0 And CDbl(txtYellowMinimum.Text) < 10000) Then
+                    If IsNumeric(txtYellowMinimum.Text) AndAlso (CDbl(txtYellowMinimum.Text) >= 0 And CDbl(txtYellowMinimum.Text) < 10000) Then
                         row("yellowminimum") = txtYellowMinimum.Text
                     End If
-                    If IsNumeric(txtUpperRedMinimum.Text) And (CDbl(txtUpperRedMinimum.Text) >= 0 And CDbl(txtUpperRedMinimum.Text) < 10000) Then
+                    If IsNumeric(txtUpperRedMinimum.Text) AndAlso (CDbl(txtUpperRedMinimum.Text) >= 0 And CDbl(txtUpperRedMinimum.Text) < 10000) Then
                         row("upperredminimum") = txtUpperRedMinimum.Text
                     End If
-                    If IsNumeric(txtLowerRedMaximum.Text) And (CDbl(txtLowerRedMaximum.Text) >= 0 And CDbl(txtLowerRedMaximum.Text) < 10000) Then
+                    If IsNumeric(txtLowerRedMaximum.Text) AndAlso (CDbl(txtLowerRedMaximum.Text) >= 0 And CDbl(txtLowerRedMaximum.Text) < 10000) Then
                         row("lowerredmaximum") = txtLowerRedMaximum.Text
                     End If
 

@@ -91,6 +91,23 @@ Public Class GaugeSelectTests
     End Sub
 
     <Fact>
+    Public Sub UpdateKeepsTheStoredValueOfANonNumericOrEmptyField()
+        ZALNOLIA.modFunctions.LocRM = New Resources.ResourceManager("ZALNOLIA.strResources", GetType(ZALNOLIA.frmMain).Assembly)
+        Dim stored = GaugeRow("OP")
+        Dim form As New ZALNOLIA.frmGaugeSettings
+        form.Show()
+        form.lstGaugeType.SelectedIndex = form.lstGaugeType.Items.Cast(Of ZALNOLIA.Mylist)().ToList().FindIndex(Function(m) m.ItemData = "OP")
+        form.txtMaximum.Text = "x1"
+        form.txtGreenMinimum.Text = ""
+        form.txtGreenMaximum.Text = "7"
+        PrintTests.AcceptingDialog(AddressOf form.cmdUpdate.PerformClick)
+        Assert.Equal(CShort(stored("maximum")), form.ctlTestGauge1.maximumValue)
+        Dim row = GaugeRow("OP")
+        Assert.Equal({stored("maximum"), stored("greenminimum"), "7"}, {row("maximum"), row("greenminimum"), row("greenmaximum")})
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub MinAndMaxApplyOnLostFocusOnlyWhenNumeric()
         Dim form As New ZALNOLIA.frmGaugeSettings
         form.Show()
