@@ -26,6 +26,15 @@ Public Class GaugeSelectTests
         Return ds.Tables(0).Select("name='" & name & "'")(0)
     End Function
 
+    ''' <summary>Opens Gauge settings on the named gauge (Update's message box needs the resources).</summary>
+    Private Shared Function SettingsOf(name As String) As ZALNOLIA.frmGaugeSettings
+        ZALNOLIA.modFunctions.LocRM = New Resources.ResourceManager("ZALNOLIA.strResources", GetType(ZALNOLIA.frmMain).Assembly)
+        Dim form As New ZALNOLIA.frmGaugeSettings
+        form.Show()
+        form.lstGaugeType.SelectedIndex = form.lstGaugeType.Items.Cast(Of ZALNOLIA.Mylist)().ToList().FindIndex(Function(m) m.ItemData = name)
+        Return form
+    End Function
+
     Private Shared Sub Raise(c As Control, method As String)
         GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
@@ -71,10 +80,7 @@ Public Class GaugeSelectTests
 
     <Fact>
     Public Sub UpdateWritesTheGaugeScaleAndZones()
-        ZALNOLIA.modFunctions.LocRM = New Resources.ResourceManager("ZALNOLIA.strResources", GetType(ZALNOLIA.frmMain).Assembly)
-        Dim form As New ZALNOLIA.frmGaugeSettings
-        form.Show()
-        form.lstGaugeType.SelectedIndex = form.lstGaugeType.Items.Cast(Of ZALNOLIA.Mylist)().ToList().FindIndex(Function(m) m.ItemData = "OP")
+        Dim form = SettingsOf("OP")
         Assert.Equal(CShort(GaugeRow("OP")("maximum")), form.ctlTestGauge1.maximumValue)
         form.txtMaximum.Text = "12"
         form.txtGreenMinimum.Text = "2"
@@ -92,11 +98,8 @@ Public Class GaugeSelectTests
 
     <Fact>
     Public Sub UpdateKeepsTheStoredValueOfANonNumericOrEmptyField()
-        ZALNOLIA.modFunctions.LocRM = New Resources.ResourceManager("ZALNOLIA.strResources", GetType(ZALNOLIA.frmMain).Assembly)
         Dim stored = GaugeRow("OP")
-        Dim form As New ZALNOLIA.frmGaugeSettings
-        form.Show()
-        form.lstGaugeType.SelectedIndex = form.lstGaugeType.Items.Cast(Of ZALNOLIA.Mylist)().ToList().FindIndex(Function(m) m.ItemData = "OP")
+        Dim form = SettingsOf("OP")
         form.txtMaximum.Text = "x1"
         form.txtGreenMinimum.Text = ""
         form.txtGreenMaximum.Text = "7"
