@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# Builds and starts the program from its output folder under Mono (Xvfb when no screen is set).
+# Builds and starts the program from its output folder under Mono (under xvfb-run when no screen is set).
 # --device: the device stand-in answers on COM1 (a socat pty pair, the serialshim preloaded for the program).
 # --device --ring SECONDS: the stand-in also calls the program SECONDS after the start.
 # --web [VERSION]: the web server stand-in on 127.0.0.1:8080 (its latest version VERSION), logging to web.log.
@@ -9,12 +9,9 @@ dotnet build "$root/ZALNOLIA.sln" -v q -nologo >/dev/null
 out="$root/014_ZALNOLIA/src/bin/Debug/net48"
 pids=()
 trap 'kill ${pids[@]+"${pids[@]}"} 2>/dev/null || true' EXIT
-if [ -z "${DISPLAY:-}" ]; then
-  Xvfb :90 -screen 0 1280x1024x24 >/dev/null 2>&1 &
-  pids+=($!)
-  export DISPLAY=:90
-  sleep 2
-fi
+# Without a screen the program runs under xvfb-run on a free display (:99 or the next one a lock leaves free).
+x=()
+[ -n "${DISPLAY:-}" ] || x=(xvfb-run -a -s "-screen 0 1280x1024x24")
 # Printing goes to CUPS: start it and make the PDF queue (cups-pdf) the default where it can.
 if command -v cupsd >/dev/null; then
   lpstat -r 2>/dev/null | grep -q "is running" || { cupsd && sleep 2; } || true
@@ -45,4 +42,4 @@ while [ $# -gt 0 ]; do
   *) break;;
   esac
 done
-LD_PRELOAD="$shim" MONO_IOMAP=all mono ZALNOLIA.exe "$@"
+${x[@]+"${x[@]}"} env LD_PRELOAD="$shim" MONO_IOMAP=all mono ZALNOLIA.exe "$@"
