@@ -509,6 +509,7 @@ Module modFunctions
             If ctl.Name = gaugeName Then
                 If ctl.GetType().ToString() = "AxpelnoNo.AxctlGauge" Then
                     Dim Gauge As New AxpelnoNo.AxctlGauge()
+                    Gauge = GetControl(frmCtl, ctl.Name)
                     getGauge1 = Gauge
                 End If
                 If ctl.GetType().ToString() = "AxrenveBex.AxctlGauge" Then
@@ -525,8 +526,6 @@ Module modFunctions
             End If
         Next
         ctl = Nothing
-        ctl.Dispose()
-        frmCtl.Dispose()
 
     End Function
     Private ctl, ctl2 As Control

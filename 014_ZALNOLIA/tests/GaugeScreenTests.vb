@@ -123,4 +123,13 @@ Public Class GaugeScreenTests
         Assert.Equal(bounds, form.Controls(name).Bounds)
         form.Close()
     End Sub
+
+    ''' <summary>getGauge1 hands back the gauge of that name on the form (OP is of the first gauge type) and leaves the form as it was.</summary>
+    <Fact>
+    Public Sub GetGauge1ReturnsTheGaugeOnTheForm()
+        Dim form = OpenGauges()
+        Assert.Same(form.Controls("OP"), ZALNOLIA.modFunctions.getGauge1(form, "OP"))
+        Assert.False(form.IsDisposed)
+        form.Close()
+    End Sub
 End Class
