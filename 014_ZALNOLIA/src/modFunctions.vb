@@ -576,22 +576,25 @@ Module modFunctions
         Dim con As New ADODB.Connection
         Dim scr As ADODB.Command
         Dim rs As ADODB.Recordset
-        con.Open("Driver={Microsoft Access Driver (*.mdb)};Dbq=reports/report.txt;")
+        con.Open("Driver={Microsoft Text Driver (*.txt; *.csv)};Dbq=" & "reports" & "; Extensions=asc,csv,tab,txt")
         con.CursorLocation = ADODB.CursorLocationEnum.adUseClient
         scr = New ADODB.Command
         scr.ActiveConnection = con
-        scr.CommandText = "SELECT * FROM tbl_data WHERE data_name = ? AND LEFT(data_date,8) = ? ORDER BY data_date ASC"
+        scr.CommandText = "SELECT * FROM report.txt WHERE data_name = ? AND LEFT(data_date,8) = ? ORDER BY data_date ASC"
         scr.CommandType = ADODB.CommandTypeEnum.adCmdText
         scr.Parameters.Append(scr.CreateParameter("data_name", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(data_name)), data_name & ""))
         scr.Parameters.Append(scr.CreateParameter("data_date", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(data_date)), data_date & ""))
         rs = New ADODB.Recordset
-        rs = scr.Execute
-        If Not (rs.EOF And rs.BOF) Then
-            rs.MoveFirst()
-            rs.Move(count)
-        End If
-        rs.ActiveConnection = Nothing
-        con.Close()
+        Try
+            rs = scr.Execute
+            If Not (rs.EOF And rs.BOF) Then
+                rs.MoveFirst()
+                rs.Move(count)
+            End If
+            rs.ActiveConnection = Nothing
+        Finally
+            con.Close()
+        End Try
         getReport = rs
     End Function
     Public Enum dateTypes
@@ -624,9 +627,12 @@ Module modFunctions
         scr.Parameters.Append(scr.CreateParameter("data_name", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(data_name)), data_name & ""))
         scr.Parameters.Append(scr.CreateParameter("data_date", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(data_date)), data_date & ""))
         rs = New ADODB.Recordset
-        rs = scr.Execute
-        rs.ActiveConnection = Nothing
-        con.Close()
+        Try
+            rs = scr.Execute
+            rs.ActiveConnection = Nothing
+        Finally
+            con.Close()
+        End Try
         getReportTXT = rs
     End Function
 

@@ -63,6 +63,7 @@ Public Class ReportTests
             rs.MoveNext()
         Loop
         Assert.Equal({"1", "2", "3"}, got)
+        Assert.Equal("2", getReport("WT", "20240102", 1).Fields("data_value").Value)
         Assert.Equal("02.01.2024 09 30", formatDateStr("20240102093000", dateTypes.dateStr) & " " & formatDateStr("20240102093000", dateTypes.hourStr) & " " & formatDateStr("20240102093000", dateTypes.minStr))
     End Sub
 

@@ -29,7 +29,8 @@ namespace ADODB
 	}
 
 	/// <summary>
-	/// Holds the data path given by Dbq= or Data Source= : a folder of text tables (Text driver) or one table file (Access driver on report.txt).
+	/// Holds the data path given by Dbq= or Data Source= : a folder of text tables (Text driver) or one table file.
+	/// As the real Access driver, it opens no file that is not an .mdb database.
 	/// </summary>
 	public class Connection
 	{
@@ -53,6 +54,8 @@ namespace ADODB
 					dataPath = part.Substring(eq + 1).Trim();
 			}
 			if (dataPath == null) throw new ArgumentException("No Dbq or Data Source in the connection string");
+			if (ConnectionString.IndexOf("Access Driver", StringComparison.OrdinalIgnoreCase) >= 0 && !dataPath.EndsWith(".mdb", StringComparison.OrdinalIgnoreCase))
+				throw new InvalidOperationException("[Microsoft][ODBC Microsoft Access Driver] Unrecognized database format '" + dataPath + "'.");
 			State = 1;
 		}
 
