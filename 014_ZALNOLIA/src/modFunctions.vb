@@ -309,15 +309,15 @@ Module modFunctions
     Public Declare Sub CopyMemoryByte Lib "kernel32" Alias "RtlMoveMemory" (ByVal Destination As Byte, ByVal Source As Int64, ByVal Length As Int64)
     Public Declare Sub CopyMemoryWord Lib "kernel32" Alias "RtlMoveMemory" (ByVal Destination As Integer, ByVal Source As Int64, ByVal Length As Int64)
 
-    Private Declare Function InternetAttemptConnect Lib "wininet" Alias "InternetAttemptConnect" (ByVal dwReserved As Long) As Long
+    Private Declare Function InternetAttemptConnect Lib "wininet" Alias "InternetAttemptConnect" (ByVal dwReserved As Integer) As Integer
 
-    Public Function HexToDec(ByVal hexVal As Double) As Long
+    Public Function HexToDec(ByVal hexVal As String) As Long
         Dim result As Long = CLng("&H" & hexVal)
         Return result
     End Function
 
-    Public Function DecToHex(ByVal decVal As Integer) As Double
-        Dim result As Double = CDbl(Hex(CLng(decVal)))
+    Public Function DecToHex(ByVal decVal As Integer) As String
+        Dim result As String = Hex(CLng(decVal))
         Return result
     End Function
 
@@ -371,8 +371,8 @@ Module modFunctions
         Return result
     End Function
 
-    Public Function CWordSync(ByVal lowByte As Byte, ByVal highByte As Byte) As Byte
-        Dim result As Byte = lowByte
+    Public Function CWordSync(ByVal lowByte As Byte, ByVal highByte As Byte) As Integer
+        Dim result As Integer = lowByte
         If highByte = 128 Then
             result = result * -1
         End If
@@ -401,7 +401,7 @@ Module modFunctions
         Try
             hiWord = CDbl(("0000" & hiWord).Substring(("0000" & hiWord).Length - 4, 4))
             loWord = CDbl(("0000" & loWord).Substring(("0000" & loWord).Length - 4, 4))
-            result = CLng("&H" & hiWord & loWord)
+            result = CLng("&H" & hiWord & Format(loWord, "0000"))
         Catch ex As Exception
             MsgBox("Error in Cdouble aha da burda " & ex.Message)
         End Try
@@ -700,7 +700,7 @@ Module modFunctions
         Dim timeInDays As Double
         Dim temp1, temp2 As Double
         temp1 = CDouble(CWord(byte1, byte2), CWord(byte3, 0))
-        timeInDays = countZeros(cBIN(temp1))
+        timeInDays = temp1
         temp2 = CDouble(CWord(byte4, byte5), CWord(byte6, 0))
 
         timeInDays = 24 * temp2 + timeInDays

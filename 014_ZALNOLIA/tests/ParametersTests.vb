@@ -41,6 +41,7 @@ Public Class ParametersTests
         Assert.Equal(5, CDbl(Box(form, "txtSENSOR3_V1").Text))
         Assert.Equal("17", Box(form, "cmbwork12").Text)
         Assert.Equal(CStr(RUNCNT), Box(form, "txtcnt0").Text)
+        Assert.Equal(24.5, RUNCNT)
         Assert.Equal("15.3.2024", DATETIM)
 
         Box(form, "txtgen0").Text = "9999"
@@ -118,6 +119,13 @@ Public Class ParametersTests
         Assert.Equal(result, Run(New frmParameters, "assignLimits", limit, value))
     End Sub
 
+    <Fact>
+    Public Sub WordHelpersKeepLeadingZerosSignAndHexLetters()
+        Assert.Equal(&H10005L, CDoubleHndM(5, 1))
+        Assert.Equal(-5, CWordSync(5, 128))
+        Assert.Equal(10L, HexToDec(DecToHex(10)))
+    End Sub
+
     ''' <summary>
     ''' Fills the buffers with the test image and decodes them as the end of a device read does.
     ''' </summary>
@@ -134,7 +142,7 @@ Public Class ParametersTests
         For I = 0 To 19 : programBuf(192 + I) = Asc("SITE-7".PadRight(20)(I)) : Next
         programBuf(257) = 2 : programBuf(258) = 1 : programBuf(259) = 2 : programBuf(256) = 0
         For I = 0 To bytes.GetUpperBound(0) : programBuf(bytes(I, 0)) = bytes(I, 1) : Next
-        eepromBuf(3) = 100 : eepromBuf(54) = 24 : eepromBuf(55) = 3 : eepromBuf(56) = 15
+        eepromBuf(0) = 50 : eepromBuf(3) = 100 : eepromBuf(54) = 24 : eepromBuf(55) = 3 : eepromBuf(56) = 15
         formatProgramMessage()
         formatEEPROMMessage()
         Return CType(programBuf.Clone, Byte())
