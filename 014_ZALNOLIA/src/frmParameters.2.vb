@@ -388,11 +388,11 @@ Partial Public Class frmParameters
     End Function
 
     Private Sub MenuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
-        ' Restores the parameters and marks them for sending to the device rather than to a file.
-        ' The flags are set before the form closes.
-        restoreParameters()
+        ' Marks the parameters for sending to the device rather than to a file, then restores them
+        ' (which clears the flags when an entry fails). The form then closes.
         saveParametersToDevice = True
         saveParametersToFile = False
+        restoreParameters()
         Me.Close()
     End Sub
 

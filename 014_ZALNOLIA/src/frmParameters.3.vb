@@ -9,8 +9,9 @@ Partial Public Class frmParameters
     Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' Reads every settings page into the global parameter tables and then writes them. Pages 1 and
-    ''' 2 are read inside Try, while pages 3 to 5 and the write sit in Finally, so they run whether
-    ''' or not the first part fails.
+    ''' 2 are read inside Try, while pages 3 to 5 and the write sit in Finally, so pages 3 to 5 are
+    ''' read whether or not the first part fails; a failure there clears both save flags, so nothing
+    ''' is written or saved.
     ''' </summary>
     Private Sub restoreParameters()
 
@@ -560,10 +561,13 @@ Partial Public Class frmParameters
 
         Catch MyEx As Exception
 
-            ' Exit Sub does not skip the Finally block. Pages 3 to 5 are still read and the
-            ' parameters are still written to the device or file, with whatever pages 1 and 2
-            ' stored before the failure. An exception raised inside Finally is not caught in this
-            ' method and goes to the caller.
+            ' An entry of pages 1 and 2 that does not convert stops the save: both save flags are
+            ' cleared, so Finally writes nothing and the caller saves nothing, and the user is told.
+            ' Exit Sub does not skip the Finally block, so pages 3 to 5 are still read. An exception
+            ' raised inside Finally is not caught in this method and goes to the caller.
+            saveParametersToDevice = False
+            saveParametersToFile = False
+            MsgBox(LocRM.GetString("strMainNotSaved"), MsgBoxStyle.Exclamation)
             Exit Sub
 
 
@@ -942,10 +946,10 @@ Partial Public Class frmParameters
                     End If
             Next
 
-            ' This write runs on every call, including when reading pages 1 and 2 failed.
+            ' This write runs only for the save asked for; none when reading pages 1 and 2 failed.
             If saveParametersToFile = True Then
                 overWriteProgramMessageFile()
-            Else
+            ElseIf saveParametersToDevice = True Then
                 overWriteProgramMessage()
 
             End If

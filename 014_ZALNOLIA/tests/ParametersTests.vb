@@ -120,6 +120,15 @@ Public Class ParametersTests
     End Sub
 
     <Fact>
+    Public Sub EntryThatDoesNotConvertStopsTheSave()
+        LoadImage()
+        Dim form As frmParameters = Shown("3333")
+        Box(form, "txtgen0").Text = ""
+        PrintTests.AcceptingDialog(AddressOf form.MenuItem5.PerformClick)
+        Assert.False(saveParametersToDevice)
+    End Sub
+
+    <Fact>
     Public Sub WordHelpersKeepLeadingZerosSignAndHexLetters()
         Assert.Equal(&H10005L, CDoubleHndM(5, 1))
         Assert.Equal(-5, CWordSync(5, 128))
