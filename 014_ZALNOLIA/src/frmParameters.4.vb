@@ -27,14 +27,6 @@ Partial Public Class frmParameters
         Dim maxItem As Short
         Dim itemIndex As Short
 
-        'Cleanup all tab controls
-        TabControl1.TabPages(0).Controls.Clear()
-        TabControl1.TabPages(1).Controls.Clear()
-        TabControl1.TabPages(2).Controls.Clear()
-        TabControl1.TabPages(3).Controls.Clear()
-        TabControl1.TabPages(4).Controls.Clear()
-        TabControl1.TabPages(5).Controls.Clear()
-
         ' Ouvre le fichier et le lit.
         Dim fileReader As System.IO.BinaryReader
         dlgOpen.Filter = "PRM " & LocRM.GetString("strFiles") & "(*.prm)|*.prm"
@@ -42,7 +34,7 @@ Partial Public Class frmParameters
         dlgOpen.ShowDialog()
 
         progFile = dlgOpen.FileName
-        ' The tabs were cleared before the dialog opened, so cancelling it leaves them empty.
+        ' Cancelling the dialog leaves the tabs as they were.
         If progFile = "" Then Exit Sub
 
         fs = New System.IO.FileStream(progFile, System.IO.FileMode.Open)
@@ -53,14 +45,28 @@ Partial Public Class frmParameters
         maxItem = UBound(programBuf)
 
         ' Exactly UBound(programBuf) + 1 bytes are read, for example 512 for an upper bound of
-        ' 511. A shorter file makes ReadByte throw EndOfStreamException; bytes past that length
-        ' are ignored.
-        For itemIndex = 0 To maxItem
-            programBuf(itemIndex) = 0
-            programBuf(itemIndex) = fileReader.ReadByte
-        Next itemIndex
-        fs.Close()
-        fileReader.Close()
+        ' 511. A shorter file makes ReadByte throw EndOfStreamException: it is reported, the file
+        ' is closed and the tabs are left as they were. Bytes past that length are ignored.
+        Try
+            For itemIndex = 0 To maxItem
+                programBuf(itemIndex) = 0
+                programBuf(itemIndex) = fileReader.ReadByte
+            Next itemIndex
+        Catch ex As System.IO.EndOfStreamException
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            Exit Sub
+        Finally
+            fs.Close()
+            fileReader.Close()
+        End Try
+
+        'Cleanup all tab controls
+        TabControl1.TabPages(0).Controls.Clear()
+        TabControl1.TabPages(1).Controls.Clear()
+        TabControl1.TabPages(2).Controls.Clear()
+        TabControl1.TabPages(3).Controls.Clear()
+        TabControl1.TabPages(4).Controls.Clear()
+        TabControl1.TabPages(5).Controls.Clear()
 
         ' These run only after the whole buffer is filled. checkPassword asks for the password and
         ' sets the show flags before initComponents is called.

@@ -129,6 +129,18 @@ Public Class ParametersTests
     End Sub
 
     <Fact>
+    Public Sub ShortPrmFileIsReportedAndClosed()
+        LoadImage()
+        Dim form As frmParameters = Shown("3333")
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "zal" & Guid.NewGuid.ToString("N") & ".prm")
+        File.WriteAllBytes(path, New Byte(99) {})
+        Answer(path, "")
+        form.MenuItem3.PerformClick()
+        File.Open(path, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
+        File.Delete(path)
+    End Sub
+
+    <Fact>
     Public Sub WordHelpersKeepLeadingZerosSignAndHexLetters()
         Assert.Equal(&H10005L, CDoubleHndM(5, 1))
         Assert.Equal(-5, CWordSync(5, 128))
