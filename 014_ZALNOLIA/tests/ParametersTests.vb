@@ -49,9 +49,10 @@ Public Class ParametersTests
         Assert.Equal("255", Box(form, "txtgen0").Text)
         Box(form, "txtgen0").Text = "225"
         Box(form, "txtgen25").Text = "40"
+        Box(form, "txtcon45").Text = "26"
         Box(form, "txtcon46").Text = "31"
         form.MenuItem5.PerformClick()
-        image(80) = 225 : image(105) = 80 : image(180) = 54
+        image(80) = 225 : image(105) = 80 : image(178) = 4 : image(179) = 1 : image(180) = 54
         Assert.Equal(image.Take(452), programBuf.Take(452))
         Assert.True(saveParametersToDevice)
     End Sub
