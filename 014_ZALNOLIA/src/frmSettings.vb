@@ -110,11 +110,11 @@ Public Class frmSettings
             If System.IO.File.Exists("J89Y01A.xml") Then
                 myDS.ReadXml("J89Y01A.xml")
             Else
-                ' The file is read before the existence check, so a missing file throws on the
-                ' first pass and the outer Catch ends the method.
+                ' The file beside the executable is read once it exists; still missing after the
+                ' sixth wait, the table lookup below throws and the Catch tells the user.
                 For retry = 0 To 5
-                    myDS.ReadXml(Application.StartupPath & "\J89Y01A.xml")
                     If (System.IO.File.Exists(Application.StartupPath & "\J89Y01A.xml")) Then
+                        myDS.ReadXml(Application.StartupPath & "\J89Y01A.xml")
                         Exit For
                     End If
                     Thread.Sleep(100)
@@ -128,8 +128,8 @@ Public Class frmSettings
             If resultRows.Length >= 1 Then
                 Dim myDR As DataRow
                 For Each myDR In resultRows
-                    ' With no selection, Items(-1) throws, and nothing is written and no message
-                    ' is shown.
+                    ' With no selection, Items(-1) throws, nothing is written and the Catch below
+                    ' tells the user.
                     itemDataPort = cmbComPort.Items(cmbComPort.SelectedIndex)
                     itemDataLanguages = cmbLanguages.Items(cmbLanguages.SelectedIndex)
                     myDR("maxdatasize") = txtMaxDataSize.Text
@@ -166,10 +166,10 @@ Public Class frmSettings
                     updateTime = myDR("updatetime")
                     internetUpdate = myDR("internetupdate")
                     SendInfintern = myDR("SendInfinternet")
-                    ' Opens HKLM for writing. If this fails, the XML below is never written,
-                    ' because WriteXml runs after the loop.
+                    ' Opens HKLM for writing, creating the key on the first save. If this fails,
+                    ' the XML below is never written, because WriteXml runs after the loop.
                     ' Named as frmMain names it: Mono keeps each spelling of a key name apart.
-                    Dim regKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\\NORBETEC", True)
+                    Dim regKey As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC")
                     Dim counter As Integer
                     ' Every language gets a flag: True for the selected one, stored as the text
                     ' of the Boolean.
@@ -177,6 +177,7 @@ Public Class frmSettings
                         itemDataLanguages = cmbLanguages.Items(counter)
                         regKey.SetValue("l_" & itemDataLanguages.ItemData, counter = cmbLanguages.SelectedIndex)
                     Next counter
+                    regKey.Close()
                 Next
                 myDS.AcceptChanges()
                 ' Always written to the working directory, even when it was read from StartupPath.
@@ -188,6 +189,7 @@ Public Class frmSettings
             ' Reached only when every step succeeded; otherwise this stays False as set in Load.
             saveOptions = True
         Catch ex As Exception
+            MsgBox(LocRM.GetString("strMainNotSaved") & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     Private Sub getProgramParameters()
@@ -198,8 +200,8 @@ Public Class frmSettings
                 myDS.ReadXml("J89Y01A.xml")
             Else
                 For retry = 0 To 5
-                    myDS.ReadXml(Application.StartupPath & "\J89Y01A.xml")
                     If (System.IO.File.Exists(Application.StartupPath & "\J89Y01A.xml")) Then
+                        myDS.ReadXml(Application.StartupPath & "\J89Y01A.xml")
                         Exit For
                     End If
                     Thread.Sleep(100)
@@ -268,6 +270,7 @@ Public Class frmSettings
             myDS.Clear()
             myDS = Nothing
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 End Class

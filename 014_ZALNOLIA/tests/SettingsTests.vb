@@ -41,20 +41,23 @@ Public Class SettingsTests
         End Using
     End Function
 
-    ''' <summary>Runs action while a timer closes each message box that it opens, or else runs stepAction; after 30 s it closes every form.</summary>
-    Private Shared Sub Drive(ByVal action As Action, Optional ByVal stepAction As Action = Nothing)
+    ''' <summary>Runs action while a timer closes each message box that it opens, or else runs stepAction; after 30 s it closes every form. Returns the texts of the message boxes.</summary>
+    Private Shared Function Drive(ByVal action As Action, Optional ByVal stepAction As Action = Nothing) As List(Of String)
         Dim deadline As Integer = Environment.TickCount + 30000
+        Dim texts As New List(Of String)
         Using tmr As New System.Windows.Forms.Timer With {.Interval = 100}
             AddHandler tmr.Tick, Sub()
                                      Dim boxes = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType.Name.Contains("MessageBox") Or Environment.TickCount > deadline).ToList()
                                      If Environment.TickCount > deadline Then saveOptions = False
+                                     texts.AddRange(boxes.Where(Function(b) b.GetType.Name = "MessageBoxForm").Select(Function(b) CStr(b.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(b))))
                                      boxes.ForEach(Sub(b) b.Close())
                                      If boxes.Count = 0 AndAlso stepAction IsNot Nothing Then stepAction()
                                  End Sub
             tmr.Start()
             action()
         End Using
-    End Sub
+        Return texts
+    End Function
 
     <Fact>
     Public Sub SavedSettingsAreWhatTheRestartedMainFormReads()
@@ -118,6 +121,40 @@ Public Class SettingsTests
             Assert.Equal(culture, Thread.CurrentThread.CurrentUICulture.Name)
         End Using
         saveOptions = False
+    End Sub
+
+    ''' <summary>The first save creates the missing key; a save that fails (no port chosen) says so.</summary>
+    <Fact>
+    Public Sub SaveCreatesTheMissingKeyAndTellsWhenItFails()
+        LocRM = New Resources.ResourceManager("ZALNOLIA.strResources", GetType(frmMain).Assembly)
+        Dim kept As Dictionary(Of String, Object)
+        Using regKey As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC")
+            kept = regKey.GetValueNames().ToDictionary(Function(n) n, Function(n) regKey.GetValue(n))
+        End Using
+        ' The ports that the main window reads from J89Y01A.xml, so that both port lists hold them.
+        serialport = 1
+        GSMserialport = 2
+        Try
+            Using s As New frmSettings
+                s.Show()
+                Application.DoEvents()
+                s.cmbLanguages.SelectedIndex = 0
+                Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\\NORBETEC", False)
+                Assert.Equal({LocRM.GetString("strParamUpdate")}, Drive(AddressOf s.cmdSave.PerformClick))
+                Assert.Equal({"True", "False", "False"}, ReadFlags().Select(Function(v) CStr(v)))
+                saveOptions = False
+                s.cmbComPort.SelectedIndex = -1
+                Dim texts = Drive(AddressOf s.cmdSave.PerformClick)
+                Assert.StartsWith(LocRM.GetString("strMainNotSaved"), texts.Single())
+                Assert.False(saveOptions)
+            End Using
+        Finally
+            Using regKey As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC")
+                For Each value In kept
+                    regKey.SetValue(value.Key, value.Value)
+                Next
+            End Using
+        End Try
     End Sub
 
     <Fact>
