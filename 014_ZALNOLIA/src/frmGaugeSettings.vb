@@ -32,8 +32,9 @@ Public Class frmGaugeSettings
         ' Populate listbox 
         loadGaugeTypes()
 
-        ' Initialize form
-        lstGaugeType.SelectedIndex = 0
+        ' Initialize form; without the file, or with no gauge of type 1 to 3, the list stays empty
+        ' and nothing is selected.
+        If lstGaugeType.Items.Count > 0 Then lstGaugeType.SelectedIndex = 0
         ' Gauge 2 has no frame. Its own border is removed here, and positionControl hides
         ' picBorder for type 2.
         ctlTestGauge2.border = 0
@@ -362,10 +363,10 @@ Public Class frmGaugeSettings
 
     ''' <summary>
     ''' The value is applied on leaving the field, without the 0 to 10000 bound that updateGauge
-    ''' uses.
+    ''' uses, when it lies within the Short range that CShort needs.
     ''' </summary>
     Private Sub txtMaximum_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMaximum.LostFocus
-        If IsNumeric(txtMaximum.Text) Then
+        If IsNumeric(txtMaximum.Text) AndAlso Math.Abs(CDbl(txtMaximum.Text)) < Short.MaxValue Then
             ctlTestGauge1.maximumValue = CShort(txtMaximum.Text)
             ctlTestGauge2.maximumValue = CShort(txtMaximum.Text)
             ctlTestGauge3.maximumValue = CShort(txtMaximum.Text)
@@ -374,7 +375,7 @@ Public Class frmGaugeSettings
 
     End Sub
     Private Sub txtMinimum_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMinimum.LostFocus
-        If IsNumeric(txtMinimum.Text) Then
+        If IsNumeric(txtMinimum.Text) AndAlso Math.Abs(CDbl(txtMinimum.Text)) < Short.MaxValue Then
             ctlTestGauge1.minimumValue = CShort(txtMinimum.Text)
             ctlTestGauge2.minimumValue = CShort(txtMinimum.Text)
             ctlTestGauge3.minimumValue = CShort(txtMinimum.Text)

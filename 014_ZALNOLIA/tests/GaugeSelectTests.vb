@@ -111,7 +111,24 @@ Public Class GaugeSelectTests
     End Sub
 
     <Fact>
-    Public Sub MinAndMaxApplyOnLostFocusOnlyWhenNumeric()
+    Public Sub OpensWithAnEmptyListWithoutTheDataFile()
+        Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()))
+        Directory.SetCurrentDirectory(folder.FullName)
+        Try
+            Dim form As New ZALNOLIA.frmGaugeSettings
+            form.Show()
+            Assert.Equal(0, form.lstGaugeType.Items.Count)
+            ' Load runs on past the empty list: gauge 2 loses its frame.
+            Assert.Equal(0S, form.ctlTestGauge2.border)
+            form.Dispose()
+        Finally
+            Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
+            folder.Delete()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MinAndMaxApplyOnLostFocusOnlyWhenNumericAndAShort()
         Dim form As New ZALNOLIA.frmGaugeSettings
         form.Show()
         Dim max = form.ctlTestGauge3.maximumValue
@@ -126,6 +143,11 @@ Public Class GaugeSelectTests
         form.txtMinimum.Text = ""
         Raise(form.txtMinimum, "OnLostFocus")
         Assert.Equal(-50S, form.ctlTestGauge2.minimumValue)
+        form.txtMaximum.Text = "40000"
+        Raise(form.txtMaximum, "OnLostFocus")
+        form.txtMinimum.Text = "-40000"
+        Raise(form.txtMinimum, "OnLostFocus")
+        Assert.Equal({20000S, -50S}, {form.ctlTestGauge1.maximumValue, form.ctlTestGauge1.minimumValue})
         form.Dispose()
     End Sub
 End Class
