@@ -30,6 +30,8 @@ Public Class frmShowGauges
 #Region "Form Event Procedures (Load, Resize, Close, etc.)"
     Private Sub frmShowGauges_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         GaugeAcik = False
+        ' Disposed once the close has run its course, not from Closing.
+        Me.Dispose()
     End Sub
     Private Sub frmShowGauges_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles MyBase.Load
@@ -89,7 +91,6 @@ Public Class frmShowGauges
         isGaugeFromOpen = False
 
         GC.Collect()
-        Me.Dispose()
     End Sub
 #End Region
 
@@ -147,7 +148,7 @@ Public Class frmShowGauges
                 xmlDataset.ReadXml(Application.StartupPath + "/J89Y01A.xml")
                 yTable = xmlDataset.Tables(0)
                 ' The active control's Name must match the "name" column. Without a matching row,
-                ' or without the file, nothing is written. Any error is swallowed.
+                ' or without the file, nothing is written. An error is reported, as in positionAlarms.
                 yFilter = "name='" & activeGauge.Name & "'"
                 xRow = yTable.Select(yFilter)
                 If xRow.Length >= 1 Then
@@ -168,6 +169,7 @@ Public Class frmShowGauges
 
             End If
         Catch ex
+            MsgBox("XML Error")
         End Try
     End Sub
     Private Sub positionPicture(ByVal ctl As Control, ByVal xCoord As Integer, ByVal yCoord As Integer)
@@ -697,6 +699,7 @@ Public Class frmShowGauges
     Private Sub boxStatus_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles boxStatus.Click
         settleControl(sender)
 
+        RemoveHandler boxStatus.DoubleClick, AddressOf MyDoubleClickHandlerMethod
         AddHandler boxStatus.DoubleClick, AddressOf MyDoubleClickHandlerMethod
     End Sub
     Private Sub MyDoubleClickHandlerMethod(ByVal source As Object, ByVal e As EventArgs)
@@ -730,6 +733,7 @@ Public Class frmShowGauges
             Dim statusPasswordForm As New frmControlStatus
             Dim st As DialogResult
             st = statusPasswordForm.ShowDialog()
+            statusPasswordForm.Dispose()
             If st = DialogResult.OK Then
                 sifreTamamStatus = 255
                 updateStatus(flashCommand)
