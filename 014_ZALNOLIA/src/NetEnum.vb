@@ -147,8 +147,8 @@ Module NetEnum
     End Sub
 
     ''' <summary>
-    ''' Reads one batch of entries from the handle, records servers, and recurses into every
-    ''' container entry.
+    ''' Reads the entries from the handle batch by batch, until ERROR_NO_MORE_ITEMS, records servers,
+    ''' and recurses into every container entry.
     ''' </summary>
     Private Sub RecurseNetworkLevels(ByVal lngEnumHandle As Integer)
 
@@ -161,6 +161,7 @@ Module NetEnum
         Dim nres() As NETRESOURCE
         Dim pbuff As Integer
         Dim ret As Integer
+        Dim lngChildHandle As Integer
         Const MAX_RESULTS As Integer = 1023
 
         ' With eight Integer fields an entry is 32 bytes, so the first buffer is 1023 * 32 = 32736
@@ -203,7 +204,8 @@ NextBuffer:
             'end block
 
         Else
-            ' On any other result the buffer is freed and this level adds nothing.
+            ' ERROR_NO_MORE_ITEMS (259) after the last batch, or any other result, frees the buffer
+            ' and ends this level.
             Dim buf1 As String = Space(255)
             FormatMessage(FORMAT_MESSAGE_FROM_SYSTEM, 0, ret, 0, buf1, 255, 0)
             System.Diagnostics.Debug.WriteLine(buf1.Trim)
@@ -226,22 +228,25 @@ NextBuffer:
 
             If (nres(i).dwUsage And RESOURCEUSAGE_CONTAINER) = RESOURCEUSAGE_CONTAINER Then
 
-                ' The parent handle is not read again in this call, and the caller closes its own
-                ' copy, so the parameter can hold the child handle.
-                lngEnumHandle = GetNetworkHandle(nres(i), False)
+                ' The child gets its own handle, since the parent handle is read again for the next
+                ' batch.
+                lngChildHandle = GetNetworkHandle(nres(i), False)
 
                 ' Zero means the container could not be opened; it is skipped and the walk
                 ' continues.
-                If lngEnumHandle Then
-                    RecurseNetworkLevels(lngEnumHandle)
-                    ret = WNetCloseEnum(lngEnumHandle)
+                If lngChildHandle Then
+                    RecurseNetworkLevels(lngChildHandle)
+                    ret = WNetCloseEnum(lngChildHandle)
                 End If
 
             End If
         Next i
 
-        ' Freed last, after every remote name has been copied into a managed string.
+        ' Freed last, after every remote name has been copied into a managed string; then the
+        ' next batch is asked for, again as many entries as fit.
         If pEntries Then GlobalFree(pEntries)
+        lngEntriesRead = -1
+        GoTo NextBuffer
 
     End Sub
 

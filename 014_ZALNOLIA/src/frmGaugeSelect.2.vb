@@ -38,6 +38,7 @@ Partial Public Class frmGaugeSelect
     Private Sub cmdSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSettings.Click
         Dim X As New frmGaugeSettings
         X.ShowDialog()
+        X.Dispose()
     End Sub
 
     ''' <summary>

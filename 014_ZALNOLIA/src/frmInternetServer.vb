@@ -47,6 +47,8 @@ Public Class frmInternetServer
                 End If
             End If
         End While
+        ' Closing the reader closes the response stream and releases the connection.
+        result.Close()
 
         If cmbServerList.Items.Count = 0 Then
             btnConnect.Enabled = False
@@ -66,6 +68,7 @@ Public Class frmInternetServer
         Dim frm As New frmNetworkPassword
         Dim res As DialogResult
         res = frm.ShowDialog
+        frm.Dispose()
 
         If res = DialogResult.OK Then
             Me.connectToServer()

@@ -71,6 +71,7 @@ Public Class frmNetworkServer
 
         'function similar to showDialog
         returnValue = objfrmNetworkPassword.ShowDialog
+        objfrmNetworkPassword.Dispose()
         ' Cancel or closing the dialog leaves lanComputerName unchanged.
         If returnValue = Windows.Forms.DialogResult.OK Then
             connectToServer()
