@@ -22,9 +22,9 @@ Public Class frmWarning
     End Sub
 
     ''' <summary>
-    ''' Clicking anywhere outside the pop-up dismisses it.
+    ''' Clicking anywhere outside the pop-up dismisses it; a click on its own controls keeps it.
     ''' </summary>
-    Private Sub frmWarning_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.LostFocus
+    Private Sub frmWarning_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
         Me.Close()
     End Sub
 End Class
