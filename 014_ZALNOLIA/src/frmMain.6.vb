@@ -10,6 +10,9 @@ Imports Irc.Networking
 Partial Public Class frmMain
 	Inherits System.Windows.Forms.Form
 	Const MAX_FAIL As Int32 = 15 'To avoid hang ups when flash communication problem exists
+    ' The LAN clients (by RemoteHost) that sent the network password, "npw:" and it encrypted: only their commands
+    ' and bytes are taken, until they disconnect.
+    Private lanClientsIn As New System.Collections.Concurrent.ConcurrentDictionary(Of String, Boolean)
 	'Variables
 	'================
 
@@ -501,6 +504,7 @@ qhere:
     End Sub
 
     Private Sub server_ClientConnectionClosed(ByVal sender As Object, ByVal e As Irc.Networking.ServerSocket.ServerSocketEventArgs) Handles server.ClientConnectionClosed
+        lanClientsIn.TryRemove(e.RemoteHost, Nothing)
         WriteMessage(e.RemoteHost & " " & LocRM.GetString("strDisconnected") & ":" & FormatDateTime(Now, DateFormat.GeneralDate), True)
     End Sub
 
@@ -530,9 +534,12 @@ qhere:
             incommingBuffStr = Split(command, "|")
 
             For i = LBound(incommingBuffStr) To UBound(incommingBuffStr) - 1
+                If Not lanClientsIn.ContainsKey(e.RemoteHost) AndAlso incommingBuffStr(i) <> "npw:" & getEncrypted(networkPassword) Then Continue For
 
                 Select Case incommingBuffStr(i)
 
+                    Case "npw:" & getEncrypted(networkPassword) 'The client proves the network password
+                        lanClientsIn(e.RemoteHost) = True
 
                     Case "message_reset" 'Reset the HT720
                         WriteMessage(LocRM.GetString("sysMesReset") & e.RemoteHost, True)

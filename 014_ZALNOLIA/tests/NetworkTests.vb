@@ -103,7 +103,8 @@ Public Class NetworkTests
     Public Sub LanClientGetsTheDeviceBytesAndThePasswordAndItsBytesGoToTheDevice()
         Open("networkenable", "SendInfinternet")
         Using client As New TcpClient("127.0.0.1", 60)
-            Send(client, "askForPassword|")
+            ' The client logs in with the network password; asked for it then, the server answers it back.
+            Send(client, "npw:" & modFunctions.getEncrypted(modFunctions.networkPassword) & "|askForPassword|")
             Assert.Equal("npw:" & modFunctions.getEncrypted(modFunctions.networkPassword) & "|", ReadUntil(client, "|"))
             DeviceSends({&HAA, 2, &HFD, 0, &H34, 16, 0, 237})
             Assert.StartsWith("170|2|253|0|52|16|0|237|", ReadUntil(client, "237|"))
@@ -113,11 +114,24 @@ Public Class NetworkTests
     End Sub
 
     <Fact>
+    Public Sub LanClientWithoutThePasswordGetsNoPasswordAndReachesNoDevice()
+        Open("networkenable", "SendInfinternet")
+        Using client As New TcpClient("127.0.0.1", 60)
+            ' Not logged in (a wrong password), the client is not answered and its commands and bytes are dropped.
+            Send(client, "askForPassword|npw:1234|message_memory_read|170|2|255|253|53|16|0|237|")
+            Threading.Thread.Sleep(500)
+            Assert.Equal(0, client.Available)
+            Assert.Equal("", modFunctions.clientIP)
+            Assert.Equal("", Written())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ClientMessagesArePipeSeparatedCommandsAndBytes()
         Open("networkenable", "SendInfinternet")
         Using client As New TcpClient("127.0.0.1", 60)
             ' Bytes between obufStart and obufEnd fill the frame buffer; a piece without its closing "|" is dropped.
-            Send(client, "obufStart|1|2|obufEnd|5|7")
+            Send(client, "npw:" & modFunctions.getEncrypted(modFunctions.networkPassword) & "|obufStart|1|2|obufEnd|5|7")
             Assert.True(WaitFor(Function() Written() = "5"))
             Dim obuf = CType(GetType(frmMain).GetField("obuf", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), Byte())
             Assert.Equal({1, 2, 0}, obuf.Take(3).Select(Function(b) CInt(b)))
