@@ -206,11 +206,17 @@ Partial Public Class frmMain
                 addresslist = result.AddressList
 
                 If addresslist(0).ToString <> "" Then
-                    request = WebRequest.Create("http://" + webServer + "?operation=loginServer&company_id=" + company_id + "&computer_name=" + GetHostName + "&computer_ip=" + addresslist(0).ToString + "&password=" + getDecrypted(networkPassword))
+                    request = WebRequest.Create("http://" + webServer + "?operation=loginServer&company_id=" + company_id + "&computer_name=" + GetHostName + "&computer_ip=" + addresslist(0).ToString)
                     proxy = New WebProxy("myproxy", 80)
                     proxy.BypassProxyOnLocal = True
                     request.Proxy = proxy
                     request.Proxy = System.Net.WebRequest.DefaultWebProxy
+                    ' The password goes in the form-encoded body, not in the address.
+                    request.Method = "POST"
+                    request.ContentType = "application/x-www-form-urlencoded"
+                    Using body As New StreamWriter(request.GetRequestStream)
+                        body.Write("password=" + Uri.EscapeDataString(getDecrypted(networkPassword)))
+                    End Using
 
                     response = request.GetResponse.GetResponseStream
                     readStream = New StreamReader(response)
@@ -234,6 +240,7 @@ Partial Public Class frmMain
                 End If
             End If
         Catch ex As Exception
+            readStream?.Close()
             WriteMessage(" Invalid parameter set in connectToWebServer: " & ex.Message, True)
         End Try
     End Sub
@@ -297,9 +304,10 @@ Partial Public Class frmMain
 
             responseText = ""
             responseText = (readStream.ReadLine())
+            readStream.Close()
             responseArray = Split(responseText, "|")
             password = responseArray(0)
-            remoteServerId = responseArray(1)
+            remoteServerId = If(UBound(responseArray) >= 1, responseArray(1), "0")
         Else
             MsgBox(LocRM.GetString("errWebIpError"))
             sbpStatus.Text = LocRM.GetString("errWebServerConErr")
@@ -367,6 +375,7 @@ Partial Public Class frmMain
                     data += responseText
                 End If
             Loop
+            readStream.Close()
         Else
             MsgBox(LocRM.GetString("errWebIpError"))
             sbpStatus.Text = LocRM.GetString("errWebServerConErr")

@@ -6,6 +6,7 @@ Imports System.Reflection
 Imports System.Runtime.Remoting.Messaging
 Imports System.Runtime.Remoting.Proxies
 Imports System.Text
+Imports System.Threading.Tasks
 Imports ZALNOLIA
 
 ''' <summary>
@@ -60,9 +61,9 @@ Public Class NetworkTests
         webServer.Start()
     End Sub
 
-    Private Sub Run(name As String, ParamArray args As Object())
-        GetType(frmMain).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, args)
-    End Sub
+    Private Function Run(name As String, ParamArray args As Object()) As Object
+        Return GetType(frmMain).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, args)
+    End Function
 
     ''' <summary>
     ''' The device's bytes arrive on the serial port and the poll timer reads them.
@@ -153,6 +154,7 @@ Public Class NetworkTests
         StartWeb("2.021")
         Open()
         modFunctions.webServer = Web
+        modFunctions.networkPassword = modFunctions.getEncrypted("1234")
         modFunctions.SendInfintern = True
         For i = 1 To 10
             Run("tmrInternetModem_Tick", Nothing, EventArgs.Empty)
@@ -160,6 +162,14 @@ Public Class NetworkTests
         Assert.NotEqual(0, modFunctions.serverId)
         Dim client As New WebClient
         Assert.StartsWith(Dns.GetHostName() & "|", client.DownloadString("http://" & Web & "?operation=loginClient&company_id=" & modFunctions.company_id))
+        ' The login's password went in its body, not in its address. Each answer is closed: asking again does not
+        ' wait for a free connection.
+        For i = 1 To 3
+            Dim asked = Task.Run(Function() Run("askForPassword", modFunctions.company_id, Dns.GetHostName()))
+            Assert.True(asked.Wait(5000))
+            Assert.Equal("1234", asked.Result)
+        Next
+        Assert.Equal(modFunctions.serverId, modFunctions.remoteServerId)
         DeviceSends({&HAA, 2, &HFD, 0, &H34, 16, 0, 237})
         For i = 1 To 10
             Run("tmrInternetModem_Tick", Nothing, EventArgs.Empty)

@@ -2,6 +2,7 @@
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
+using System.IO;
 using System.Linq;
 using System.Net;
 using System.Text;
@@ -56,7 +57,7 @@ namespace WebServerStandIn
 				{
 					return;
 				}
-				byte[] body = Encoding.UTF8.GetBytes(Answer(context.Request.QueryString));
+				byte[] body = Encoding.UTF8.GetBytes(Answer(context.Request.QueryString, Form(context.Request)));
 				context.Response.ContentType = body.Length > 0 && body[0] == '<' ? "text/html; charset=utf-8" : "text/plain; charset=utf-8";
 				context.Response.KeepAlive = false;
 				context.Response.ContentLength64 = body.Length;
@@ -66,9 +67,25 @@ namespace WebServerStandIn
 		}
 
 		/// <summary>
-		/// The answer to one request; a line of "0" where there is nothing.
+		/// The fields of a form-encoded request body (loginServer posts its password so).
 		/// </summary>
-		private string Answer(NameValueCollection q)
+		private static NameValueCollection Form(HttpListenerRequest request)
+		{
+			var form = new NameValueCollection();
+			if (!request.HasEntityBody) return form;
+			using (var reader = new StreamReader(request.InputStream, request.ContentEncoding))
+				foreach (string pair in reader.ReadToEnd().Split('&'))
+				{
+					int eq = pair.IndexOf('=');
+					if (eq > 0) form[WebUtility.UrlDecode(pair.Substring(0, eq))] = WebUtility.UrlDecode(pair.Substring(eq + 1));
+				}
+			return form;
+		}
+
+		/// <summary>
+		/// The answer to one request (q its query string, form its body's fields); a line of "0" where there is nothing.
+		/// </summary>
+		private string Answer(NameValueCollection q, NameValueCollection form)
 		{
 			string operation = q["operation"] ?? "";
 			lock (logins)
@@ -79,7 +96,7 @@ namespace WebServerStandIn
 				{
 					case "loginServer":
 						logins.RemoveAll(l => l.Company == q["company_id"] && l.Name == q["computer_name"]);
-						login = new Login { Id = ++lastId, Company = q["company_id"], Name = q["computer_name"], Ip = q["computer_ip"], Password = q["password"] };
+						login = new Login { Id = ++lastId, Company = q["company_id"], Name = q["computer_name"], Ip = q["computer_ip"], Password = form["password"] };
 						logins.Add(login);
 						Console.WriteLine("loginServer: {0} ({1}) has id {2}", login.Name, login.Ip, login.Id);
 						return login.Id.ToString();
