@@ -471,6 +471,11 @@ Partial Public Class frmMain
             tmrDownloadSW.Enabled = True
         End If
 
+        Application.DoEvents()
+        Do While message_sent = True And (isDeviceConnected Or connectedToRemoteComputer)
+            Application.DoEvents()
+            limit += 1
+        Loop
 
         WriteMessage(LocRM.GetString("strFinished"), True)
     End Sub
@@ -499,6 +504,7 @@ Partial Public Class frmMain
 
     Private Function saveToFile() As Boolean
         Try
+            sayac = 0
 W:          While 1
                 dlgSave.Filter = "PRM " & LocRM.GetString("strFiles") & "(*.prm)|*.prm"
                 dlgSave.ShowDialog()
@@ -529,6 +535,8 @@ W:          While 1
                 For i = 0 To UBound(toplamBuf, 1)
                     If toplamBuf(i) = eepromCheck(i) Then
                         saveToFileCheck(i) = True
+                    Else
+                        saveToFileCheck(i) = False
                     End If
                 Next
 

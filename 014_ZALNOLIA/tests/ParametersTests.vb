@@ -76,6 +76,58 @@ Public Class ParametersTests
         Assert.Equal(230, CDbl(Box(form, "txtgen0").Text))
     End Sub
 
+    <Fact>
+    Public Sub PrmFileSavesEachTime()
+        LoadImage()
+        ' The 1.5 s check after each write is the program's own; five saves in a row each succeed.
+        For n = 1 To 5
+            mainForm.dlgSave.FileName = Path.Combine(Path.GetTempPath(), "zal" & Guid.NewGuid.ToString("N") & ".prm")
+            Answer("")
+            Assert.True(Run(mainForm, "saveToFile"))
+            File.Delete(mainForm.dlgSave.FileName)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The device stand-in answers each memory read the download timer sends (obuf), its answer going into inbuf as the
+    ''' serial read leaves it: downloadParameters returns once both the program image and the EEPROM are read.
+    ''' </summary>
+    <Fact>
+    Public Sub DownloadParametersReturnsWithTheProgramAndTheEepromRead()
+        Dim field = Function(o As Object, name As String) o.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o)
+        Dim device As New DeviceStandIn.Device(Nothing,
+            Sub(reply)
+                Dim inbuf() As Byte = field(mainForm, "inbuf")
+                Dim inwpt As Integer = field(mainForm, "inwpt")
+                For Each b In reply
+                    inbuf(inwpt) = b
+                    inwpt = (inwpt + 1) Mod inbuf.Length
+                Next
+                mainForm.GetType.GetField("inwpt", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(mainForm, inwpt)
+            End Sub)
+        Dim asked As Integer = -1
+        Dim answer As Timers.ElapsedEventHandler =
+            Sub()
+                If Not CBool(field(mainForm, "message_sent")) OrElse mainForm.partNo = asked Then Return
+                asked = mainForm.partNo
+                Dim obuf() As Byte = field(mainForm, "obuf")
+                Dim frame() As Byte = {&HAA, 2, &HFF, &HFD, &H35, obuf(0), obuf(1)}
+                Array.ForEach(frame.Concat({CByte(frame.Sum(Function(b) CInt(b)) Mod 256)}).ToArray(), AddressOf device.Take)
+            End Sub
+        AddHandler mainForm.tmrDownloadSW.Elapsed, answer
+        isDeviceConnected = True
+        Try
+            mainForm.downloadParameters()
+            Assert.False(field(mainForm, "message_sent"))
+            Assert.Equal(CType(field(device, "eeprom"), Byte()), eepromBuf)
+            Assert.Equal(CType(field(device, "image"), Byte()), programBuf.Take(7 * 64))
+        Finally
+            isDeviceConnected = False
+            RemoveHandler mainForm.tmrDownloadSW.Elapsed, answer
+            mainForm.tmrDownloadSW.Enabled = False
+        End Try
+    End Sub
+
     <Theory>
     <InlineData("1111", 1)>
     <InlineData("2222", 2)>
