@@ -140,7 +140,9 @@ Partial Public Class frmMain
             pktstate = 0
 
         Catch ex As Exception
-
+            ' The frame that failed is dropped: the parser waits for the next AA.
+            state = 0
+            WriteMessage(" Invalid parameter set in tmrRecieveData: " & ex.Message, True)
         End Try
     End Sub
 
