@@ -140,7 +140,9 @@ Partial Public Class frmMain
             pktstate = 0
 
         Catch ex As Exception
-
+            ' The frame that failed is dropped: the parser waits for the next AA.
+            state = 0
+            WriteMessage(" Invalid parameter set in tmrRecieveData: " & ex.Message, True)
         End Try
     End Sub
 
@@ -206,11 +208,17 @@ Partial Public Class frmMain
                 addresslist = result.AddressList
 
                 If addresslist(0).ToString <> "" Then
-                    request = WebRequest.Create("http://" + webServer + "?operation=loginServer&company_id=" + company_id + "&computer_name=" + GetHostName + "&computer_ip=" + addresslist(0).ToString + "&password=" + getDecrypted(networkPassword))
+                    request = WebRequest.Create("http://" + webServer + "?operation=loginServer&company_id=" + company_id + "&computer_name=" + GetHostName + "&computer_ip=" + addresslist(0).ToString)
                     proxy = New WebProxy("myproxy", 80)
                     proxy.BypassProxyOnLocal = True
                     request.Proxy = proxy
                     request.Proxy = System.Net.WebRequest.DefaultWebProxy
+                    ' The password goes in the form-encoded body, not in the address.
+                    request.Method = "POST"
+                    request.ContentType = "application/x-www-form-urlencoded"
+                    Using body As New StreamWriter(request.GetRequestStream)
+                        body.Write("password=" + Uri.EscapeDataString(getDecrypted(networkPassword)))
+                    End Using
 
                     response = request.GetResponse.GetResponseStream
                     readStream = New StreamReader(response)
@@ -234,6 +242,7 @@ Partial Public Class frmMain
                 End If
             End If
         Catch ex As Exception
+            readStream?.Close()
             WriteMessage(" Invalid parameter set in connectToWebServer: " & ex.Message, True)
         End Try
     End Sub
@@ -297,9 +306,10 @@ Partial Public Class frmMain
 
             responseText = ""
             responseText = (readStream.ReadLine())
+            readStream.Close()
             responseArray = Split(responseText, "|")
             password = responseArray(0)
-            remoteServerId = responseArray(1)
+            remoteServerId = If(UBound(responseArray) >= 1, responseArray(1), "0")
         Else
             MsgBox(LocRM.GetString("errWebIpError"))
             sbpStatus.Text = LocRM.GetString("errWebServerConErr")
@@ -367,6 +377,7 @@ Partial Public Class frmMain
                     data += responseText
                 End If
             Loop
+            readStream.Close()
         Else
             MsgBox(LocRM.GetString("errWebIpError"))
             sbpStatus.Text = LocRM.GetString("errWebServerConErr")
@@ -462,6 +473,11 @@ Partial Public Class frmMain
             tmrDownloadSW.Enabled = True
         End If
 
+        Application.DoEvents()
+        Do While message_sent = True And (isDeviceConnected Or connectedToRemoteComputer)
+            Application.DoEvents()
+            limit += 1
+        Loop
 
         WriteMessage(LocRM.GetString("strFinished"), True)
     End Sub
@@ -490,6 +506,7 @@ Partial Public Class frmMain
 
     Private Function saveToFile() As Boolean
         Try
+            sayac = 0
 W:          While 1
                 dlgSave.Filter = "PRM " & LocRM.GetString("strFiles") & "(*.prm)|*.prm"
                 dlgSave.ShowDialog()
@@ -520,6 +537,8 @@ W:          While 1
                 For i = 0 To UBound(toplamBuf, 1)
                     If toplamBuf(i) = eepromCheck(i) Then
                         saveToFileCheck(i) = True
+                    Else
+                        saveToFileCheck(i) = False
                     End If
                 Next
 

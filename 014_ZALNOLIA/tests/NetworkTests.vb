@@ -6,6 +6,7 @@ Imports System.Reflection
 Imports System.Runtime.Remoting.Messaging
 Imports System.Runtime.Remoting.Proxies
 Imports System.Text
+Imports System.Threading.Tasks
 Imports ZALNOLIA
 
 ''' <summary>
@@ -60,9 +61,9 @@ Public Class NetworkTests
         webServer.Start()
     End Sub
 
-    Private Sub Run(name As String, ParamArray args As Object())
-        GetType(frmMain).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, args)
-    End Sub
+    Private Function Run(name As String, ParamArray args As Object()) As Object
+        Return GetType(frmMain).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, args)
+    End Function
 
     ''' <summary>
     ''' The device's bytes arrive on the serial port and the poll timer reads them.
@@ -103,7 +104,8 @@ Public Class NetworkTests
     Public Sub LanClientGetsTheDeviceBytesAndThePasswordAndItsBytesGoToTheDevice()
         Open("networkenable", "SendInfinternet")
         Using client As New TcpClient("127.0.0.1", 60)
-            Send(client, "askForPassword|")
+            ' The client logs in with the network password; asked for it then, the server answers it back.
+            Send(client, "npw:" & modFunctions.getEncrypted(modFunctions.networkPassword) & "|askForPassword|")
             Assert.Equal("npw:" & modFunctions.getEncrypted(modFunctions.networkPassword) & "|", ReadUntil(client, "|"))
             DeviceSends({&HAA, 2, &HFD, 0, &H34, 16, 0, 237})
             Assert.StartsWith("170|2|253|0|52|16|0|237|", ReadUntil(client, "237|"))
@@ -113,11 +115,24 @@ Public Class NetworkTests
     End Sub
 
     <Fact>
+    Public Sub LanClientWithoutThePasswordGetsNoPasswordAndReachesNoDevice()
+        Open("networkenable", "SendInfinternet")
+        Using client As New TcpClient("127.0.0.1", 60)
+            ' Not logged in (a wrong password), the client is not answered and its commands and bytes are dropped.
+            Send(client, "askForPassword|npw:1234|message_memory_read|170|2|255|253|53|16|0|237|")
+            Threading.Thread.Sleep(500)
+            Assert.Equal(0, client.Available)
+            Assert.Equal("", modFunctions.clientIP)
+            Assert.Equal("", Written())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ClientMessagesArePipeSeparatedCommandsAndBytes()
         Open("networkenable", "SendInfinternet")
         Using client As New TcpClient("127.0.0.1", 60)
             ' Bytes between obufStart and obufEnd fill the frame buffer; a piece without its closing "|" is dropped.
-            Send(client, "obufStart|1|2|obufEnd|5|7")
+            Send(client, "npw:" & modFunctions.getEncrypted(modFunctions.networkPassword) & "|obufStart|1|2|obufEnd|5|7")
             Assert.True(WaitFor(Function() Written() = "5"))
             Dim obuf = CType(GetType(frmMain).GetField("obuf", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), Byte())
             Assert.Equal({1, 2, 0}, obuf.Take(3).Select(Function(b) CInt(b)))
@@ -139,6 +154,7 @@ Public Class NetworkTests
         StartWeb("2.021")
         Open()
         modFunctions.webServer = Web
+        modFunctions.networkPassword = modFunctions.getEncrypted("1234")
         modFunctions.SendInfintern = True
         For i = 1 To 10
             Run("tmrInternetModem_Tick", Nothing, EventArgs.Empty)
@@ -146,6 +162,14 @@ Public Class NetworkTests
         Assert.NotEqual(0, modFunctions.serverId)
         Dim client As New WebClient
         Assert.StartsWith(Dns.GetHostName() & "|", client.DownloadString("http://" & Web & "?operation=loginClient&company_id=" & modFunctions.company_id))
+        ' The login's password went in its body, not in its address. Each answer is closed: asking again does not
+        ' wait for a free connection.
+        For i = 1 To 3
+            Dim asked = Task.Run(Function() Run("askForPassword", modFunctions.company_id, Dns.GetHostName()))
+            Assert.True(asked.Wait(5000))
+            Assert.Equal("1234", asked.Result)
+        Next
+        Assert.Equal(modFunctions.serverId, modFunctions.remoteServerId)
         DeviceSends({&HAA, 2, &HFD, 0, &H34, 16, 0, 237})
         For i = 1 To 10
             Run("tmrInternetModem_Tick", Nothing, EventArgs.Empty)
