@@ -54,25 +54,25 @@ Partial Public Class frmMain
         myKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC")
         If myKey.GetValue("l_tr", 0) Then
             Threading.Thread.CurrentThread.CurrentUICulture = New CultureInfo("tr")
-            myKey.Close()
             ' reg_language is a suffix: empty for Turkish, "_en" or "_de". If no flag is set it
             ' keeps its earlier value.
             reg_language = ""
         End If
+        myKey.Close()
         Dim objKey As RegistryKey
         objKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC")
         If objKey.GetValue("l_en", 0) Then
             Threading.Thread.CurrentThread.CurrentUICulture = New CultureInfo("en")
-            objKey.Close()
             reg_language = "_en"
         End If
+        objKey.Close()
         Dim myObjKey As RegistryKey
         myObjKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC")
         If myObjKey.GetValue("l_de", 0) Then
             Threading.Thread.CurrentThread.CurrentUICulture = New CultureInfo("de")
-            myObjKey.Close()
             reg_language = "_de"
         End If
+        myObjKey.Close()
 
         InitializeComponent()
     End Sub

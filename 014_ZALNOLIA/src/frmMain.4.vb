@@ -489,6 +489,7 @@ Partial Public Class frmMain
             ' The report file is created once, with a header naming three pipe-separated columns.
             ' An existing file is left as it is.
             If File.Exists("reports/report.txt") = False Then
+                Directory.CreateDirectory("reports")
                 ' Create a new file     
                 Dim reportStream As FileStream = File.Create("reports/report.txt")
 
@@ -517,7 +518,7 @@ Partial Public Class frmMain
             Dim objNewForm As New frmShowGauges
 
             Dim regKey As Microsoft.Win32.RegistryKey
-            regKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\\NORBETEC", True)
+            regKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC")
 
 
             Dim tempInt As Boolean

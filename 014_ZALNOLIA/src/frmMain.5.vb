@@ -586,6 +586,7 @@ errHndl:
                     db_row("language") = language
                 Next
                 db_instance.AcceptChanges()
+                db_instance.WriteXml("J89Y01A.xml")
             End If
             db_instance.Clear()
             db_instance = Nothing

@@ -334,6 +334,7 @@ Partial Public Class frmMain
                     dr("version") = Replace(swVersion2, ",", ".")
                 Next
                 ds.AcceptChanges()
+                ds.WriteXml("J89Y01A.xml")
             End If
 
             ds.Clear()

@@ -8,8 +8,6 @@ Imports System.Drawing.Printing
 Public Class PrintTests
     Public Sub New()
         Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
-        ' init stops before it makes LocRM when it cannot write reports/report.txt.
-        Directory.CreateDirectory("reports")
     End Sub
 
     ''' <summary>Runs click and answers the first modal dialog it opens: Yes to a message box, else OK.</summary>
