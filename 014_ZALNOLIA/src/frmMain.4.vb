@@ -140,6 +140,9 @@ Partial Public Class frmMain
 
             End If
         Catch ex As Exception
+            ' A busy or absent port: the user is told, and Connect can be pressed again.
+            MsgBox(LocRM.GetString("errNotConnected") & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+            btnConnect.Enabled = True
         End Try
     End Sub
 

@@ -395,6 +395,8 @@ Partial Public Class frmMain
     Private Sub btnConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConnect.Click
         If btnLocal.Checked Then
             openPort()
+            ' openPort has told the user when the port did not open; nothing is shown as connected.
+            If Not SerialPortOne.IsOpen Then Exit Sub
 
             btnConnect.Enabled = False
             btnDisconnect.Enabled = True
@@ -414,6 +416,7 @@ Partial Public Class frmMain
             ' Interval in milliseconds.
             tmrDownloadSW.Interval = 500
             openPort()
+            If Not SerialPortOne.IsOpen Then Exit Sub
             connectedToRemoteComputer = True 'modified in open port
             grpModem.Enabled = True
             btnConnect.Enabled = False

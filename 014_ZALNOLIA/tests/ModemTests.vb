@@ -91,4 +91,23 @@ Public Class ModemTests
         Assert.Equal("Karsiyaka", Station("5550002").Element("alan").Value)
         Assert.Equal("3", Station("5550003").Attribute("no").Value)
     End Sub
+
+    ''' <summary>Connect with nothing on the port: the user is told, and Connect can be pressed again.</summary>
+    <Fact>
+    Public Sub ConnectWithoutThePortSaysSoAndCanBePressedAgain()
+        File.Delete("COM1")
+        form.btnModem.Checked = True
+        Dim told As Boolean
+        Dim closer As New Timer With {.Interval = 200, .Enabled = True}
+        AddHandler closer.Tick, Sub()
+                                    For Each box As Form In Application.OpenForms.OfType(Of Form).Where(Function(f) f.Modal).ToList
+                                        told = True
+                                        box.DialogResult = DialogResult.OK
+                                    Next
+                                End Sub
+        form.btnConnect.PerformClick()
+        closer.Dispose()
+        Assert.True(told)
+        Assert.True(form.btnConnect.Enabled And Not form.btnDisconnect.Enabled)
+    End Sub
 End Class
