@@ -322,11 +322,11 @@ Partial Public Class frmMain
                             If clientIP = "" Or clientIP = Nothing Then
                                 ' Each byte is forwarded as its decimal value followed by "|", so
                                 ' &HAA goes out as "170|". An empty clientIP sends to every
-                                ' client, otherwise only that client gets it.
+                                ' client, otherwise only that client gets it, while it is still connected.
                                 server.SendToAllClients(CStr(recieveHandler) & "|")
                             Else
 
-                                server.GetClient(clientIP).SendText(CStr(recieveHandler) & "|")
+                                server.GetClient(clientIP)?.SendText(CStr(recieveHandler) & "|")
                             End If
                         End If
 

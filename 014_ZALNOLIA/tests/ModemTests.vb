@@ -92,6 +92,24 @@ Public Class ModemTests
         Assert.Equal("3", Station("5550003").Attribute("no").Value)
     End Sub
 
+    ''' <summary>A network client that asked for the device's bytes and left: they still come in over the modem.</summary>
+    <Fact>
+    Public Sub ValuesComeInAfterTheNetworkClientThatAskedForThemLeft()
+        Connect()
+        Dim device As Process = Start("mono", "DeviceStandIn.exe device.pty")
+        networkEnable = True
+        clientIP = "192.0.2.1"
+        Try
+            generatorVoltagePhaseU = 0
+            form.btnCall.PerformClick()
+            Wait(Function() generatorVoltagePhaseU > 200)
+            form.btnDisconnect.PerformClick()
+        Finally
+            clientIP = ""
+            device.Kill()
+        End Try
+    End Sub
+
     ''' <summary>Connect with nothing on the port: the user is told, and Connect can be pressed again.</summary>
     <Fact>
     Public Sub ConnectWithoutThePortSaysSoAndCanBePressedAgain()
