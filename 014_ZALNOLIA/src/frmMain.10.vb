@@ -315,7 +315,8 @@ Partial Public Class frmMain
 
     Private Sub cmdDownload_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDownload.Click
         dlgOpen.Filter = "BIN " & LocRM.GetString("strFiles") & "(*.BIN)|*.bin"
-        dlgOpen.ShowDialog()
+        ' A cancelled dialog keeps the file name chosen before, so only OK goes on to the download.
+        If dlgOpen.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         DATA_NAME = dlgOpen.FileName
         ' Exits when no file was chosen. The memory-write text and downloadSoftware run only after
         ' this check.

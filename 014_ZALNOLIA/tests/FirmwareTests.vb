@@ -33,7 +33,19 @@ Public Class FirmwareTests
         Tick(form)
         Assert.False(form.tmrRecieveData.Enabled)
         form.dlgOpen.FileName = Path.GetFullPath("firmware.bin")
-        PrintTests.AcceptingDialog(AddressOf form.cmdDownload.PerformClick)
+        Download(form, True)
+    End Sub
+
+    ''' <summary>Clicks Download and presses its file dialog's Open (open) or Cancel button.</summary>
+    Private Shared Sub Download(ByVal form As ZALNOLIA.frmMain, ByVal open As Boolean)
+        Dim t As New Timer With {.Interval = 300, .Enabled = True}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If f.Modal Then t.Stop() : Call If(open, f.AcceptButton, f.CancelButton).PerformClick() : Exit For
+                               Next
+                           End Sub
+        form.cmdDownload.PerformClick()
+        t.Dispose()
     End Sub
 
     <Fact>
@@ -92,6 +104,17 @@ Public Class FirmwareTests
             Tick(form)
             Assert.False(form.tmrDownloadSW.Enabled)
             Assert.True(form.tmrRecieveData.Enabled)
+        End Using
+    End Sub
+
+    ''' <summary>Download chosen once, then the file dialog cancelled: nothing is sent.</summary>
+    <Fact>
+    Public Sub CancelledFileDialogDownloadsNothing()
+        Using form As New ZALNOLIA.frmMain
+            form.Show()
+            form.dlgOpen.FileName = Path.GetFullPath("firmware.bin")
+            Download(form, False)
+            Assert.False(CBool(Field(form, "message_sent")))
         End Using
     End Sub
 End Class
