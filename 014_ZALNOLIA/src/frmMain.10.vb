@@ -248,9 +248,12 @@ Partial Public Class frmMain
 
         printFont = New Font("Courier New", 10)
 
-        PrintDocument1.Print()
-
-        fileToPrint.Close()
+        ' The reader is closed even when printing fails, so the next print can delete the file.
+        Try
+            PrintDocument1.Print()
+        Finally
+            fileToPrint.Close()
+        End Try
 
     End Sub
 
@@ -285,9 +288,9 @@ Partial Public Class frmMain
             count += 1
         End While
 
-        ' A non-Nothing line means the page filled before the file ended. When the file ends
-        ' exactly at the page bottom, one more empty page is requested.
-        If line IsNot Nothing Then
+        ' A non-Nothing line means the page filled; another page is requested only when the file
+        ' has more lines, so a file that ends exactly at the page bottom gets no empty page.
+        If line IsNot Nothing AndAlso fileToPrint.Peek() <> -1 Then
             '// if more lines exist, print another page
             e.HasMorePages = True
         End If
