@@ -533,10 +533,10 @@ Partial Public Class frmMain
             swVersion2 = CStr(regKey.GetValue("s_ver", 0))
             regKey.Close()
 
-            ' swVersion has its dots replaced by commas before CDbl, which parses with the current
-            ' culture. "2.021" becomes "2,021", which reads as 2.021 where a comma is the decimal
-            ' separator.
-            If CDbl(Replace(swVersion, ".", ",")) < CDbl(swVersion2) Then
+            ' Both versions have their dots replaced by commas before CDbl, which parses with the
+            ' current culture. "2.021" becomes "2,021", which reads as 2.021 where a comma is the
+            ' decimal separator.
+            If CDbl(Replace(swVersion, ".", ",")) < CDbl(Replace(swVersion2, ".", ",")) Then
                 updateSWVersion()
             End If
 

@@ -302,15 +302,13 @@ Partial Public Class frmMain
         Dim milis, mins, secs As Integer
         Dim tm As Date
 
-        milis = Now.Millisecond()
+        ' Every field comes from one read of Now, so a call that crosses a second, minute or hour
+        ' boundary does not combine fields from two different instants.
+        tm = Now
+        milis = tm.Millisecond()
 
-        ' Each field comes from its own read of Now, so a call that crosses a second, minute or
-        ' hour boundary can combine fields from two different instants.
-        tm = Now
         secs = milis + (tm.Second() * 1000)
-        tm = Now
         mins = secs + (tm.Minute() * 1000 * 60)
-        tm = Now
 
         instantTmr = mins + (tm.Hour() * 1000 * 60 * 60)
 
@@ -397,7 +395,8 @@ errHndl:
         schMonth = dummy(1)
         schYear = dummy(0)
 
-        daysDiff = CLng(schYear & schMonth & schDay)
+        ' Both dates become day numbers, so their difference is in days across months and years.
+        daysDiff = CLng(DateSerial(schYear, schMonth, schDay).ToOADate)
 
         schYear = CStr(Now.Year)
         schMonth = "00" & CStr(Now.Month)
@@ -408,8 +407,8 @@ errHndl:
         schMonth = schMonth.Substring(schMonth.Length - 2, 2)
         schDay = schDay.Substring(schDay.Length - 2, 2)
 
-        ' today is a yyyymmdd number.
-        today = CLng(schYear & schMonth & schDay)
+        ' today is a day number.
+        today = CLng(DateSerial(schYear, schMonth, schDay).ToOADate)
 
         daysDiff = today - daysDiff
 
@@ -634,6 +633,8 @@ errHndl:
 
 #Region " Windows Notification "
     Private Sub NotifyIconMessage(ByVal message As String, ByVal type As notifyMessage)
+        ' The icon shown before is disposed once the new one has taken its place.
+        Dim oldIcon As Icon = NotifyIcon1.Icon
         Select Case type
             Case notifyMessage.warning
                 ' Icon paths are resolved against the current working directory.
@@ -651,6 +652,7 @@ errHndl:
                 NotifyIcon1.Visible = True
                 NotifyIcon1.Text = message
         End Select
+        If oldIcon IsNot Nothing AndAlso oldIcon IsNot NotifyIcon1.Icon Then oldIcon.Dispose()
     End Sub
 #End Region
 

@@ -126,9 +126,9 @@ Partial Public Class frmMain
 
             firstIndex = InStr(defaultString, "<alarmdefinitions>")
             ' 9 is the length of "</gauges>". Mid takes a length, not an end position: with
-            ' the tag at 500 and "</gauges>" at 900, it copies up to 909 characters starting
-            ' at 500, or fewer if the string ends first.
-            alarmLength = InStr(defaultString, "</gauges>") + 9
+            ' the tag at 500 and "</gauges>" at 900, it copies the 409 characters from 500
+            ' up to and including "</gauges>".
+            alarmLength = InStr(defaultString, "</gauges>") + 9 - firstIndex
             If firstIndex > 0 Then
                 tempFileContents += Mid(defaultString, firstIndex, alarmLength)
             Else

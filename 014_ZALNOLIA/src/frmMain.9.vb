@@ -356,11 +356,11 @@ Partial Public Class frmMain
                 MyDs = Nothing
                 Exit Sub
             End If
-            ' Reached only when a required field is empty. Exceptions are swallowed without a
-            ' message.
+            ' Reached only when a required field is empty. A failure to read or write the list is
+            ' shown with its message.
             MsgBox(LocRM.GetString("strModemFillAll"), MsgBoxStyle.OkOnly)
         Catch er As Exception
-
+            MsgBox(er.Message, MsgBoxStyle.OkOnly)
         End Try
     End Sub
 
