@@ -248,9 +248,12 @@ Partial Public Class frmMain
 
         printFont = New Font("Courier New", 10)
 
-        PrintDocument1.Print()
-
-        fileToPrint.Close()
+        ' The reader is closed even when printing fails, so the next print can delete the file.
+        Try
+            PrintDocument1.Print()
+        Finally
+            fileToPrint.Close()
+        End Try
 
     End Sub
 
@@ -285,9 +288,9 @@ Partial Public Class frmMain
             count += 1
         End While
 
-        ' A non-Nothing line means the page filled before the file ended. When the file ends
-        ' exactly at the page bottom, one more empty page is requested.
-        If line IsNot Nothing Then
+        ' A non-Nothing line means the page filled; another page is requested only when the file
+        ' has more lines, so a file that ends exactly at the page bottom gets no empty page.
+        If line IsNot Nothing AndAlso fileToPrint.Peek() <> -1 Then
             '// if more lines exist, print another page
             e.HasMorePages = True
         End If
@@ -315,7 +318,8 @@ Partial Public Class frmMain
 
     Private Sub cmdDownload_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDownload.Click
         dlgOpen.Filter = "BIN " & LocRM.GetString("strFiles") & "(*.BIN)|*.bin"
-        dlgOpen.ShowDialog()
+        ' A cancelled dialog keeps the file name chosen before, so only OK goes on to the download.
+        If dlgOpen.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         DATA_NAME = dlgOpen.FileName
         ' Exits when no file was chosen. The memory-write text and downloadSoftware run only after
         ' this check.

@@ -140,6 +140,9 @@ Partial Public Class frmMain
 
             End If
         Catch ex As Exception
+            ' A busy or absent port: the user is told, and Connect can be pressed again.
+            MsgBox(LocRM.GetString("errNotConnected") & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+            btnConnect.Enabled = True
         End Try
     End Sub
 
@@ -319,11 +322,11 @@ Partial Public Class frmMain
                             If clientIP = "" Or clientIP = Nothing Then
                                 ' Each byte is forwarded as its decimal value followed by "|", so
                                 ' &HAA goes out as "170|". An empty clientIP sends to every
-                                ' client, otherwise only that client gets it.
+                                ' client, otherwise only that client gets it, while it is still connected.
                                 server.SendToAllClients(CStr(recieveHandler) & "|")
                             Else
 
-                                server.GetClient(clientIP).SendText(CStr(recieveHandler) & "|")
+                                server.GetClient(clientIP)?.SendText(CStr(recieveHandler) & "|")
                             End If
                         End If
 
@@ -489,6 +492,7 @@ Partial Public Class frmMain
             ' The report file is created once, with a header naming three pipe-separated columns.
             ' An existing file is left as it is.
             If File.Exists("reports/report.txt") = False Then
+                Directory.CreateDirectory("reports")
                 ' Create a new file     
                 Dim reportStream As FileStream = File.Create("reports/report.txt")
 
@@ -517,7 +521,7 @@ Partial Public Class frmMain
             Dim objNewForm As New frmShowGauges
 
             Dim regKey As Microsoft.Win32.RegistryKey
-            regKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\\NORBETEC", True)
+            regKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC")
 
 
             Dim tempInt As Boolean
@@ -529,10 +533,10 @@ Partial Public Class frmMain
             swVersion2 = CStr(regKey.GetValue("s_ver", 0))
             regKey.Close()
 
-            ' swVersion has its dots replaced by commas before CDbl, which parses with the current
-            ' culture. "2.021" becomes "2,021", which reads as 2.021 where a comma is the decimal
-            ' separator.
-            If CDbl(Replace(swVersion, ".", ",")) < CDbl(swVersion2) Then
+            ' Both versions have their dots replaced by commas before CDbl, which parses with the
+            ' current culture. "2.021" becomes "2,021", which reads as 2.021 where a comma is the
+            ' decimal separator.
+            If CDbl(Replace(swVersion, ".", ",")) < CDbl(Replace(swVersion2, ".", ",")) Then
                 updateSWVersion()
             End If
 

@@ -126,9 +126,9 @@ Partial Public Class frmMain
 
             firstIndex = InStr(defaultString, "<alarmdefinitions>")
             ' 9 is the length of "</gauges>". Mid takes a length, not an end position: with
-            ' the tag at 500 and "</gauges>" at 900, it copies up to 909 characters starting
-            ' at 500, or fewer if the string ends first.
-            alarmLength = InStr(defaultString, "</gauges>") + 9
+            ' the tag at 500 and "</gauges>" at 900, it copies the 409 characters from 500
+            ' up to and including "</gauges>".
+            alarmLength = InStr(defaultString, "</gauges>") + 9 - firstIndex
             If firstIndex > 0 Then
                 tempFileContents += Mid(defaultString, firstIndex, alarmLength)
             Else
@@ -334,6 +334,7 @@ Partial Public Class frmMain
                     dr("version") = Replace(swVersion2, ",", ".")
                 Next
                 ds.AcceptChanges()
+                ds.WriteXml("J89Y01A.xml")
             End If
 
             ds.Clear()
@@ -394,6 +395,8 @@ Partial Public Class frmMain
     Private Sub btnConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConnect.Click
         If btnLocal.Checked Then
             openPort()
+            ' openPort has told the user when the port did not open; nothing is shown as connected.
+            If Not SerialPortOne.IsOpen Then Exit Sub
 
             btnConnect.Enabled = False
             btnDisconnect.Enabled = True
@@ -413,6 +416,7 @@ Partial Public Class frmMain
             ' Interval in milliseconds.
             tmrDownloadSW.Interval = 500
             openPort()
+            If Not SerialPortOne.IsOpen Then Exit Sub
             connectedToRemoteComputer = True 'modified in open port
             grpModem.Enabled = True
             btnConnect.Enabled = False
