@@ -322,8 +322,11 @@ Partial Public Class frmMain
                             If clientIP = "" Or clientIP = Nothing Then
                                 ' Each byte is forwarded as its decimal value followed by "|", so
                                 ' &HAA goes out as "170|". An empty clientIP sends to every
-                                ' client, otherwise only that client gets it, while it is still connected.
-                                server.SendToAllClients(CStr(recieveHandler) & "|")
+                                ' client that has sent the network password, otherwise only that
+                                ' client gets it, while it is still connected.
+                                For Each host As String In lanClientsIn.Keys
+                                    server.GetClient(host)?.SendText(CStr(recieveHandler) & "|")
+                                Next
                             Else
 
                                 server.GetClient(clientIP)?.SendText(CStr(recieveHandler) & "|")

@@ -11,7 +11,7 @@ Partial Public Class frmMain
 	Inherits System.Windows.Forms.Form
 	Const MAX_FAIL As Int32 = 15 'To avoid hang ups when flash communication problem exists
     ' The LAN clients (by RemoteHost) that sent the network password, "npw:" and it encrypted: only their commands
-    ' and bytes are taken, until they disconnect.
+    ' and bytes are taken, and only they get the device's bytes, until they disconnect.
     Private lanClientsIn As New System.Collections.Concurrent.ConcurrentDictionary(Of String, Boolean)
 	'Variables
 	'================

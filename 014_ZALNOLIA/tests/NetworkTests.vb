@@ -118,12 +118,15 @@ Public Class NetworkTests
     Public Sub LanClientWithoutThePasswordGetsNoPasswordAndReachesNoDevice()
         Open("networkenable", "SendInfinternet")
         Using client As New TcpClient("127.0.0.1", 60)
-            ' Not logged in (a wrong password), the client is not answered and its commands and bytes are dropped.
+            ' Not logged in (a wrong password), the client is not answered, gets no device bytes, and its commands
+            ' and bytes are dropped.
             Send(client, "askForPassword|npw:1234|message_memory_read|170|2|255|253|53|16|0|237|")
             Threading.Thread.Sleep(500)
-            Assert.Equal(0, client.Available)
-            Assert.Equal("", modFunctions.clientIP)
+            Assert.True(String.IsNullOrEmpty(modFunctions.clientIP))
             Assert.Equal("", Written())
+            DeviceSends({&HAA, 2, &HFD, 0, &H34, 16, 0, 237})
+            Threading.Thread.Sleep(300)
+            Assert.Equal(0, client.Available)
         End Using
     End Sub
 
