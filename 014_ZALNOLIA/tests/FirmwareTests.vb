@@ -22,6 +22,20 @@ Public Class FirmwareTests
         Return o.GetType.GetField(name, flags).GetValue(o)
     End Function
 
+    ''' <summary>The device stand-in, its answers going into the form's inbuf as the serial read leaves them.</summary>
+    Friend Shared Function DeviceInto(ByVal form As ZALNOLIA.frmMain) As DeviceStandIn.Device
+        Return New DeviceStandIn.Device(Nothing,
+            Sub(reply)
+                Dim inbuf() As Byte = Field(form, "inbuf")
+                Dim inwpt As Integer = Field(form, "inwpt")
+                For Each b In reply
+                    inbuf(inwpt) = b
+                    inwpt = (inwpt + 1) Mod inbuf.Length
+                Next
+                form.GetType.GetField("inwpt", flags).SetValue(form, inwpt)
+            End Sub)
+    End Function
+
     Private Shared Sub Tick(ByVal form As ZALNOLIA.frmMain)
         GetType(ZALNOLIA.frmMain).GetMethod("tmrDownloadSW_Elapsed", flags).Invoke(form, {Nothing, Nothing})
     End Sub
@@ -52,16 +66,7 @@ Public Class FirmwareTests
     Public Sub DownloadSendsTheBinFilePartByPartToTheDevice()
         Using form As New ZALNOLIA.frmMain
             form.Show()
-            Dim device As New DeviceStandIn.Device(Nothing,
-                Sub(reply)
-                    Dim inbuf() As Byte = Field(form, "inbuf")
-                    Dim inwpt As Integer = Field(form, "inwpt")
-                    For Each b In reply
-                        inbuf(inwpt) = b
-                        inwpt = (inwpt + 1) Mod inbuf.Length
-                    Next
-                    form.GetType.GetField("inwpt", flags).SetValue(form, inwpt)
-                End Sub)
+            Dim device = DeviceInto(form)
             Dim toDevice = Sub(frame As Byte()) Array.ForEach(frame.Concat({CByte(frame.Sum(Function(b) CInt(b)) Mod 256)}).ToArray(), AddressOf device.Take)
             StartDownload(form)
             toDevice({&HAA, 0, &HFF, &HFD, &H39})

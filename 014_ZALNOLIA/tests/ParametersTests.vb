@@ -97,16 +97,7 @@ Public Class ParametersTests
     <Fact>
     Public Sub DownloadParametersReturnsWithTheProgramAndTheEepromRead()
         Dim field = Function(o As Object, name As String) o.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o)
-        Dim device As New DeviceStandIn.Device(Nothing,
-            Sub(reply)
-                Dim inbuf() As Byte = field(mainForm, "inbuf")
-                Dim inwpt As Integer = field(mainForm, "inwpt")
-                For Each b In reply
-                    inbuf(inwpt) = b
-                    inwpt = (inwpt + 1) Mod inbuf.Length
-                Next
-                mainForm.GetType.GetField("inwpt", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(mainForm, inwpt)
-            End Sub)
+        Dim device = FirmwareTests.DeviceInto(mainForm)
         Dim asked As Integer = -1
         Dim answer As Timers.ElapsedEventHandler =
             Sub()
