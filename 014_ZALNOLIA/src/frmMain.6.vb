@@ -529,16 +529,18 @@ qhere:
             Dim i As Int32
             Dim command As String
             Dim incommingBuffStr() As String
+            ' The login token, worked out once for the whole message rather than for each of its pieces.
+            Dim login As String = "npw:" & getEncrypted(networkPassword)
             command = e.ClientSocket.GetArrivedText
 
             incommingBuffStr = Split(command, "|")
 
             For i = LBound(incommingBuffStr) To UBound(incommingBuffStr) - 1
-                If Not lanClientsIn.ContainsKey(e.RemoteHost) AndAlso incommingBuffStr(i) <> "npw:" & getEncrypted(networkPassword) Then Continue For
+                If Not lanClientsIn.ContainsKey(e.RemoteHost) AndAlso incommingBuffStr(i) <> login Then Continue For
 
                 Select Case incommingBuffStr(i)
 
-                    Case "npw:" & getEncrypted(networkPassword) 'The client proves the network password
+                    Case login 'The client proves the network password
                         lanClientsIn(e.RemoteHost) = True
 
                     Case "message_reset" 'Reset the HT720
@@ -566,7 +568,7 @@ qhere:
                         clientIP = e.RemoteHost
 
                     Case "askForPassword"
-                        Me.server.GetClient(e.RemoteHost).SendText("npw:" & getEncrypted(networkPassword) & "|")
+                        Me.server.GetClient(e.RemoteHost).SendText(login & "|")
 
                     Case Else
                         If incommingBuffStr(i) = "obufEnd" Then

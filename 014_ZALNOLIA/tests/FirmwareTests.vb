@@ -18,7 +18,7 @@ Public Class FirmwareTests
         File.WriteAllBytes("firmware.bin", bin)
     End Sub
 
-    Private Shared Function Field(ByVal o As Object, ByVal name As String) As Object
+    Friend Shared Function Field(ByVal o As Object, ByVal name As String) As Object
         Return o.GetType.GetField(name, flags).GetValue(o)
     End Function
 

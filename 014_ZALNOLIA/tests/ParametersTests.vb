@@ -96,14 +96,13 @@ Public Class ParametersTests
     ''' </summary>
     <Fact>
     Public Sub DownloadParametersReturnsWithTheProgramAndTheEepromRead()
-        Dim field = Function(o As Object, name As String) o.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o)
         Dim device = FirmwareTests.DeviceInto(mainForm)
         Dim asked As Integer = -1
         Dim answer As Timers.ElapsedEventHandler =
             Sub()
-                If Not CBool(field(mainForm, "message_sent")) OrElse mainForm.partNo = asked Then Return
+                If Not CBool(FirmwareTests.Field(mainForm, "message_sent")) OrElse mainForm.partNo = asked Then Return
                 asked = mainForm.partNo
-                Dim obuf() As Byte = field(mainForm, "obuf")
+                Dim obuf() As Byte = FirmwareTests.Field(mainForm, "obuf")
                 Dim frame() As Byte = {&HAA, 2, &HFF, &HFD, &H35, obuf(0), obuf(1)}
                 Array.ForEach(frame.Concat({CByte(frame.Sum(Function(b) CInt(b)) Mod 256)}).ToArray(), AddressOf device.Take)
             End Sub
@@ -111,9 +110,9 @@ Public Class ParametersTests
         isDeviceConnected = True
         Try
             mainForm.downloadParameters()
-            Assert.False(field(mainForm, "message_sent"))
-            Assert.Equal(CType(field(device, "eeprom"), Byte()), eepromBuf)
-            Assert.Equal(CType(field(device, "image"), Byte()), programBuf.Take(7 * 64))
+            Assert.False(FirmwareTests.Field(mainForm, "message_sent"))
+            Assert.Equal(CType(FirmwareTests.Field(device, "eeprom"), Byte()), eepromBuf)
+            Assert.Equal(CType(FirmwareTests.Field(device, "image"), Byte()), programBuf.Take(7 * 64))
         Finally
             isDeviceConnected = False
             RemoveHandler mainForm.tmrDownloadSW.Elapsed, answer
