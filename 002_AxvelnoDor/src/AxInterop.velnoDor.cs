@@ -2,9 +2,6 @@ using System;
 using System.Drawing;
 [assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0")]
 
-
-
-
 namespace AxvelnoDor
 {
     
@@ -51,7 +48,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("border", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -59,7 +56,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("border", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -73,7 +70,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("gaugeTitle", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -81,7 +78,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("gaugeTitle", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -95,7 +92,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("drawGreenRegion", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -103,7 +100,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("drawGreenRegion", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -117,7 +114,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("drawUpperRedRegion", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -125,7 +122,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("drawUpperRedRegion", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -139,7 +136,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("drawLowerRedRegion", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -147,7 +144,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("drawLowerRedRegion", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -161,7 +158,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("drawYellowRegion", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -169,7 +166,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("drawYellowRegion", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -187,7 +184,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("maximumValue", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -195,7 +192,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("maximumValue", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -209,7 +206,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("minimumValue", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -217,7 +214,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("minimumValue", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -231,7 +228,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("unitOfMeasure", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -239,7 +236,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("unitOfMeasure", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -258,7 +255,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("greenRegionMinimum", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -266,7 +263,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("greenRegionMinimum", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -280,7 +277,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("greenRegionMaximum", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -288,7 +285,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("greenRegionMaximum", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -302,7 +299,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("upperRedRegionMinimum", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -310,7 +307,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("upperRedRegionMinimum", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -324,7 +321,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("lowerRedRegionMaximum", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -332,7 +329,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("lowerRedRegionMaximum", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -346,7 +343,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("yellowRegionMaximum", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -354,7 +351,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("yellowRegionMaximum", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -368,7 +365,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("yellowRegionMinimum", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -376,7 +373,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("yellowRegionMinimum", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -395,7 +392,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("backgroundColor", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -405,7 +402,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("backgroundColor", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -422,7 +419,7 @@ namespace AxvelnoDor
         {
             get
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("barColor", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
@@ -430,7 +427,7 @@ namespace AxvelnoDor
             }
             set
             {
-                if ((this.ocx == null))
+                if (this.ocx == null)
                 {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("barColor", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
@@ -444,7 +441,7 @@ namespace AxvelnoDor
         /// </summary>
         public virtual void drawGauge(ref object minValue, ref object maxValue, ref object unitOfMeasure)
         {
-            if ((this.ocx == null))
+            if (this.ocx == null)
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("drawGauge", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
@@ -457,7 +454,7 @@ namespace AxvelnoDor
         /// </summary>
         public virtual void setNeedleValue(ref object value)
         {
-            if ((this.ocx == null))
+            if (this.ocx == null)
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("setNeedleValue", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
@@ -470,7 +467,7 @@ namespace AxvelnoDor
         /// </summary>
         public virtual void setGaugeMinimum(ref object value)
         {
-            if ((this.ocx == null))
+            if (this.ocx == null)
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("setGaugeMinimum", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
@@ -483,7 +480,7 @@ namespace AxvelnoDor
         /// </summary>
         public virtual void setGaugeMaximum(ref object value)
         {
-            if ((this.ocx == null))
+            if (this.ocx == null)
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("setGaugeMaximum", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
@@ -496,7 +493,7 @@ namespace AxvelnoDor
         /// </summary>
         public virtual void setUnitOfMeasure(ref string value)
         {
-            if ((this.ocx == null))
+            if (this.ocx == null)
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("setUnitOfMeasure", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
@@ -508,7 +505,7 @@ namespace AxvelnoDor
         /// </summary>
         public virtual void showGaugeType(ref bool show)
         {
-            if ((this.ocx == null))
+            if (this.ocx == null)
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("showGaugeType", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
@@ -521,12 +518,11 @@ namespace AxvelnoDor
         /// </summary>
         public virtual object getGaugeValue()
         {
-            if ((this.ocx == null))
+            if (this.ocx == null)
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("getGaugeValue", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            object retVal = this.ocx.getGaugeValue();
-            return retVal;
+            return this.ocx.getGaugeValue();
         }
         
         /// <summary>
@@ -535,7 +531,7 @@ namespace AxvelnoDor
         /// </summary>
         public virtual void setGreenRegion(ref object minValue, ref object maxValue)
         {
-            if ((this.ocx == null))
+            if (this.ocx == null)
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("setGreenRegion", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
@@ -588,7 +584,7 @@ namespace AxvelnoDor
             {
                 // Every wrapper member depends on this one field being set. Before this runs, and
                 // if it fails, each of them throws rather than calling into the control.
-                this.ocx = ((velnoDor._ctlGauge)(this.GetOcx()));
+                this.ocx = (velnoDor._ctlGauge)this.GetOcx();
             }
             catch (System.Exception)
             {
