@@ -1,11 +1,4 @@
-using System.Runtime.CompilerServices;
-using Microsoft.Win32;
-using System.Windows.Forms;
 using System.Runtime.InteropServices;
-
-using AxHost = System.Windows.Forms.AxHost;
-using COMException = System.Runtime.InteropServices.COMException;
-
 
 namespace AxrenveBex
 {
