@@ -4,7 +4,7 @@ using System.Runtime.InteropServices.ComTypes;
 
 namespace solsaLio
 {
-    internal sealed partial class __ctlGraph_EventProvider : solsaLio.__ctlGraph_Event, IDisposable
+    internal sealed partial class __ctlGraph_EventProvider : __ctlGraph_Event, IDisposable
     {
         private IConnectionPointContainer m_ConnectionPointContainer;
 
@@ -15,18 +15,18 @@ namespace solsaLio
         private void Init()
         {
             IConnectionPoint connectionPoint = null;
-            Guid eventInterfaceId = new Guid(new byte[] { 100, 241, 104, 144, 254, 36, 85, 67, 143, 33, 120, 140, 65, 73, 240, 160 });
+            Guid eventInterfaceId = typeof(__ctlGraph).GUID;
             // A failed lookup throws COMException before the listener list is created.
             m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out connectionPoint);
-            m_ConnectionPoint = (IConnectionPoint)(object)connectionPoint;
+            m_ConnectionPoint = connectionPoint;
             m_aEventSinkHelpers = new ArrayList();
         }
 
-        public __ctlGraph_EventProvider(object TypedObjToAdvise)
+        public __ctlGraph_EventProvider(object eventSource)
         {
             // The cast throws InvalidCastException if the control exposes no connection points;
             // the event lookup waits for Init.
-            m_ConnectionPointContainer = (IConnectionPointContainer)TypedObjToAdvise;
+            m_ConnectionPointContainer = (IConnectionPointContainer)eventSource;
         }
 
         public void Dispose()

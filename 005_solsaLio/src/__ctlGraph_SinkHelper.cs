@@ -1,7 +1,6 @@
 namespace solsaLio
 {
     using System.Runtime.InteropServices;
-    using System.Runtime.InteropServices.ComTypes;
 
     [ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FHidden)]
     public sealed class __ctlGraph_SinkHelper : __ctlGraph

@@ -3,7 +3,6 @@ namespace solsaLio
     using System;
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
-    using System.Runtime.InteropServices.ComTypes;
 
     /// <summary>
     /// Event interfaces are named by full type name, null-separated, with an extra null ending the
