@@ -1,4 +1,5 @@
 namespace minoDor {
+    using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
     
     
@@ -7,9 +8,9 @@ namespace minoDor {
     /// ClassInterfaceType.None means COM sees only the interfaces it implements, with no generated
     /// class interface. FHidden keeps it out of type-library browsers.
     /// </summary>
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden)]
-    public sealed class __ctlGauge_SinkHelper : minoDor.__ctlGauge {
+    [ClassInterface(ClassInterfaceType.None)]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
+    public sealed class __ctlGauge_SinkHelper : __ctlGauge {
         
         /// <summary>
         /// Holds the connection-point cookie for this sink's subscription. The same value must be
@@ -30,107 +31,107 @@ namespace minoDor {
     /// the vtable depend on position. Inserting, removing or reordering members sends calls to the
     /// wrong method.
     /// </summary>
-    [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.GuidAttribute("AC43519D-1CA5-43E8-9750-0FF74AC2A3F3")]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4304)))]
+    [ComImport]
+    [Guid("AC43519D-1CA5-43E8-9750-0FF74AC2A3F3")]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     public interface _ctlGauge {
         
         /// <summary>
         /// Each ref object crosses as an in/out VARIANT. The caller's variables must be assignable
         /// locals, since they hold whatever the component writes back once the call returns.
         /// </summary>
-        [System.Runtime.InteropServices.DispIdAttribute(1610809364)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void drawGauge([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object minValue, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object maxValue, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object unitOfMeasure);
+        [DispId(1610809364)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void drawGauge([In, Out, MarshalAs(UnmanagedType.Struct)] ref object minValue, [In, Out, MarshalAs(UnmanagedType.Struct)] ref object maxValue, [In, Out, MarshalAs(UnmanagedType.Struct)] ref object unitOfMeasure);
         
         /// <summary>
         /// The DispIds are not consecutive, so they must be copied exactly rather than renumbered.
         /// Here 1610809364 is followed by 1610809372.
         /// </summary>
-        [System.Runtime.InteropServices.DispIdAttribute(1610809372)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void setNeedleValue([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object value);
+        [DispId(1610809372)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void setNeedleValue([In, Out, MarshalAs(UnmanagedType.Struct)] ref object value);
         
         /// <summary>
         /// The colour switches take a bool by reference rather than by value. Any value the
         /// component writes back replaces the caller's variable.
         /// </summary>
-        [System.Runtime.InteropServices.DispIdAttribute(1610809373)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void drawUpperRedRegionColor([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref bool value);
+        [DispId(1610809373)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void drawUpperRedRegionColor([In, Out] ref bool value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809374)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void drawLowerRedRegionColor([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref bool value);
+        [DispId(1610809374)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void drawLowerRedRegionColor([In, Out] ref bool value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809375)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void drawGreenRegionColor([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref bool value);
+        [DispId(1610809375)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void drawGreenRegionColor([In, Out] ref bool value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809376)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void drawYellowRegionColor([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref bool value);
+        [DispId(1610809376)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void drawYellowRegionColor([In, Out] ref bool value);
         
         /// <summary>
         /// The region bounds take a plain double by reference, while the gauge limits and
         /// setGreenRegion take VARIANTs. The caller's argument type has to differ accordingly.
         /// </summary>
-        [System.Runtime.InteropServices.DispIdAttribute(1610809377)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void setGreenRegionMaximum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref double value);
+        [DispId(1610809377)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void setGreenRegionMaximum([In, Out] ref double value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809378)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void setGreenRegionMinimum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref double value);
+        [DispId(1610809378)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void setGreenRegionMinimum([In, Out] ref double value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809379)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void setYellowRegionMaximum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref double value);
+        [DispId(1610809379)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void setYellowRegionMaximum([In, Out] ref double value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809380)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void setYellowRegionMinimum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref double value);
+        [DispId(1610809380)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void setYellowRegionMinimum([In, Out] ref double value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809381)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void setUpperRedRegionMinimum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref double value);
+        [DispId(1610809381)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void setUpperRedRegionMinimum([In, Out] ref double value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809382)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void setLowerRedRegionMaximum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref double value);
+        [DispId(1610809382)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void setLowerRedRegionMaximum([In, Out] ref double value);
         
         /// <summary>
         /// The gauge limits are VARIANTs, so any boxed number can be passed. How a non-numeric
         /// value is handled depends on the component.
         /// </summary>
-        [System.Runtime.InteropServices.DispIdAttribute(1610809383)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void setGaugeMinimum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object value);
+        [DispId(1610809383)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void setGaugeMinimum([In, Out, MarshalAs(UnmanagedType.Struct)] ref object value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809384)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void setGaugeMaximum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object value);
+        [DispId(1610809384)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void setGaugeMaximum([In, Out, MarshalAs(UnmanagedType.Struct)] ref object value);
         
         /// <summary>
         /// The unit is marshalled as a BSTR both ways. A null string crosses as a null BSTR, and
         /// the reference may come back pointing to a different string.
         /// </summary>
-        [System.Runtime.InteropServices.DispIdAttribute(1610809385)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void setUnitOfMeasure([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] ref string value);
+        [DispId(1610809385)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void setUnitOfMeasure([In, Out, MarshalAs(UnmanagedType.BStr)] ref string value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809386)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void showGaugeType([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref bool show);
+        [DispId(1610809386)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void showGaugeType([In, Out] ref bool show);
         
         /// <summary>
         /// The result is unboxed from whatever VARIANT type the component returns. A direct
         /// unboxing cast only succeeds when it names that exact type; for example, a boxed float
         /// cast to double throws.
         /// </summary>
-        [System.Runtime.InteropServices.DispIdAttribute(1610809387)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)]
+        [DispId(1610809387)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [return: MarshalAs(UnmanagedType.Struct)]
         object getGaugeValue();
         
         /// <summary>
@@ -138,9 +139,9 @@ namespace minoDor {
         /// setGreenRegionMaximum. Both arguments are in/out VARIANTs and may be rewritten by the
         /// component.
         /// </summary>
-        [System.Runtime.InteropServices.DispIdAttribute(1610809388)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        void setGreenRegion([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object minValue, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object maxValue);
+        [DispId(1610809388)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        void setGreenRegion([In, Out, MarshalAs(UnmanagedType.Struct)] ref object minValue, [In, Out, MarshalAs(UnmanagedType.Struct)] ref object maxValue);
     }
 
     /// <summary>
@@ -149,92 +150,92 @@ namespace minoDor {
     /// NUL-separated list of event source interfaces, and the trailing double NUL ends the list.
     /// Renaming __ctlGauge without updating this string breaks event hookup.
     /// </summary>
-    [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(32)))]
-    [System.Runtime.InteropServices.GuidAttribute("673FFDF2-742E-463A-86A7-9E8938E7ADC8")]
-    [System.Runtime.InteropServices.ComSourceInterfacesAttribute("minoDor.__ctlGauge\0\0")]
+    [ComImport]
+    [ClassInterface(ClassInterfaceType.None)]
+    [TypeLibType(TypeLibTypeFlags.FControl)]
+    [Guid("673FFDF2-742E-463A-86A7-9E8938E7ADC8")]
+    [ComSourceInterfaces("minoDor.__ctlGauge\0\0")]
     public class ctlGaugeClass : _ctlGauge, ctlGauge, __ctlGauge_Event {
         
         /// <summary>
         /// Each DispId here must equal the one on the matching _ctlGauge member. Otherwise
         /// late-bound calls reach a different method than early-bound ones.
         /// </summary>
-        [System.Runtime.InteropServices.DispIdAttribute(1610809364)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void drawGauge([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object minValue, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object maxValue, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object unitOfMeasure);
+        [DispId(1610809364)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void drawGauge([In, Out, MarshalAs(UnmanagedType.Struct)] ref object minValue, [In, Out, MarshalAs(UnmanagedType.Struct)] ref object maxValue, [In, Out, MarshalAs(UnmanagedType.Struct)] ref object unitOfMeasure);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809372)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void setNeedleValue([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object value);
+        [DispId(1610809372)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void setNeedleValue([In, Out, MarshalAs(UnmanagedType.Struct)] ref object value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809373)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void drawUpperRedRegionColor([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref bool value);
+        [DispId(1610809373)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void drawUpperRedRegionColor([In, Out] ref bool value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809374)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void drawLowerRedRegionColor([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref bool value);
+        [DispId(1610809374)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void drawLowerRedRegionColor([In, Out] ref bool value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809375)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void drawGreenRegionColor([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref bool value);
+        [DispId(1610809375)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void drawGreenRegionColor([In, Out] ref bool value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809376)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void drawYellowRegionColor([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref bool value);
+        [DispId(1610809376)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void drawYellowRegionColor([In, Out] ref bool value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809377)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void setGreenRegionMaximum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref double value);
+        [DispId(1610809377)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void setGreenRegionMaximum([In, Out] ref double value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809378)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void setGreenRegionMinimum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref double value);
+        [DispId(1610809378)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void setGreenRegionMinimum([In, Out] ref double value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809379)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void setYellowRegionMaximum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref double value);
+        [DispId(1610809379)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void setYellowRegionMaximum([In, Out] ref double value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809380)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void setYellowRegionMinimum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref double value);
+        [DispId(1610809380)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void setYellowRegionMinimum([In, Out] ref double value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809381)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void setUpperRedRegionMinimum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref double value);
+        [DispId(1610809381)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void setUpperRedRegionMinimum([In, Out] ref double value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809382)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void setLowerRedRegionMaximum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref double value);
+        [DispId(1610809382)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void setLowerRedRegionMaximum([In, Out] ref double value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809383)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void setGaugeMinimum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object value);
+        [DispId(1610809383)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void setGaugeMinimum([In, Out, MarshalAs(UnmanagedType.Struct)] ref object value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809384)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void setGaugeMaximum([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object value);
+        [DispId(1610809384)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void setGaugeMaximum([In, Out, MarshalAs(UnmanagedType.Struct)] ref object value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809385)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void setUnitOfMeasure([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] ref string value);
+        [DispId(1610809385)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void setUnitOfMeasure([In, Out, MarshalAs(UnmanagedType.BStr)] ref string value);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809386)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void showGaugeType([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref bool show);
+        [DispId(1610809386)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void showGaugeType([In, Out] ref bool show);
         
-        [System.Runtime.InteropServices.DispIdAttribute(1610809387)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)]
+        [DispId(1610809387)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [return: MarshalAs(UnmanagedType.Struct)]
         public virtual extern object getGaugeValue();
         
         /// <summary>
         /// Same in/out VARIANT rules as the interface member. Both bounds are copied back into the
         /// caller's variables after the call.
         /// </summary>
-        [System.Runtime.InteropServices.DispIdAttribute(1610809388)]
-	    [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        public virtual extern void setGreenRegion([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object minValue, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object maxValue);
+        [DispId(1610809388)]
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void setGreenRegion([In, Out, MarshalAs(UnmanagedType.Struct)] ref object minValue, [In, Out, MarshalAs(UnmanagedType.Struct)] ref object maxValue);
     }
 }
