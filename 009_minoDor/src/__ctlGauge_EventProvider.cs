@@ -1,58 +1,39 @@
 namespace minoDor {
     using System;
-    using System.Runtime.InteropServices;
     using System.Collections;
+    using System.Runtime.InteropServices.ComTypes;
 
-    internal sealed partial class __ctlGauge_EventProvider : System.IDisposable, __ctlGauge_Event {
-        private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer;
-        private System.Collections.ArrayList m_aEventSinkHelpers;
-        private System.Runtime.InteropServices.ComTypes.IConnectionPoint m_ConnectionPoint;
+    internal sealed partial class __ctlGauge_EventProvider : IDisposable, __ctlGauge_Event {
+        private IConnectionPointContainer m_ConnectionPointContainer;
+        private ArrayList m_aEventSinkHelpers;
+        private IConnectionPoint m_ConnectionPoint;
         
         private void Init() {
-            System.Runtime.InteropServices.ComTypes.IConnectionPoint t = null;
-            System.Guid g;
-            byte[] buffer = new byte[16];
-            buffer[0] = ((byte)(71));
-            buffer[1] = ((byte)(145));
-            buffer[2] = ((byte)(85));
-            buffer[3] = ((byte)(250));
-            buffer[4] = ((byte)(251));
-            buffer[5] = ((byte)(11));
-            buffer[6] = ((byte)(216));
-            buffer[7] = ((byte)(70));
-            buffer[8] = ((byte)(183));
-            buffer[9] = ((byte)(100));
-            buffer[10] = ((byte)(210));
-            buffer[11] = ((byte)(97));
-            buffer[12] = ((byte)(1));
-            buffer[13] = ((byte)(71));
-            buffer[14] = ((byte)(24));
-            buffer[15] = ((byte)(84));
-            // The Guid(byte[]) constructor needs exactly 16 bytes; the result names the event
-            // interface whose connection point is requested.
-            g = new System.Guid(buffer);
-            m_ConnectionPointContainer.FindConnectionPoint(ref g, out t);
-            m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(t));
+            IConnectionPoint connectionPoint = null;
+            // The GUID names the event interface whose connection point is requested.
+            Guid eventInterfaceId = typeof(__ctlGauge).GUID;
+            m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out connectionPoint);
+            m_ConnectionPoint = connectionPoint;
             // The sink list is created only after the lookup succeeds, so a failed lookup leaves
             // it unset.
-            m_aEventSinkHelpers = new System.Collections.ArrayList();
+            m_aEventSinkHelpers = new ArrayList();
         }
         
         /// <summary>
         ///A constructor used when the event provider was created by the type that
         ///fires the events
         ///</summary>
-        public __ctlGauge_EventProvider(object oInstanceWithEvents) {
+        public __ctlGauge_EventProvider(object eventSource) {
             // The cast throws InvalidCastException when the object is not a connection point
             // container, so a wrong instance fails here, not later in Init.
-            m_ConnectionPointContainer = ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(oInstanceWithEvents));
+            m_ConnectionPointContainer = (IConnectionPointContainer)eventSource;
         }
         
         public void Dispose() {
             this.Finalize();
             // Cleanup already ran above, so the finalizer is suppressed to keep it from running
             // twice.
-            System.GC.SuppressFinalize(this);
+            GC.SuppressFinalize(this);
         }
     }
 }
