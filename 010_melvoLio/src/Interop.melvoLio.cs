@@ -1,32 +1,31 @@
 namespace melvoLio
 {
     using System;
-    using System.Runtime.InteropServices;
+    using System.Collections;
+    using System.Runtime.InteropServices.ComTypes;
 
     internal sealed partial class __ctlGauge_EventProvider : __ctlGauge_Event, IDisposable
     {
-        private System.Collections.ArrayList m_aEventSinkHelpers = null;
-        private System.Runtime.InteropServices.ComTypes.IConnectionPoint m_ConnectionPoint = null;
-        private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer = null;
+        private ArrayList m_aEventSinkHelpers = null;
+        private IConnectionPoint m_ConnectionPoint = null;
+        private IConnectionPointContainer m_ConnectionPointContainer = null;
 
         private void Init()
         {
-            System.Runtime.InteropServices.ComTypes.IConnectionPoint point;
-            System.Guid riid = new System.Guid(new byte[] {
-                0xad, 220, 0xda, 0x49, 0xe1, 0x3d, 0x37, 0x47, 0xb7, 0x3f, 180, 0x58, 90, 0x18, 0xb5, 0x39
-             });
+            IConnectionPoint connectionPoint;
+            Guid eventInterfaceId = typeof(__ctlGauge).GUID;
             // Fails with an exception if the component exposes no connection point for this
             // interface.
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref riid, out point);
-            this.m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)point;
-            this.m_aEventSinkHelpers = new System.Collections.ArrayList();
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out connectionPoint);
+            this.m_ConnectionPoint = connectionPoint;
+            this.m_aEventSinkHelpers = new ArrayList();
         }
 
-        public __ctlGauge_EventProvider(object RCW)
+        public __ctlGauge_EventProvider(object eventSource)
         {
             // The cast throws if the object is not a connection point container; the connection
             // point itself is looked up later, in Init.
-            this.m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)RCW;
+            this.m_ConnectionPointContainer = (IConnectionPointContainer)eventSource;
         }
 
         public void Dispose()
