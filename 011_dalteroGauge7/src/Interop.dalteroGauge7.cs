@@ -1,7 +1,6 @@
 namespace dalteroGauge7
 {
     using System;
-    using System.Runtime.InteropServices;
     using System.Runtime.InteropServices.ComTypes;
 
     internal sealed partial class __ctlGauge_EventProvider : __ctlGauge_Event, IDisposable
@@ -12,23 +11,20 @@ namespace dalteroGauge7
 
         private void Init()
         {
-            IConnectionPoint point = null;
-            Guid guid = new Guid(new byte[] { 
-                0xd8, 230, 0x35, 0x4a, 0x85, 8, 0xf6, 0x40, 0xaa, 9,
-                0x37, 0x4b, 0xdb, 0x4d, 0xcd, 0x19
-             });
+            IConnectionPoint connectionPoint = null;
+            Guid eventInterfaceId = typeof(__ctlGauge).GUID;
             // The GUID names the event interface to find; a failing HRESULT surfaces as an
             // exception.
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out point);
-            this.m_ConnectionPoint = point;
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out connectionPoint);
+            this.m_ConnectionPoint = connectionPoint;
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 
-        public __ctlGauge_EventProvider(object a)
+        public __ctlGauge_EventProvider(object eventSource)
         {
             // The cast throws InvalidCastException when the object does not implement
             // IConnectionPointContainer.
-            this.m_ConnectionPointContainer = (IConnectionPointContainer)a;
+            this.m_ConnectionPointContainer = (IConnectionPointContainer)eventSource;
         }
 
         public void Dispose()
