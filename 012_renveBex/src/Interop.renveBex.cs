@@ -11,7 +11,7 @@ namespace renveBex {
     /// </summary>
     [ComImport()]
     [Guid("50C125C9-0D7A-4805-A983-8D1477E0E760")]
-    [TypeLibType((System.Int16)4304)]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     public interface _ctlGauge {
         /// <summary>
         /// A ref object marshalled as Struct is passed as a VARIANT by reference, so the control
@@ -96,33 +96,14 @@ namespace renveBex {
         private ArrayList m_aEventSinkHelpers;
         private IConnectionPoint m_ConnectionPoint;
         /// <summary>
-        /// Looks up the control's event connection point. Guid(byte[]) needs exactly 16 bytes and
-        /// throws otherwise. A failed lookup comes back as a COMException, and m_aEventSinkHelpers
-        /// then stays null.
+        /// Looks up the control's event connection point. A failed lookup comes back as a
+        /// COMException, and m_aEventSinkHelpers then stays null.
         /// </summary>
         private void Init() {
-            IConnectionPoint pCP = null;
-            Guid g;
-            byte[] gBytes = new byte[16];
-            gBytes[0] = 95;
-            gBytes[1] = 29;
-            gBytes[2] = 172;
-            gBytes[3] = 219;
-            gBytes[4] = 166;
-            gBytes[5] = 52;
-            gBytes[6] = 53;
-            gBytes[7] = 74;
-            gBytes[8] = 161;
-            gBytes[9] = 139;
-            gBytes[10] = 209;
-            gBytes[11] = 94;
-            gBytes[12] = 230;
-            gBytes[13] = 73;
-            gBytes[14] = 1;
-            gBytes[15] = 222;
-            g = new Guid(gBytes);
-            m_ConnectionPointContainer.FindConnectionPoint(ref g, out pCP);
-            m_ConnectionPoint = ((IConnectionPoint)(pCP));
+            IConnectionPoint connectionPoint = null;
+            Guid eventInterfaceId = typeof(__ctlGauge).GUID;
+            m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out connectionPoint);
+            m_ConnectionPoint = connectionPoint;
             m_aEventSinkHelpers = new ArrayList();
         }
         /// <summary>
@@ -130,8 +111,8 @@ namespace renveBex {
         /// Init is not called here, so the connection point and the helper list stay null until it
         /// runs.
         /// </summary>
-        public __ctlGauge_EventProvider(object ContainerControl) {
-            m_ConnectionPointContainer = ((IConnectionPointContainer)(ContainerControl));
+        public __ctlGauge_EventProvider(object eventSource) {
+            m_ConnectionPointContainer = (IConnectionPointContainer)eventSource;
         }
         /// <summary>
         /// The cleanup runs directly first. SuppressFinalize then keeps the GC from running it a
@@ -139,7 +120,7 @@ namespace renveBex {
         /// </summary>
         public void Dispose() {
             this.Finalize();
-            System.GC.SuppressFinalize(this);
+            GC.SuppressFinalize(this);
         }
     }
 
@@ -148,12 +129,11 @@ namespace renveBex {
     /// list of event interfaces ending in a double null, which is why the name ends in "\0\0".
     /// </summary>
     [Guid("5C4680E4-DA1B-4A0C-9FFE-81A34D5F8DE7")]
-    [TypeLibType((System.Int16)32)]
+    [TypeLibType(TypeLibTypeFlags.FControl)]
     [ComSourceInterfaces("renveBex.__ctlGauge\0\0")]
-    [ClassInterface((System.Int16)0)]
+    [ClassInterface(ClassInterfaceType.None)]
     [ComImport()]
     public class ctlGaugeClass : _ctlGauge, ctlGauge, __ctlGauge_Event {
-        // Methods
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(1610809369)]
         public virtual extern void drawGauge([In] [Out] [MarshalAs(UnmanagedType.Struct)] ref object minValue, [In] [Out] [MarshalAs(UnmanagedType.Struct)] ref object maxValue, [In] [Out] [MarshalAs(UnmanagedType.Struct)] ref object unitOfMeasure);
