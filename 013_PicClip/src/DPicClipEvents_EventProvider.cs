@@ -9,29 +9,29 @@ namespace PicClip
         #region ctor/dtor
         private void Init()
         {
-            UCOMIConnectionPoint cp = null;
-            Guid g = new Guid(new byte[] { 0x87, 0x5F, 0x39, 0x27, 0xC, 0xC, 0x1B, 0x10, 0xA3, 0xC9, 0x8, 0x0, 0x2B, 0x2F, 0x49, 0xFB });
+            UCOMIConnectionPoint connectionPoint = null;
+            Guid eventInterfaceId = typeof(DPicClipEvents).GUID;
             // Throws COMException if the container has no connection point for this event
             // interface.
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref g, out cp);
-            this.m_ConnectionPoint = (UCOMIConnectionPoint)cp;
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out connectionPoint);
+            this.m_ConnectionPoint = connectionPoint;
             this.m_aEventSinkHelpers = new ArrayList();
         }
 
         /// <summary>
-        /// Throws InvalidCastException unless container supports connection points. The point
+        /// Throws InvalidCastException unless eventSource supports connection points. The point
         /// itself is looked up later, in Init.
         /// </summary>
-        public DPicClipEvents_EventProvider(object container)
+        public DPicClipEvents_EventProvider(object eventSource)
         {
-            this.m_ConnectionPointContainer = (UCOMIConnectionPointContainer)container;
+            this.m_ConnectionPointContainer = (UCOMIConnectionPointContainer)eventSource;
         }
 
         public void Dispose()
         {
             this.Finalize();
             GC.SuppressFinalize(this);
-        } 
+        }
         #endregion
 
         #region private data members

@@ -9,7 +9,7 @@ namespace PicClip
     /// Imported COM interface: member order, DispIds and signatures must match the control's type
     /// library, so don't reorder or retype members.
     /// </summary>
-    [TypeLibType(4304)]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     [Guid("4d6cc9b0-df77-11cf-8e74-00a0c90f26f8")]
     [DefaultMember("_Picture")]
     [ComImport]
@@ -21,13 +21,13 @@ namespace PicClip
         [MethodImpl(MethodImplOptions.InternalCall)]
         [SpecialName]
         [DispId(0)]
-        [TypeLibFunc(64)]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         void let__Picture([In][MarshalAs(UnmanagedType.Interface)][ComAliasName("stdole.IPictureDisp")] IPictureDisp ppPicture);
 
         [MethodImpl(MethodImplOptions.InternalCall)]
         [SpecialName]
         [DispId(14)]
-        [TypeLibFunc(1024)]
+        [TypeLibFunc(TypeLibFuncFlags.FNonBrowsable)]
         void let_Clip([In][MarshalAs(UnmanagedType.Interface)][ComAliasName("stdole.IPictureDisp")] IPictureDisp ppPictureDisp);
 
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -39,7 +39,7 @@ namespace PicClip
         /// With PreserveSig, a failure result from the about box is not raised as an exception.
         /// </summary>
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [TypeLibFunc(64)]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden)]
         [DispId(-552)]
         void AboutBox();
 
@@ -49,7 +49,7 @@ namespace PicClip
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         [SpecialName]
-        [TypeLibFunc(1024)]
+        [TypeLibFunc(TypeLibFuncFlags.FNonBrowsable)]
         [DispId(15)]
         [return: ComAliasName("stdole.IPictureDisp")]
         [return: MarshalAs(UnmanagedType.Interface)]
@@ -57,13 +57,13 @@ namespace PicClip
 
         [MethodImpl(MethodImplOptions.InternalCall)]
         [SpecialName]
-        [TypeLibFunc(1024)]
+        [TypeLibFunc(TypeLibFuncFlags.FNonBrowsable)]
         [DispId(15)]
         void let_GraphicCell([In] short sIndex, [In][MarshalAs(UnmanagedType.Interface)][ComAliasName("stdole.IPictureDisp")] IPictureDisp ppPictureDisp);
 
         [MethodImpl(MethodImplOptions.InternalCall)]
         [SpecialName]
-        [TypeLibFunc(1024)]
+        [TypeLibFunc(TypeLibFuncFlags.FNonBrowsable)]
         [DispId(15)]
         void set_GraphicCell([In] short sIndex, [In][MarshalAs(UnmanagedType.Interface)][ComAliasName("stdole.IPictureDisp")] IPictureDisp ppPictureDisp);
     }
