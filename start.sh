@@ -6,7 +6,7 @@
 set -euo pipefail
 root="$(cd "$(dirname "$0")" && pwd)"
 dotnet build "$root/ZALNOLIA.sln" -v q -nologo >/dev/null
-out="$root/014_ZALNOLIA/src/bin/Debug/net48"
+out="$root/ZALNOLIA/bin/Debug/net48"
 pids=()
 trap 'kill ${pids[@]+"${pids[@]}"} 2>/dev/null || true' EXIT
 # Without a screen the program runs under xvfb-run on a free display (:99 or the next one a lock leaves free).
