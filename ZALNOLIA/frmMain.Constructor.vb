@@ -1,15 +1,9 @@
 Imports System
 Imports Microsoft.Win32
 Imports Irc.Networking
-Imports System.IO
 Imports System.Diagnostics
 Imports System.Globalization
 Imports System.Threading
-Imports System.Data.SqlClient
-Imports System.Array
-Imports System.Data.OleDb
-Imports System.Net.Sockets
-Imports Microsoft.Office.Interop
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
@@ -23,16 +17,16 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub New()
         'Yerel ayarların Uluslararası formatını oluşturuyoruz.
-        Dim us As CultureInfo = New CultureInfo("tr-TR", False)
+        Dim trCulture As CultureInfo = New CultureInfo("tr-TR", False)
         ' The culture is built with user overrides off, and changes go to a writable clone.
-        Dim c As CultureInfo = us.Clone
-        c.DateTimeFormat.AMDesignator = "AM"
-        c.DateTimeFormat.PMDesignator = "PM"
-        c.NumberFormat.NumberDecimalSeparator = ","
-        c.DateTimeFormat.ShortDatePattern = "dd/MM/yyyy"
+        Dim culture As CultureInfo = trCulture.Clone
+        culture.DateTimeFormat.AMDesignator = "AM"
+        culture.DateTimeFormat.PMDesignator = "PM"
+        culture.NumberFormat.NumberDecimalSeparator = ","
+        culture.DateTimeFormat.ShortDatePattern = "dd/MM/yyyy"
         ' This culture applies only to the current thread. Other threads keep their default
         ' formatting.
-        Thread.CurrentThread.CurrentCulture = c
+        Thread.CurrentThread.CurrentCulture = culture
 
         ' A second copy of the same executable exits here unless saveOptions is True. End is
         ' needed because Application.Exit returns and the rest of this constructor would still

@@ -252,36 +252,36 @@ Partial Public Class frmMain
                 tmrRecieveData.Start()
             End If
 
-            Dim tempInt As Integer
+            Dim partNoSum As Integer
             Dim head, length, tgt, src, cmd As Byte
             Dim checksum As Integer
-            head = &HAA
+            head = SOM
             length = 2
             tgt = &HFF
             src = &HFD
-            cmd = &H35
+            cmd = messageTypes.message_memory_read
             ' partNo is public but is set to 17 on every tick, so a value set elsewhere lasts only
             ' until the next poll.
             partNo = 17
             ' The checksum adds both part-number bytes from loBytePartNo and hiBytePartNo. The
             ' frame itself sends loByte(partNo) and then a literal zero.
-            tempInt = Long.Parse(loBytePartNo(partNo), Globalization.NumberStyles.Integer) + _
-            Long.Parse(hiBytePartNo(partNo), Globalization.NumberStyles.Integer)
+            partNoSum = CLng(loBytePartNo(partNo)) + _
+            CLng(hiBytePartNo(partNo))
 
-            checksum = Long.Parse(head, Globalization.NumberStyles.Integer) + _
+            checksum = CLng(head) + _
             Convert.ToInt64(length) + _
-            Long.Parse(tgt, Globalization.NumberStyles.Integer) + _
-            Long.Parse(src, Globalization.NumberStyles.Integer) + _
-            Long.Parse(cmd, Globalization.NumberStyles.Integer) + _
-            tempInt
+            CLng(tgt) + _
+            CLng(src) + _
+            CLng(cmd) + _
+            partNoSum
 
-            Dim tempByte As Byte
+            Dim checksumByte As Byte
             If checksum > 255 Then
                 ' Taking the last two hex digits keeps only the low byte, the same as checksum Mod
                 ' 256. Example: a total of 733 (&H2DD) gives &HDD, which is 221.
-                tempByte = CLng("&H" & Hex(checksum).Substring(CStr(Hex(checksum).Length - 2), 2))
+                checksumByte = CLng("&H" & Hex(checksum).Substring(Hex(checksum).Length - 2, 2))
             Else
-                tempByte = CByte(checksum)
+                checksumByte = CByte(checksum)
             End If
 
             sendData(head)
@@ -291,7 +291,7 @@ Partial Public Class frmMain
             sendData(cmd)
             sendData(loByte(partNo))
             sendData(0)
-            sendData(tempByte)
+            sendData(checksumByte)
 
         End If
 
@@ -316,8 +316,8 @@ Partial Public Class frmMain
 
                     For i As Integer = 0 To received_buffer.Length - 1
                         Application.DoEvents()
-                        recieveHandler = CByte(received_buffer(i))
-                        inbuf(inwpt) = CByte(recieveHandler)
+                        receivedByte = received_buffer(i)
+                        inbuf(inwpt) = receivedByte
                         If networkEnable Then
                             If clientIP = "" Or clientIP = Nothing Then
                                 ' Each byte is forwarded as its decimal value followed by "|", so
@@ -325,11 +325,11 @@ Partial Public Class frmMain
                                 ' client that has sent the network password, otherwise only that
                                 ' client gets it, while it is still connected.
                                 For Each host As String In lanClientsIn.Keys
-                                    server.GetClient(host)?.SendText(CStr(recieveHandler) & "|")
+                                    server.GetClient(host)?.SendText(CStr(receivedByte) & "|")
                                 Next
                             Else
 
-                                server.GetClient(clientIP)?.SendText(CStr(recieveHandler) & "|")
+                                server.GetClient(clientIP)?.SendText(CStr(receivedByte) & "|")
                             End If
                         End If
 
@@ -339,9 +339,9 @@ Partial Public Class frmMain
                             ' The write pointer moves only while it differs from the read pointer.
                             ' Once it catches up it stays put, and each further byte is stored in
                             ' that same slot.
-                            inwpt = CInt(inwpt + 1)
+                            inwpt = inwpt + 1
                             If serverId <> 0 Then
-                                data_to_transfer = data_to_transfer & CStr(recieveHandler) & "|"
+                                data_to_transfer = data_to_transfer & CStr(receivedByte) & "|"
                                 ' The flush test uses the buffer position, not a byte count, so
                                 ' batches go out at positions 1000, 2000 and so on up to 8000.
                                 ' After the wrap at 8191 the next flush is at 1000 again, so that
@@ -361,37 +361,35 @@ Partial Public Class frmMain
 
 
             '''''''''sadece Modem açıksa programlı bağlantı için kullanıldı.
-            Dim byteData() As Byte
-            Dim length, head, tgt, src, cmd, tempByte As Byte
-            Dim tempInt As Integer
+            Dim length, head, tgt, src, cmd, checksumByte As Byte
+            Dim checksum As Integer
             ' A second, six-byte frame with command &H29 and zero length goes out on every tick
             ' while the modem is connected and no firmware download is running.
             If modemAcildi = True And firmWareDownloadEdiyor = False Then
-                ReDim byteData(8)
                 cmd = &H29
                 length = 0
                 tgt = &HFF
                 src = &HFD
-                head = &HAA
-                tempInt = Long.Parse(head, Globalization.NumberStyles.Integer) + _
+                head = SOM
+                checksum = CLng(head) + _
             CLng(length) + _
-            Long.Parse(tgt, Globalization.NumberStyles.Integer) + _
-            Long.Parse(src, Globalization.NumberStyles.Integer) + _
-            Long.Parse(cmd, Globalization.NumberStyles.Integer)
-                If tempInt > 255 Then
+            CLng(tgt) + _
+            CLng(src) + _
+            CLng(cmd)
+                If checksum > 255 Then
                     ' This frame's fields sum to 719 (&H2CF). Substring(1, 2) takes "CF" (207),
                     ' which is the low byte only while the total has three hex digits, from 256 to
                     ' 4095.
-                    tempByte = CLng("&H" & Hex(tempInt).Substring(1, 2))
+                    checksumByte = CLng("&H" & Hex(checksum).Substring(1, 2))
                 Else
-                    tempByte = Long.Parse(tempInt, System.Globalization.NumberStyles.HexNumber)
+                    checksumByte = Long.Parse(checksum, System.Globalization.NumberStyles.HexNumber)
                 End If
                 sendData(head)
                 sendData(length)
                 sendData(tgt)
                 sendData(src)
                 sendData(cmd)
-                sendData(tempByte)
+                sendData(checksumByte)
             End If
 
             If modemAcildi = True Then
@@ -527,11 +525,11 @@ Partial Public Class frmMain
             regKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC")
 
 
-            Dim tempInt As Boolean
+            Dim wasConnected As Boolean
 
 
             ' Missing registry values fall back to 0 (s_upd, the last update check: the date 0.0.0).
-            tempInt = CBool(regKey.GetValue("s_con", 0))
+            wasConnected = CBool(regKey.GetValue("s_con", 0))
             lastUpDate = CStr(regKey.GetValue("s_upd", "0.0.0"))
             swVersion2 = CStr(regKey.GetValue("s_ver", 0))
             regKey.Close()

@@ -21,10 +21,10 @@ Partial Public Class frmMain
 
         Dim cSize As Byte
         Dim checksumByte As Byte
-        Dim valueByte As Byte
-        Dim hb1 As Byte
-        Dim hb2 As Integer
-        Dim lb1 As Byte
+        Dim commandByte As Byte
+        Dim srcAddr As Byte
+        Dim partNoSum As Integer
+        Dim destAddr As Byte
         Dim ix As Integer
         Dim checkSum As Integer
 
@@ -35,19 +35,19 @@ Partial Public Class frmMain
                 ' Every frame is AA, the data size, FF, FD, the command byte, the data bytes, then
                 ' a checksum equal to the low byte of the sum of everything before it.
                 cSize = &H42 '66 character
-                lb1 = &HFF
-                hb1 = &HFD
+                destAddr = &HFF
+                srcAddr = &HFD
                 'command
-                valueByte = &H33
+                commandByte = messageTypes.message_memory_write
 
-                checkSum = CLng("&HAA") + cSize + CLng(lb1) + CLng(hb1) + CLng(valueByte)
+                checkSum = CLng(SOM) + cSize + CLng(destAddr) + CLng(srcAddr) + CLng(commandByte)
 
                 If flashStringCommand <> "" Then
                     cSize = &H1 '1 character
-                    lb1 = &HFF
-                    hb1 = &HFD
+                    destAddr = &HFF
+                    srcAddr = &HFD
                     'command
-                    valueByte = &H2A
+                    commandByte = &H2A
 
                     ' A non-empty flashStringCommand that matches none of these leaves obuf(0)
                     ' unchanged, and that old byte is still sent and summed.
@@ -67,7 +67,7 @@ Partial Public Class frmMain
 
                 ' The checksum is recomputed after the flash branch so it uses the final cSize and
                 ' command byte.
-                checkSum = CLng("&HAA") + cSize + CLng(lb1) + CLng(hb1) + CLng(valueByte)
+                checkSum = CLng(SOM) + cSize + CLng(destAddr) + CLng(srcAddr) + CLng(commandByte)
 
                 ' And does not short-circuit, so socket must exist even when
                 ' connectedToRemoteComputer is False.
@@ -78,11 +78,11 @@ Partial Public Class frmMain
                     If SendInfintern Then
                         ' Fields go out as decimal text, each ending in "|", so &HAA is sent as
                         ' "170|".
-                        socket.SendText(&HAA & "|")          'start transmission
+                        socket.SendText(SOM & "|")          'start transmission
                         socket.SendText(cSize & "|")         'data size
-                        socket.SendText(lb1 & "|")
-                        socket.SendText(hb1 & "|")
-                        socket.SendText(valueByte & "|")     'command
+                        socket.SendText(destAddr & "|")
+                        socket.SendText(srcAddr & "|")
+                        socket.SendText(commandByte & "|")     'command
                         'write to send command
                         If flashStringCommand <> "" Then
                             sendData(Me.obuf(0))
@@ -108,11 +108,11 @@ Partial Public Class frmMain
                         socket.SendText(checksumByte & "|")
                     End If
                 Else
-                    sendData(&HAA)                'start transmission
+                    sendData(SOM)                'start transmission
                     sendData(cSize)               'data size
-                    sendData(lb1)
-                    sendData(hb1)
-                    sendData(valueByte)           'command
+                    sendData(destAddr)
+                    sendData(srcAddr)
+                    sendData(commandByte)           'command
                     'write to send command
                     If flashStringCommand <> "" Then
                         sendData(Me.obuf(0))
@@ -137,13 +137,13 @@ Partial Public Class frmMain
 
             Case messageTypes.message_reset
                 cSize = &H0       'no data No null byte at all
-                lb1 = &HFF
-                hb1 = &HFD
+                destAddr = &HFF
+                srcAddr = &HFD
 
                 'command
-                valueByte = &H37
+                commandByte = messageTypes.message_reset
 
-                checkSum = CLng("&HAA") + cSize + CLng(lb1) + CLng(hb1) + CLng(valueByte)
+                checkSum = CLng(SOM) + cSize + CLng(destAddr) + CLng(srcAddr) + CLng(commandByte)
                 ' Substring(1, 2) keeps the last two hex digits only because this sum is always
                 ' three hex digits long. AA+00+FF+FD+37 = 0x2DD, which gives a checksum byte of
                 ' 0xDD.
@@ -153,19 +153,19 @@ Partial Public Class frmMain
                 If connectedToRemoteComputer And socket.Connected Then
                     If SendInfintern Then
                         socket.SendText("message_reset|")
-                        socket.SendText(&HAA & "|")          'start transmission
+                        socket.SendText(SOM & "|")          'start transmission
                         socket.SendText(cSize & "|")
-                        socket.SendText(lb1 & "|")
-                        socket.SendText(hb1 & "|")
-                        socket.SendText(valueByte & "|")     'command
+                        socket.SendText(destAddr & "|")
+                        socket.SendText(srcAddr & "|")
+                        socket.SendText(commandByte & "|")     'command
                         socket.SendText(checksumByte & "|")
                     End If
                 Else
-                    sendData(&HAA)                'start transmission
+                    sendData(SOM)                'start transmission
                     sendData(cSize)
-                    sendData(lb1)
-                    sendData(hb1)
-                    sendData(valueByte)                     'command
+                    sendData(destAddr)
+                    sendData(srcAddr)
+                    sendData(commandByte)                     'command
                     sendData(checksumByte)
                     Log(" ", True)
                     sbpStatus.Text = LocRM.GetString("strReset")
@@ -175,13 +175,13 @@ Partial Public Class frmMain
             Case messageTypes.message_unconditional_start_to_flash_download
 
                 cSize = &H0       'no data No null byte at all
-                lb1 = &HFF
-                hb1 = &HFD
+                destAddr = &HFF
+                srcAddr = &HFD
 
                 'command
-                valueByte = &H39
+                commandByte = messageTypes.message_unconditional_start_to_flash_download
 
-                checkSum = CLng("&HAA") + cSize + CLng(lb1) + CLng(hb1) + CLng(valueByte)
+                checkSum = CLng(SOM) + cSize + CLng(destAddr) + CLng(srcAddr) + CLng(commandByte)
                 ' This uses the same framing as reset. AA+00+FF+FD+39 = 0x2DF, so the checksum
                 ' byte is 0xDF.
                 checksumByte = CByte("&H" & (Hex(checkSum)).Substring(1, 2))
@@ -190,19 +190,19 @@ Partial Public Class frmMain
 
                     If SendInfintern Then
                         socket.SendText("message_unconditional_start_to_flash_download|")
-                        socket.SendText(&HAA & "|")
+                        socket.SendText(SOM & "|")
                         socket.SendText(cSize & "|")
-                        socket.SendText(lb1 & "|")
-                        socket.SendText(hb1 & "|")
-                        socket.SendText(valueByte & "|")     'command
+                        socket.SendText(destAddr & "|")
+                        socket.SendText(srcAddr & "|")
+                        socket.SendText(commandByte & "|")     'command
                         socket.SendText(checksumByte & "|")
                     End If
                 Else
-                    sendData(&HAA)                'start transmission
+                    sendData(SOM)                'start transmission
                     sendData(cSize)
-                    sendData(lb1)
-                    sendData(hb1)
-                    sendData(valueByte)           'command
+                    sendData(destAddr)
+                    sendData(srcAddr)
+                    sendData(commandByte)           'command
                     sendData(checksumByte)
                     Log(" ", True)
                     sbpStatus.Text = LocRM.GetString("strDLMode")
@@ -211,13 +211,13 @@ Partial Public Class frmMain
             Case messageTypes.message_background_start_command
 
                 cSize = &H0       'no data No null byte at all
-                lb1 = &HFF
-                hb1 = &HFD
+                destAddr = &HFF
+                srcAddr = &HFD
 
                 'command
-                valueByte = &H3B
+                commandByte = messageTypes.message_background_start_command
 
-                checkSum = CLng("&HAA") + cSize + CLng(lb1) + CLng(hb1) + CLng(valueByte)
+                checkSum = CLng(SOM) + cSize + CLng(destAddr) + CLng(srcAddr) + CLng(commandByte)
                 ' AA+00+FF+FD+3B = 0x2E1, so the checksum byte is 0xE1.
                 checksumByte = CByte("&H" & (Hex(checkSum)).Substring(1, 2))
 
@@ -226,19 +226,19 @@ Partial Public Class frmMain
 
                     If SendInfintern Then
                         socket.SendText("message_background_start_command|")
-                        socket.SendText(&HAA & "|")
+                        socket.SendText(SOM & "|")
                         socket.SendText(cSize & "|")
-                        socket.SendText(lb1 & "|")
-                        socket.SendText(hb1 & "|")
-                        socket.SendText(valueByte & "|")     'command
+                        socket.SendText(destAddr & "|")
+                        socket.SendText(srcAddr & "|")
+                        socket.SendText(commandByte & "|")     'command
                         socket.SendText(checksumByte & "|")
                     End If
                 Else
-                    sendData(&HAA)                'start transmission
+                    sendData(SOM)                'start transmission
                     sendData(cSize)
-                    sendData(lb1)
-                    sendData(hb1)
-                    sendData(valueByte)           'command
+                    sendData(destAddr)
+                    sendData(srcAddr)
+                    sendData(commandByte)           'command
                     sendData(checksumByte)
                     Log(" ", True)
                     sbpStatus.Text = LocRM.GetString("strForceSW")
@@ -246,17 +246,17 @@ Partial Public Class frmMain
 
             Case messageTypes.message_memory_read
                 cSize = &H2       '2 character
-                lb1 = &HFF
-                hb1 = &HFD
+                destAddr = &HFF
+                srcAddr = &HFD
 
                 'command
-                valueByte = &H35
+                commandByte = messageTypes.message_memory_read
 
-                ' hb2 adds both part-number bytes to the checksum, matching the two data bytes in
-                ' the frame.
-                hb2 = CLng(loBytePartNo(partNo)) + CLng(hiBytePartNo(partNo))
+                ' partNoSum adds both part-number bytes to the checksum, matching the two data
+                ' bytes in the frame.
+                partNoSum = CLng(loBytePartNo(partNo)) + CLng(hiBytePartNo(partNo))
 
-                checkSum = CLng("&HAA") + cSize + CLng(lb1) + CLng(hb1) + CLng(valueByte) + hb2
+                checkSum = CLng(SOM) + cSize + CLng(destAddr) + CLng(srcAddr) + CLng(commandByte) + partNoSum
 
                 If checkSum > &HFF Then
                     checksumByte = CByte("&H" & (Hex(checkSum)).Substring((Hex(checkSum).Length - 2), 2))
@@ -269,21 +269,21 @@ Partial Public Class frmMain
 
                     If SendInfintern Then
                         socket.SendText("message_memory_read|")
-                        socket.SendText(&HAA & "|")          'start transmission
+                        socket.SendText(SOM & "|")          'start transmission
                         socket.SendText(cSize & "|")         'data size
-                        socket.SendText(lb1 & "|")
-                        socket.SendText(hb1 & "|")
-                        socket.SendText(valueByte & "|")     'command
+                        socket.SendText(destAddr & "|")
+                        socket.SendText(srcAddr & "|")
+                        socket.SendText(commandByte & "|")     'command
                         socket.SendText(loByte(partNo) & "|")
                         socket.SendText(hiByte(partNo) & "|")
                         socket.SendText(checksumByte & "|")
                     End If
                 Else
-                    sendData(&HAA)                'start transmission
+                    sendData(SOM)                'start transmission
                     sendData(cSize)               'data size
-                    sendData(lb1)
-                    sendData(hb1)
-                    sendData(valueByte)           'command
+                    sendData(destAddr)
+                    sendData(srcAddr)
+                    sendData(commandByte)           'command
                     ' loByte(partNo) is sent before hiByte(partNo).
                     sendData(loByte(partNo))      'binary data
                     sendData(hiByte(partNo))      'binary data
@@ -299,7 +299,7 @@ Partial Public Class frmMain
     ''' 3000 + 120000 + 3600000 = 3723004.
     ''' </summary>
     Public Function instantTmr() As Long
-        Dim milis, mins, secs As Integer
+        Dim milis, msIntoHour, msIntoMinute As Integer
         Dim tm As Date
 
         ' Every field comes from one read of Now, so a call that crosses a second, minute or hour
@@ -307,10 +307,10 @@ Partial Public Class frmMain
         tm = Now
         milis = tm.Millisecond()
 
-        secs = milis + (tm.Second() * 1000)
-        mins = secs + (tm.Minute() * 1000 * 60)
+        msIntoMinute = milis + (tm.Second() * 1000)
+        msIntoHour = msIntoMinute + (tm.Minute() * 1000 * 60)
 
-        instantTmr = mins + (tm.Hour() * 1000 * 60 * 60)
+        instantTmr = msIntoHour + (tm.Hour() * 1000 * 60 * 60)
 
     End Function
     ''' <summary>
@@ -368,32 +368,32 @@ errHndl:
     ''' </summary>
     Private Sub writeHex(ByVal B As Byte)
 
-        Dim F As Byte
+        Dim digitCode As Byte
         'high nibble
-        F = SHR(B, 4) + &H30
+        digitCode = SHR(B, 4) + &H30
         ' Adding 7 jumps from just past "9" (0x3A) to "A" (0x41).
-        If F > &H39 Then F = F + 7
-        Log(Chr(F))
+        If digitCode > &H39 Then digitCode = digitCode + 7
+        Log(Chr(digitCode))
         'low nibble
-        F = (B And &HF) + &H30
-        If F > &H39 Then F = F + 7
-        Log(Chr(F))
+        digitCode = (B And &HF) + &H30
+        If digitCode > &H39 Then digitCode = digitCode + 7
+        Log(Chr(digitCode))
 
     End Sub
 #End Region
 
 #Region " Web updates "
     Public Sub checkForUpdates()
-        Dim dummy(2) As String
+        Dim dateParts(2) As String
         Dim daysDiff, today As Long
         Dim schDay, schMonth, schYear As String
 
-        ' lastUpDate needs at least three dot-separated parts. With fewer, dummy(2) throws.
-        dummy = Split(lastUpDate, ".")
+        ' lastUpDate needs at least three dot-separated parts. With fewer, dateParts(2) throws.
+        dateParts = Split(lastUpDate, ".")
 
-        schDay = dummy(2)
-        schMonth = dummy(1)
-        schYear = dummy(0)
+        schDay = dateParts(2)
+        schMonth = dateParts(1)
+        schYear = dateParts(0)
 
         ' Both dates become day numbers, so their difference is in days across months and years.
         daysDiff = CLng(DateSerial(schYear, schMonth, schDay).ToOADate)
@@ -413,7 +413,7 @@ errHndl:
         daysDiff = today - daysDiff
 
         Dim latestVersion As String
-        Dim f9 As frmWarning
+        Dim warningForm As frmWarning
 
         ' The server is contacted only past updateTime. Failures from getWebMessage are not caught
         ' here.
@@ -423,8 +423,8 @@ errHndl:
             Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\\NORBETEC").SetValue("s_upd", lastUpDate)
 
             If latestVersion > swVersion Then
-                f9 = New frmWarning
-                f9.ShowDialog()
+                warningForm = New frmWarning
+                warningForm.ShowDialog()
             End If
         End If
 
@@ -439,7 +439,7 @@ errHndl:
         Dim db_row As DataRow
         Dim db_table As DataTable
         Dim db_condition As String = ""
-        Dim dummy() As String
+        Dim entries() As String
         Dim ix As Integer
 
         If File.Exists("J89Y01A.xml") Then
@@ -526,29 +526,29 @@ errHndl:
 
                     ' Column names carry the language suffix, so language must match a column set
                     ' in the file, e.g. "alarmtypes_tr".
-                    dummy = Split(CStr(db_row("alarmtypes_" & language)), ",")    'split
-                    For ix = 0 To UBound(dummy)
-                        alarmDefinitions(ix) = dummy(ix)
+                    entries = Split(CStr(db_row("alarmtypes_" & language)), ",")    'split
+                    For ix = 0 To UBound(entries)
+                        alarmDefinitions(ix) = entries(ix)
                         ' Growing the array after each store leaves one extra empty slot at the
                         ' end. "a,b" yields three elements, the last being Nothing.
                         ReDim Preserve alarmDefinitions(UBound(alarmDefinitions) + 1)
                     Next
 
-                    dummy = Split(CStr(db_row("alarmtable_" & language)), ",")    'split
-                    For ix = 0 To UBound(dummy)
-                        indefDefinitions(ix) = dummy(ix)
+                    entries = Split(CStr(db_row("alarmtable_" & language)), ",")    'split
+                    For ix = 0 To UBound(entries)
+                        indefDefinitions(ix) = entries(ix)
                         ReDim Preserve indefDefinitions(UBound(indefDefinitions) + 1)
                     Next
 
-                    dummy = Split(CStr(db_row("internalalarm_" & language)), ",")    'split
-                    For ix = 0 To UBound(dummy)
-                        internalAlarmDefinitions(ix) = dummy(ix)
+                    entries = Split(CStr(db_row("internalalarm_" & language)), ",")    'split
+                    For ix = 0 To UBound(entries)
+                        internalAlarmDefinitions(ix) = entries(ix)
                         ReDim Preserve internalAlarmDefinitions(UBound(internalAlarmDefinitions) + 1)
                     Next
 
-                    dummy = Split(CStr(db_row("relaylist_" & language)), ",")    'split
-                    For ix = 0 To UBound(dummy)
-                        relayList(ix) = dummy(ix)
+                    entries = Split(CStr(db_row("relaylist_" & language)), ",")    'split
+                    For ix = 0 To UBound(entries)
+                        relayList(ix) = entries(ix)
                         ReDim Preserve relayList(UBound(relayList) + 1)
                     Next
 
@@ -594,7 +594,6 @@ errHndl:
     End Sub
     Public Function getWebMessage(ByVal message As webMessageTypes) As String
         Dim myWebRequest As WebRequest
-        Dim myProxy As WebProxy
         Dim myWebResource As Stream
         Dim myStreamReader As StreamReader
         Dim Query As String = ""
@@ -613,8 +612,6 @@ errHndl:
         End Select
 
         myWebRequest = WebRequest.Create(Query)
-        myProxy = New WebProxy("myproxy", 80)
-        myProxy.BypassProxyOnLocal = True
         myWebRequest.Proxy = WebRequest.DefaultWebProxy
         ' The timeout is 5000 ms. A slower reply makes GetResponse throw a WebException.
         myWebRequest.Timeout = 5000
@@ -625,7 +622,7 @@ errHndl:
         line = myStreamReader.ReadLine()
         myStreamReader.Close()
         ' An empty first line is reported as "0".
-        If line = "" Then line = CStr(0)
+        If line = "" Then line = "0"
         getWebMessage = line
 
     End Function
@@ -705,7 +702,7 @@ errHndl:
         If File.Exists(DATA_NAME) Then
             DATA_NAME = dlgOpen.FileName
 
-            Me.value = My.Computer.FileSystem.ReadAllBytes(DATA_NAME)
+            firmwareImage = My.Computer.FileSystem.ReadAllBytes(DATA_NAME)
 
             Me.endPart = 512    '32768
         End If

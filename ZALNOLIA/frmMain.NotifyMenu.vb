@@ -1,15 +1,3 @@
-#Region " Imports "
-
-Imports Microsoft.Win32
-Imports Microsoft.Office
-
-Imports System.IntPtr
-Imports System.Threading
-
-Imports DotNetWidgets
-
-#End Region '-------------------------------------------------- Imports --------------------------------------------------
-
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 

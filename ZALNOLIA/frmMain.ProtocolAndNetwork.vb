@@ -1,9 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Timers
 Imports System.Threading
-Imports System.Resources
 Imports System.IO
 
 Imports Irc.Networking
@@ -139,8 +137,8 @@ Partial Public Class frmMain
 
     Private Sub tmrDownloadSW_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles tmrDownloadSW.Elapsed
         Cursor.Current = Cursors.WaitCursor
-        Dim incbuf As Int32
-        Dim mis As Int32
+        Dim inByte As Int32
+        Dim newSum As Int32
         Try
             If message_sent Then
                 If tmrCallModemShouldCont = True Then GoTo qhere
@@ -148,23 +146,23 @@ Partial Public Class frmMain
 qhere:
                 'timeout occurs when firmware update not finished
                 Do While ibufLen() > 0
-                    incbuf = readIbuf() 'Take out a byte from input queue
+                    inByte = readIbuf() 'Take out a byte from input queue
                     Select Case state
                         Case 0
-                            If incbuf = &HAA Then
-                                cs = incbuf
+                            If inByte = SOM Then
+                                cs = inByte
                                 state = 1
                             End If
                         Case 1
-                            If incbuf <= 66 Then
+                            If inByte <= 66 Then
                                 state = 2
-                                mis = cs + incbuf
-                                If mis > 255 Then
-                                    cs = CLng("&H" & Hex(mis).Substring(CStr(Hex(mis).Length - 2), 2))
+                                newSum = cs + inByte
+                                If newSum > 255 Then
+                                    cs = CLng("&H" & Hex(newSum).Substring(Hex(newSum).Length - 2, 2))
                                 Else
-                                    cs = mis
+                                    cs = newSum
                                 End If
-                                len = incbuf
+                                len = inByte
                             Else
                                 state = 0
                                 If display Then
@@ -173,45 +171,45 @@ qhere:
                             End If
                         Case 2
                             state = 3
-                            mis = cs + incbuf
-                            If mis > 255 Then
-                                cs = CLng("&H" & Hex(mis).Substring(CStr(Hex(mis).Length - 2), 2))
+                            newSum = cs + inByte
+                            If newSum > 255 Then
+                                cs = CLng("&H" & Hex(newSum).Substring(Hex(newSum).Length - 2, 2))
                             Else
-                                cs = mis
+                                cs = newSum
                             End If
-                            dest = incbuf
+                            dest = inByte
                         Case 3
                             state = 4
-                            mis = cs + incbuf
-                            If mis > 255 Then
-                                cs = CLng("&H" & Hex(mis).Substring(CStr(Hex(mis).Length - 2), 2))
+                            newSum = cs + inByte
+                            If newSum > 255 Then
+                                cs = CLng("&H" & Hex(newSum).Substring(Hex(newSum).Length - 2, 2))
                             Else
-                                cs = mis
+                                cs = newSum
                             End If
-                            src = incbuf
+                            src = inByte
                         Case 4
                             state = 5
-                            mis = cs + incbuf
-                            If mis > 255 Then
-                                cs = CLng("&H" & Hex(mis).Substring(CStr(Hex(mis).Length - 2), 2))
+                            newSum = cs + inByte
+                            If newSum > 255 Then
+                                cs = CLng("&H" & Hex(newSum).Substring(Hex(newSum).Length - 2, 2))
                             Else
-                                cs = mis
+                                cs = newSum
                             End If
-                            code = incbuf
+                            code = inByte
                             ptr = 0
                             If len = 0 Then state = 6
                         Case 5
-                            mesbuf(ptr) = incbuf
-                            mis = cs + incbuf
-                            If mis > 255 Then
-                                cs = CLng("&H" & Hex(mis).Substring(CStr(Hex(mis).Length - 2), 2))
+                            mesbuf(ptr) = inByte
+                            newSum = cs + inByte
+                            If newSum > 255 Then
+                                cs = CLng("&H" & Hex(newSum).Substring(Hex(newSum).Length - 2, 2))
                             Else
-                                cs = mis
+                                cs = newSum
                             End If
                             ptr = ptr + 1
                             If ptr >= len Then state = 6
                         Case 6
-                            If cs = incbuf Then 'check sum control
+                            If cs = inByte Then 'check sum control
                                 If display Then Log(" ", True)
                                 messageService()
                             Else
@@ -228,8 +226,8 @@ qhere:
             End If
 
             'End of the loop
-            incbuf = 0
-            mis = 0
+            inByte = 0
+            newSum = 0
             Debug.WriteLine("tmrDownloadSw is working")
         Catch ex As Exception
             MsgBox("Problem tmrDownloadSW de" & ex.StackTrace)
@@ -238,12 +236,12 @@ qhere:
 
 	'New message service system starts from here!
 	Private Sub messageService()
-        If code = 52 Then messageService52()
-        If code = 54 Then messageService54()
-        If code = 31 Then messageService31()
-		If code = 32 Then messageService32()
-		If code = 33 Then messageService33()
-		If code = 34 Then messageService34()
+        If code = messageTypes.message_memory_write_ok Then messageService52()
+        If code = messageTypes.message_memory_read_data Then messageService54()
+        If code = messageTypes.message_genset_basic_parameters Then messageService31()
+		If code = messageTypes.message_mains_basic_parameters Then messageService32()
+		If code = messageTypes.message_genset_power_parameters Then messageService33()
+		If code = messageTypes.message_mains_power_parameters Then messageService34()
 	End Sub
 
     'Part A: sent from kessel @@
@@ -276,30 +274,29 @@ qhere:
 
     End Sub
 
-    Private Function ConvertUnicodeBytesToString(ByVal bt() As Byte) As String
-        Dim str As New System.Text.ASCIIEncoding
-        Return str.GetString(bt)
+    Private Function ConvertAsciiBytesToString(ByVal bt() As Byte) As String
+        Return (New System.Text.ASCIIEncoding).GetString(bt)
     End Function
 
     Private Sub messageService54()
         Try
-            If tmrReceiveAlarmModem.Enabled AndAlso Not tmrDownloadSW.Enabled AndAlso Convert.ToInt64(mesbuf(0)) = 19 Then
+            If tmrReceiveAlarmModem.Enabled AndAlso Not tmrDownloadSW.Enabled AndAlso mesbuf(0) = 19 Then
                 Dim i As Int32
                 For i = 0 To 19
                     SITE_IDefinitions(i) = mesbuf(i + 2)
                 Next
-                SITE_ID = ConvertUnicodeBytesToString(SITE_IDefinitions)
+                SITE_ID = ConvertAsciiBytesToString(SITE_IDefinitions)
                 SITE_ID = SITE_ID.Trim()
             End If
-            If Not tmrDownloadSW.Enabled AndAlso Convert.ToInt64(mesbuf(0)) = 17 Then
-                MarkIndefDefinitions(0) = Convert.ToInt64(mesbuf(2))
-                MarkIndefDefinitions(1) = Convert.ToInt64(mesbuf(4))
-                MarkIndefDefinitions(2) = Convert.ToInt64(mesbuf(6))
-                MarkIndefDefinitions(3) = Convert.ToInt64(mesbuf(8))
-                MarkIndefDefinitions(4) = Convert.ToInt64(mesbuf(10))
-                MarkIndefDefinitions(5) = Convert.ToInt64(mesbuf(12))
-                MarkIndefDefinitions(6) = Convert.ToInt64(mesbuf(14))
-                MarkIndefDefinitions(7) = Convert.ToInt64(mesbuf(16))
+            If Not tmrDownloadSW.Enabled AndAlso mesbuf(0) = 17 Then
+                MarkIndefDefinitions(0) = mesbuf(2)
+                MarkIndefDefinitions(1) = mesbuf(4)
+                MarkIndefDefinitions(2) = mesbuf(6)
+                MarkIndefDefinitions(3) = mesbuf(8)
+                MarkIndefDefinitions(4) = mesbuf(10)
+                MarkIndefDefinitions(5) = mesbuf(12)
+                MarkIndefDefinitions(6) = mesbuf(14)
+                MarkIndefDefinitions(7) = mesbuf(16)
             End If
             If src > 31 Then Exit Sub
             If dest <> 253 Then Exit Sub
@@ -387,7 +384,7 @@ qhere:
                 obuf(0) = loByte(partNo)
                 obuf(1) = hiByte(partNo)
                 For i = 2 To 65
-                    obuf(i) = value((partNo * 64) + (i - 2)) ''database dan veri okunuyor
+                    obuf(i) = firmwareImage((partNo * 64) + (i - 2)) ''database dan veri okunuyor
                 Next i
                 SendMessage(messageTypes.message_memory_write, "")
                 i = FormatNumber((partNo + 1 - startPart) / (endPart - startPart) * 1000, 0)
@@ -426,7 +423,7 @@ qhere:
                 obuf(0) = loByte(partNo)
                 obuf(1) = hiByte(partNo)
                 For i = 2 To 65
-                    obuf(i) = Convert.ToByte(programBuf(i - 2 + (parameterStep * 64)))
+                    obuf(i) = programBuf(i - 2 + (parameterStep * 64))
                 Next i
 
                 SendMessage(messageTypes.message_memory_write, "")
@@ -476,13 +473,13 @@ qhere:
         Dim incommingBuffStr() As String
         Try
             Dim i As Int32
-            incommingBuff = socket.GetArrivedText(True, ClientSocket.TextEncodingTypes.String).ToString.Trim
+            incommingBuff = socket.GetArrivedText(True, ClientSocket.TextEncodingTypes.String).Trim
             incommingBuffStr = Split(incommingBuff, "|")
 
             For i = LBound(incommingBuffStr) To UBound(incommingBuffStr) - 1
 
                 If InStr(1, incommingBuffStr(i), ":", CompareMethod.Text) > 0 Then
-                    remoteNetworkPassword = incommingBuffStr(i).ToString.Substring(4)
+                    remoteNetworkPassword = incommingBuffStr(i).Substring(4)
                 ElseIf incommingBuffStr(i) = "server_disconnect" Then
                     WriteMessage(LocRM.GetString("sysMesConClose"), True)
                     sbpComNo.Text = LocRM.GetString("strDisconnected")

@@ -1,10 +1,6 @@
 Imports System.IO
-Imports System.IO.Ports
-Imports Irc.Networking
-Imports Microsoft.Win32
 Imports System.Xml
 Imports System.Drawing.Printing
-Imports System.Data.SqlClient
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
@@ -13,7 +9,7 @@ Partial Public Class frmMain
     ''' An array declared with BUFSIZ as its upper bound holds 8192 elements, because Visual Basic
     ''' array bounds are inclusive.
     ''' </summary>
-    Const BUFSIZ As Integer = 8191         'Her bir buffer'ýn uzunluðu
+    Const BUFSIZ As Integer = 8191         'Her bir buffer'ın uzunluğu
     Const SOM As Byte = &HAA
     ''' <summary>
     ''' A bare file name resolves against the current working directory when it is opened, which
@@ -22,8 +18,8 @@ Partial Public Class frmMain
     Const LOG_FILE As String = "J89W01.LOG"
     Dim DATA_NAME As String
 
-    Dim timeOutControl As Integer  '10 saniye içinde bir cevap gön.yolla.bulunmadýðýný 
-    'gosteren degisken,BU YUZDEN ZAMAN ATMA ÝþLEMiNi BU FORMDA YAPIYORUM.
+    Dim timeOutControl As Integer  '10 saniye içinde bir cevap gön.yolla.bulunmadığını 
+    'gosteren degisken,BU YUZDEN ZAMAN ATMA İşLEMiNi BU FORMDA YAPIYORUM.
     Dim inrpt As Integer        'input buffer'taki 1st data pos.
     Dim inwpt As Integer       'input buffer'taki last data pos.
     Dim outbuf() As Byte       'output buffer
@@ -54,7 +50,7 @@ Partial Public Class frmMain
     Dim startTim, refTim As Integer
     Dim failCnt, totalFail As Integer
     Dim display As Boolean
-    Dim recieveHandler As Byte
+    Dim receivedByte As Byte
     Dim message_sent As Boolean
 
     Dim fsLog As FileStream
@@ -73,10 +69,9 @@ Partial Public Class frmMain
     ''' </summary>
     Private WithEvents socket As Irc.Networking.ClientSocket
     ''' <summary>
-    ''' Inside any property setter of this class, the implicit parameter named Value hides this
-    ''' field, so the field must be reached there as Me.value.
+    ''' Holds the firmware image read for download.
     ''' </summary>
-    Dim value As Byte()
+    Dim firmwareImage As Byte()
     Dim timeOutAlarm As Integer
     Dim ringsayac As Integer
     Public saveFileName As String
