@@ -52,7 +52,7 @@ Public Class ModemTests
             basic(57) = 26
             dial("5550002", "CONNECT 9600")
             Wait(Function() isDeviceConnected)
-            reply(DeviceTests.Frame(&H1F, basic))
+            reply(DeviceTests.Frame(frmMain.messageTypes.message_genset_basic_parameters, basic))
             Wait(Function() deviceYear = 26)
             reply(says("NO CARRIER"))
             Wait(Function() form.btnCall.Enabled)
@@ -76,7 +76,7 @@ Public Class ModemTests
         form.lstNoktalar.Items(0).Selected = True
         form.SilToolStripMenuItem.PerformClick()
         form.lstNoktalar.Items(0).Selected = True
-        form.DeðiþtirToolStripMenuItem.PerformClick()
+        form.DeğiştirToolStripMenuItem.PerformClick()
         form.txtAlan.Text = "Karsiyaka"
         form.btnTamam.PerformClick()
         Using add As New frmModemEkle

@@ -1,13 +1,7 @@
 Imports System.Windows.Forms
-Imports System.Array
 Imports System.IO
-Imports System.IO.Ports
-Imports System.Text
-Imports System.Math
 Imports System.Net.Dns
 Imports System.Net
-Imports VB = Microsoft.VisualBasic
-Imports Microsoft.Win32
 
 Partial Public Class frmMain
 	Inherits System.Windows.Forms.Form
@@ -28,7 +22,7 @@ Partial Public Class frmMain
             End If
 
             Dim data As Integer
-            Dim pktstate As Integer
+            Dim byteSum As Integer
 
             Do While (ibufLen() > 0)
 
@@ -40,18 +34,18 @@ Partial Public Class frmMain
 
                 Select Case state
                     Case 0
-                        If data = &HAA Then
+                        If data = SOM Then
                             cs = data
                             state = 1
                         End If
                     Case 1 ' ln
                         If data <= 66 Then
                             state = 2
-                            pktstate = cs + data
-                            If pktstate > 255 Then
-                                cs = CLng("&H" & Hex(pktstate).Substring(CStr(Hex(pktstate).Length - 2), 2))
+                            byteSum = cs + data
+                            If byteSum > 255 Then
+                                cs = CLng("&H" & Hex(byteSum).Substring(Hex(byteSum).Length - 2, 2))
                             Else
-                                cs = pktstate
+                                cs = byteSum
                             End If
                             len = data
                         Else
@@ -59,29 +53,29 @@ Partial Public Class frmMain
                         End If
                     Case 2 ' dest
                         state = 3
-                        pktstate = cs + data
-                        If pktstate > 255 Then
-                            cs = CLng("&H" & Hex(pktstate).Substring(CStr(Hex(pktstate).Length - 2), 2))
+                        byteSum = cs + data
+                        If byteSum > 255 Then
+                            cs = CLng("&H" & Hex(byteSum).Substring(Hex(byteSum).Length - 2, 2))
                         Else
-                            cs = pktstate
+                            cs = byteSum
                         End If
                         dest = data
                     Case 3 ' src
                         state = 4
-                        pktstate = cs + data
-                        If pktstate > 255 Then
-                            cs = CLng("&H" & Hex(pktstate).Substring(CStr(Hex(pktstate).Length - 2), 2))
+                        byteSum = cs + data
+                        If byteSum > 255 Then
+                            cs = CLng("&H" & Hex(byteSum).Substring(Hex(byteSum).Length - 2, 2))
                         Else
-                            cs = pktstate
+                            cs = byteSum
                         End If
                         src = data
                     Case 4 ' code
                         state = 5
-                        pktstate = cs + data
-                        If pktstate > 255 Then
-                            cs = CLng("&H" & Hex(pktstate).Substring(CStr(Hex(pktstate).Length - 2), 2))
+                        byteSum = cs + data
+                        If byteSum > 255 Then
+                            cs = CLng("&H" & Hex(byteSum).Substring(Hex(byteSum).Length - 2, 2))
                         Else
-                            cs = pktstate
+                            cs = byteSum
                         End If
                         code = data
                         ptr = 0
@@ -90,11 +84,11 @@ Partial Public Class frmMain
                         End If
                     Case 5 ' message
                         mesbuf(ptr) = data
-                        pktstate = cs + data
-                        If pktstate > 255 Then
-                            cs = CLng("&H" & Hex(pktstate).Substring(CStr(Hex(pktstate).Length - 2), 2))
+                        byteSum = cs + data
+                        If byteSum > 255 Then
+                            cs = CLng("&H" & Hex(byteSum).Substring(Hex(byteSum).Length - 2, 2))
                         Else
-                            cs = pktstate
+                            cs = byteSum
                         End If
                         ptr += 1
                         If ptr >= len Then
@@ -130,14 +124,12 @@ Partial Public Class frmMain
                     End If
                     WriteMessage(LocRM.GetString("strDisconnected") + " : " + FormatDateTime(Date.Now, DateFormat.GeneralDate))
                     closeConnection()
-                    Dim baglantiKesildi As String
-                    baglantiKesildi = LocRM.GetString("strDisconnected") + " : " + FormatDateTime(Date.Now, DateFormat.GeneralDate)
                     timeOutControl = 0
                 End If
             End If
 
             data = 0
-            pktstate = 0
+            byteSum = 0
 
         Catch ex As Exception
             ' The frame that failed is dropped: the parser waits for the next AA.
@@ -329,7 +321,7 @@ Partial Public Class frmMain
         addresslist = result.AddressList
 
         If addresslist(0).ToString <> "" Then
-            request = WebRequest.Create("http://" + webServer + "?operation=writeData&server_id=" & CInt(server_id) & "&data=" & data.Substring(0, data.Length - 1) & "&clear_table=" & clear_table & "&type=1")
+            request = WebRequest.Create("http://" + webServer + "?operation=writeData&server_id=" & server_id & "&data=" & data.Substring(0, data.Length - 1) & "&clear_table=" & clear_table & "&type=1")
             proxy = New WebProxy("myproxy", 80)
             proxy.BypassProxyOnLocal = True
             request.Proxy = proxy
@@ -423,7 +415,7 @@ Partial Public Class frmMain
     End Sub
 
     Public Sub downloadParameters()
-        Dim limit As Integer
+        Dim waitLoops As Integer
         Cursor.Current = Cursors.WaitCursor
 
 
@@ -449,7 +441,7 @@ Partial Public Class frmMain
         Application.DoEvents()
         Do While message_sent = True And (isDeviceConnected Or connectedToRemoteComputer)
             Application.DoEvents()
-            limit += 1
+            waitLoops += 1
         Loop
 
         WriteMessage(LocRM.GetString("strFinished"), True)
@@ -476,7 +468,7 @@ Partial Public Class frmMain
         Application.DoEvents()
         Do While message_sent = True And (isDeviceConnected Or connectedToRemoteComputer)
             Application.DoEvents()
-            limit += 1
+            waitLoops += 1
         Loop
 
         WriteMessage(LocRM.GetString("strFinished"), True)

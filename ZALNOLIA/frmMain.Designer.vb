@@ -14,7 +14,7 @@ Partial Class frmMain
     Friend WithEvents aciklama As System.Windows.Forms.ColumnHeader
     Friend WithEvents PeryodikArama As System.Windows.Forms.ColumnHeader
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents DeðiþtirToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeğiştirToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SilToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents grpChanges As System.Windows.Forms.GroupBox
     Friend WithEvents btnTamam As System.Windows.Forms.Button

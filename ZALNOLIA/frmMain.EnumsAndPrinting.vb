@@ -1,11 +1,6 @@
 #Region "Imports"
-Imports Socket
-Imports System.Threading
 Imports System.IO
-Imports Genset705
-Imports System.Security.Cryptography
 Imports Microsoft.VisualBasic
-Imports System.Text
 #End Region
 
 Partial Public Class frmMain
@@ -45,7 +40,7 @@ Partial Public Class frmMain
         Dim yilCount As String
         Dim gelenNesneCount As String = ""
         Dim i As Integer
-        Dim txtGaruda As String = ""
+        Dim printText As String = ""
         Dim m As Integer
         Dim k As Integer
         i = 0
@@ -103,21 +98,21 @@ Partial Public Class frmMain
                 yilCount = "0" & yilCount
             End If
 
-            txtGaruda &= LocRM.GetString("strPrintScreen") & " " & gunCount & "." & ayCount & "." & yilCount & vbCrLf
-            txtGaruda &= "****************************************************************************" & vbCrLf
+            printText &= LocRM.GetString("strPrintScreen") & " " & gunCount & "." & ayCount & "." & yilCount & vbCrLf
+            printText &= "****************************************************************************" & vbCrLf
 
             For Each item As String In txtStatus.Items
 
-                txtGaruda &= item & vbCrLf
+                printText &= item & vbCrLf
             Next
 
             ' This branch asks with a message box instead of PrintDialog, so no printer choice is
             ' offered here.
             If MsgBox(LocRM.GetString("strPrint"), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                Call yazdir("blackScreen.txt", txtGaruda)
-                txtGaruda = ""
+                Call yazdir("blackScreen.txt", printText)
+                printText = ""
             Else
-                txtGaruda = ""
+                printText = ""
                 Exit Sub
             End If
 
@@ -127,58 +122,58 @@ Partial Public Class frmMain
             If lstNoktalar.Items.Count = 0 Then Exit Sub
             If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-                txtGaruda &= LocRM.GetString("strPrintList") & " " & gunCount & "." & ayCount & "." & yilCount & vbCrLf
-                txtGaruda &= "****************************************************************************" & vbCrLf
-                txtGaruda &= LocRM.GetString("strPrintListHead") & vbCrLf
+                printText &= LocRM.GetString("strPrintList") & " " & gunCount & "." & ayCount & "." & yilCount & vbCrLf
+                printText &= "****************************************************************************" & vbCrLf
+                printText &= LocRM.GetString("strPrintListHead") & vbCrLf
                 For m = 0 To lstNoktalar.Items.Count - 1
                     ' Every row needs at least 12 subitems, because SubItems(11) is read directly.
-                    txtGaruda &= lstNoktalar.Items(m).SubItems(1).Text & ")   " & sunaTamamla(lstNoktalar.Items(m).SubItems(2).Text, 17) & sunaTamamla(lstNoktalar.Items(m).SubItems(3).Text, 17) & sunaTamamla(lstNoktalar.Items(m).SubItems(5).Text, 20) & lstNoktalar.Items(m).SubItems(11).Text & vbCrLf
+                    printText &= lstNoktalar.Items(m).SubItems(1).Text & ")   " & sunaTamamla(lstNoktalar.Items(m).SubItems(2).Text, 17) & sunaTamamla(lstNoktalar.Items(m).SubItems(3).Text, 17) & sunaTamamla(lstNoktalar.Items(m).SubItems(5).Text, 20) & lstNoktalar.Items(m).SubItems(11).Text & vbCrLf
                 Next
-                Call yazdir("list.txt", txtGaruda)
-                txtGaruda = ""
+                Call yazdir("list.txt", printText)
+                printText = ""
             End If
 
         ElseIf lstNoktalar.Visible = False And lstGelenAramalar.Visible = True Then
             If lstGelenAramalar.Items.Count = 0 Then Exit Sub
             If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim myArr As String()
+                Dim alarmParts As String()
 
-                txtGaruda &= LocRM.GetString("strPrintAlarms") & " " & gunCount & "." & ayCount & "." & yilCount & vbCrLf
-                txtGaruda &= "****************************************************************************" & vbCrLf
+                printText &= LocRM.GetString("strPrintAlarms") & " " & gunCount & "." & ayCount & "." & yilCount & vbCrLf
+                printText &= "****************************************************************************" & vbCrLf
 
                 For m = 0 To lstGelenAramalar.Items.Count - 1
 
                     If m = 0 Then
-                        txtGaruda &= LocRM.GetString("strPrintAlarmHead") & vbCrLf
+                        printText &= LocRM.GetString("strPrintAlarmHead") & vbCrLf
                     End If
                         gelenNesneCount = lstGelenAramalar.Items(m).SubItems(0).Text & ")   " & sunaTamamla(lstGelenAramalar.Items(m).SubItems(1).Text, 22) & sunaTamamla(lstGelenAramalar.Items(m).SubItems(2).Text, 8)
                         Dim gelenNesneUzunluk As Integer
                         gelenNesneUzunluk = gelenNesneCount.Length
-                        myArr = Split(lstGelenAramalar.Items(m).SubItems(3).Text, ",")
-                        gelenNesneCount &= myArr(0) & vbCrLf
+                        alarmParts = Split(lstGelenAramalar.Items(m).SubItems(3).Text, ",")
+                        gelenNesneCount &= alarmParts(0) & vbCrLf
 
-                        For i = 1 To UBound(myArr)
+                        For i = 1 To UBound(alarmParts)
                             ' Indents every comma-separated part after the first by the width of
                             ' the row prefix, so the parts line up under the first one. For
                             ' example, a 35-character prefix puts 35 spaces before each later
                             ' part.
                             For k = 0 To gelenNesneUzunluk - 1
-                                myArr(i) = " " & myArr(i)
+                                alarmParts(i) = " " & alarmParts(i)
                             Next
                             k = 0
-                            gelenNesneCount = gelenNesneCount & myArr(i) & vbCrLf
+                            gelenNesneCount = gelenNesneCount & alarmParts(i) & vbCrLf
                         Next
 
                         i = 0
 
-                        txtGaruda &= gelenNesneCount
+                        printText &= gelenNesneCount
 
 
                 Next
 
-                Call yazdir("alarms.txt", txtGaruda)
+                Call yazdir("alarms.txt", printText)
                 gelenNesneCount = ""
-                txtGaruda = ""
+                printText = ""
             End If
 
         End If
@@ -297,15 +292,15 @@ Partial Public Class frmMain
     End Sub
 
 #Region "Reset Et Cmd, Background Start Cmd, Start Download Mode Cmd, Download Software Cmd"
-    Private Sub cmdReset_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReset.Click
+    Private Sub cmdReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReset.Click
         SendMessage(messageTypes.message_reset, "")
     End Sub
 
-    Private Sub cmdExecute_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExecute.Click
+    Private Sub cmdExecute_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExecute.Click
         SendMessage(messageTypes.message_background_start_command, "")
     End Sub
 
-    Private Sub cmdDownloadMode_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDownloadMode.Click
+    Private Sub cmdDownloadMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDownloadMode.Click
         ' The flag is set and the receive-data timer is stopped before the command is sent, so the
         ' download timer is already running when a reply can arrive.
         firmWareDownloadEdiyor = True
@@ -316,7 +311,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub cmdDownload_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDownload.Click
+    Private Sub cmdDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDownload.Click
         dlgOpen.Filter = "BIN " & LocRM.GetString("strFiles") & "(*.BIN)|*.bin"
         ' A cancelled dialog keeps the file name chosen before, so only OK goes on to the download.
         If dlgOpen.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
@@ -368,7 +363,7 @@ Partial Public Class frmMain
 End Class
 
 #Region " Siralama "
-    ' Si·ralama iÁin kullanÈlacak yardÙmcÙ.
+    ' Sıralama için kullanılacak yardımcı.
     Friend Class ListViewComparer
         Implements IComparer
         Private m_ColumnNumber As Integer
@@ -379,7 +374,7 @@ End Class
             m_SortOrder = sort_order
         End Sub
 
-        ' ListViewItemComparer'ı karÔılaÔtır
+        ' ListViewItemComparer'ı karşılaştır
         Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
             Dim item_x As ListViewItem = CType(x, ListViewItem)
             Dim item_y As ListViewItem = CType(y, ListViewItem)

@@ -41,7 +41,7 @@ Partial Class frmMain
         Me.GSM3No = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
         Me.GSM3Ara = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.DeðiþtirToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.DeğiştirToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SilToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.DetayGösterToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ProgressBar1 = New System.Windows.Forms.ProgressBar
@@ -356,17 +356,17 @@ Partial Class frmMain
         resources.ApplyResources(Me.ContextMenuStrip1, "ContextMenuStrip1")
         Me.ContextMenuStrip1.BackgroundImage = Nothing
         Me.ContextMenuStrip1.Font = Nothing
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DeðiþtirToolStripMenuItem, Me.SilToolStripMenuItem, Me.DetayGösterToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DeğiştirToolStripMenuItem, Me.SilToolStripMenuItem, Me.DetayGösterToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         '
-        'DeðiþtirToolStripMenuItem
+        'DeğiştirToolStripMenuItem
         '
-        Me.DeðiþtirToolStripMenuItem.AccessibleDescription = Nothing
-        Me.DeðiþtirToolStripMenuItem.AccessibleName = Nothing
-        resources.ApplyResources(Me.DeðiþtirToolStripMenuItem, "DeðiþtirToolStripMenuItem")
-        Me.DeðiþtirToolStripMenuItem.BackgroundImage = Nothing
-        Me.DeðiþtirToolStripMenuItem.Name = "DeðiþtirToolStripMenuItem"
-        Me.DeðiþtirToolStripMenuItem.ShortcutKeyDisplayString = Nothing
+        Me.DeğiştirToolStripMenuItem.AccessibleDescription = Nothing
+        Me.DeğiştirToolStripMenuItem.AccessibleName = Nothing
+        resources.ApplyResources(Me.DeğiştirToolStripMenuItem, "DeğiştirToolStripMenuItem")
+        Me.DeğiştirToolStripMenuItem.BackgroundImage = Nothing
+        Me.DeğiştirToolStripMenuItem.Name = "DeğiştirToolStripMenuItem"
+        Me.DeğiştirToolStripMenuItem.ShortcutKeyDisplayString = Nothing
         '
         'SilToolStripMenuItem
         '

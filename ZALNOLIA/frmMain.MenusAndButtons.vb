@@ -1,8 +1,5 @@
 Imports System.IO
-Imports System.IO.Ports
 Imports Microsoft.Win32
-Imports TextBoxValidate.TextBoxValidator
-Imports TextBoxValidate
 
 
 Partial Public Class frmMain
@@ -20,92 +17,92 @@ Partial Public Class frmMain
         If File.Exists("TEMP\J89Y01A.xml") Then
             WriteMessage("Database is being updated", True)
             If File.Exists(tempFileName) Then File.Delete(tempFileName)
-            Dim s1 As New StreamReader("TEMP\J89Y01A.xml")
-            Dim s2 As New StreamReader(fileToUpdate)
+            Dim defaultReader As New StreamReader("TEMP\J89Y01A.xml")
+            Dim databaseReader As New StreamReader(fileToUpdate)
             ' File.OpenWrite does not truncate an existing file, which is why the temp file is
             ' deleted first.
-            Dim s3 As Stream = File.OpenWrite(tempFileName)
-            Dim s4 As New StreamWriter(s3)
-            Dim line1, line2, role As String
+            Dim tempStream As Stream = File.OpenWrite(tempFileName)
+            Dim tempWriter As New StreamWriter(tempStream)
+            Dim defaultFileLine, databaseFileLine, role As String
 
-            line1 = "" 'Stores line read from default XML file
-            line2 = "" 'stores line read from database XML file
+            defaultFileLine = "" 'Stores line read from default XML file
+            databaseFileLine = "" 'stores line read from database XML file
             role = ""  'stores whole role definition in the default XML file
 
-            line1 = s1.ReadLine
-            line2 = s2.ReadLine
+            defaultFileLine = defaultReader.ReadLine
+            databaseFileLine = databaseReader.ReadLine
 
-            Dim newGauge, alarmEnd As Boolean
+            Dim copyingMatchedGauge, bufferingNewGauge As Boolean
 
-            newGauge = False  'when true, lines read from databse xml will be ignored until end of gauge in default XML file
-            alarmEnd = False 'When true, a role is ebing read in default XML file
+            copyingMatchedGauge = False  'when true, lines read from databse xml will be ignored until end of gauge in default XML file
+            bufferingNewGauge = False 'When true, a role is ebing read in default XML file
 
 
-            While Not line1 Is Nothing
-                line1 = line1.Trim
+            While Not defaultFileLine Is Nothing
+                defaultFileLine = defaultFileLine.Trim
                 'if end of parameters section is reached, database version does not include it. Hence other gauge definitions will not be present for that client
-                If line1 = "<parameters>" Then Exit While
-                ' Once the database file runs out, line2 becomes "" so the comparisons below
+                If defaultFileLine = "<parameters>" Then Exit While
+                ' Once the database file runs out, databaseFileLine becomes "" so the comparisons below
                 ' still work and only default lines are produced.
-                If Not IsNothing(line2) Then line2 = line2.Trim Else line2 = ""
+                If Not IsNothing(databaseFileLine) Then databaseFileLine = databaseFileLine.Trim Else databaseFileLine = ""
 
 
                 ' While a gauge exists in both files, database lines are copied until the
                 ' default gauge ends. Both readers advance together, so such a gauge must have
                 ' the same number of lines in each file or the copy stops at the wrong line.
-                If newGauge Then
-                    If gaugeEnd(line1) Then
-                        newGauge = False
-                        If alarmEnd Then alarmEnd = False
+                If copyingMatchedGauge Then
+                    If gaugeEnd(defaultFileLine) Then
+                        copyingMatchedGauge = False
+                        If bufferingNewGauge Then bufferingNewGauge = False
                     End If
-                    If alarmEnd Then
-                        s4.WriteLine(line1)
+                    If bufferingNewGauge Then
+                        tempWriter.WriteLine(defaultFileLine)
                     Else
-                        s4.WriteLine(line2)
+                        tempWriter.WriteLine(databaseFileLine)
                     End If
 
-                    line1 = s1.ReadLine
-                    line2 = s2.ReadLine
+                    defaultFileLine = defaultReader.ReadLine
+                    databaseFileLine = databaseReader.ReadLine
                 Else
                     ' A gauge whose opening line matches the database line exactly (name and
                     ' attributes) keeps the database copy. Any other gauge is new in the
                     ' default file: its lines are buffered in role and written as one block,
-                    ' and line2 is not advanced so the database stays in place.
-                    If gaugeBeginning(line1) Or alarmEnd Then
-                        If line1 = line2 Then
-                            newGauge = True
-                            ' When the database file is exhausted, line2 is "" and is not
+                    ' and databaseFileLine is not advanced so the database stays in place.
+                    If gaugeBeginning(defaultFileLine) Or bufferingNewGauge Then
+                        If defaultFileLine = databaseFileLine Then
+                            copyingMatchedGauge = True
+                            ' When the database file is exhausted, databaseFileLine is "" and is not
                             ' written as a blank line.
-                            If Not alarmEnd Or Not line2 = "" Then s4.WriteLine(line2)
-                            line1 = s1.ReadLine
-                            line2 = s2.ReadLine
+                            If Not bufferingNewGauge Or Not databaseFileLine = "" Then tempWriter.WriteLine(databaseFileLine)
+                            defaultFileLine = defaultReader.ReadLine
+                            databaseFileLine = databaseReader.ReadLine
                         Else
-                            If gaugeEnd(line1) Then
-                                If Not role = "" Then role = role & vbNewLine & line1 Else role = role & line1
-                                If alarmEnd Then alarmEnd = False
-                                s4.WriteLine(role)
+                            If gaugeEnd(defaultFileLine) Then
+                                If Not role = "" Then role = role & vbNewLine & defaultFileLine Else role = role & defaultFileLine
+                                If bufferingNewGauge Then bufferingNewGauge = False
+                                tempWriter.WriteLine(role)
                                 role = ""
-                                line1 = s1.ReadLine
+                                defaultFileLine = defaultReader.ReadLine
                             Else
-                                If Not role = "" Then role = role & vbNewLine & line1 Else role = role & line1
-                                line1 = s1.ReadLine
-                                alarmEnd = True
+                                If Not role = "" Then role = role & vbNewLine & defaultFileLine Else role = role & defaultFileLine
+                                defaultFileLine = defaultReader.ReadLine
+                                bufferingNewGauge = True
                             End If
                         End If
                     Else
                         ' Lines outside gauges come from the database file. "</gauges>" is
                         ' dropped here because the closing part is appended from the default
                         ' file afterwards.
-                        If Not line2 = "</gauges>" And Not line2 = "" Then s4.WriteLine(line2)
-                        line1 = s1.ReadLine
-                        line2 = s2.ReadLine
+                        If Not databaseFileLine = "</gauges>" And Not databaseFileLine = "" Then tempWriter.WriteLine(databaseFileLine)
+                        defaultFileLine = defaultReader.ReadLine
+                        databaseFileLine = databaseReader.ReadLine
                     End If
                 End If
             End While
 
-            s1.Close()
-            s2.Close()
-            s4.Close()
+            defaultReader.Close()
+            databaseReader.Close()
+            tempWriter.Close()
 
             Dim tr1, tr2 As TextReader
 
@@ -150,9 +147,9 @@ Partial Public Class frmMain
             dsDefaultParam.ReadXml("TEMP\J89Y01A.xml")
 
             Dim tblDefaultParam As DataTable = dsDefaultParam.Tables("parameters")
-            Dim roleDeci As String = ""
+            Dim allRowsFilter As String = ""
             ' An empty filter makes Select return every row.
-            Dim rlsDefault() As DataRow = tblDefaultParam.Select(roleDeci)
+            Dim rlsDefault() As DataRow = tblDefaultParam.Select(allRowsFilter)
 
             Dim dr As DataRow
             If rlsDefault.Length >= 1 Then
@@ -180,7 +177,7 @@ Partial Public Class frmMain
             dsClientParam.ReadXml(fileToUpdate)
 
             Dim tblClientParam As DataTable = dsClientParam.Tables("parameters")
-            Dim rlsClient() As DataRow = tblClientParam.Select(roleDeci)
+            Dim rlsClient() As DataRow = tblClientParam.Select(allRowsFilter)
 
             If rlsClient.Length >= 1 Then
                 i = 0
@@ -244,8 +241,7 @@ Partial Public Class frmMain
             ds.ReadXml(tempFileName)
 
             Dim tblParameters As DataTable = ds.Tables("parameters")
-            Dim rl As String = ""
-            Dim rls() As DataRow = tblParameters.Select(rl)
+            Dim rls() As DataRow = tblParameters.Select("")
 
             If rls.Length >= 1 Then
                 dr = rls(0)
@@ -299,8 +295,7 @@ Partial Public Class frmMain
             ds.ReadXml("Temp\J89Y01A.xml")
 
             Dim tblParameters As DataTable = ds.Tables(1)
-            Dim rl As String = "1=1"
-            Dim rls() As DataRow = tblParameters.Select(rl)
+            Dim rls() As DataRow = tblParameters.Select("1=1")
 
             If rls.Length >= 1 Then
                 Dim dr As DataRow
@@ -323,8 +318,7 @@ Partial Public Class frmMain
             ds.ReadXml("J89Y01A.xml")
 
             Dim tblVersion As DataTable = ds.Tables(1)
-            Dim rl As String = "1=1"
-            Dim rls() As DataRow = tblVersion.Select(rl)
+            Dim rls() As DataRow = tblVersion.Select("1=1")
 
             If rls.Length >= 1 Then
                 Dim dr As DataRow
@@ -385,10 +379,6 @@ Partial Public Class frmMain
 
 #End Region
 
-
-    Private Sub ButtonXXXXXX()
-
-    End Sub
 #Region "Buttonların Kontrol İşlemleri"
 
 #Region "Bilgisayar-Yazılım Bağlantı"
@@ -438,7 +428,7 @@ Partial Public Class frmMain
         grpModem.Enabled = btnModem.Checked
     End Sub
 
-    Private Sub btnDisconnect_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisconnect.Click
+    Private Sub btnDisconnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisconnect.Click
         Try
             ' A modem session also closes the remote site and stops the call timer. It resets
             ' the periodic call counters so the next call starts from zero.
@@ -626,20 +616,20 @@ Partial Public Class frmMain
 
     Private Sub tmrLogXML_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles tmrLogXML.Elapsed
         If File.Exists("reports/report.txt") Then
-            Dim f1 As FileInfo
+            Dim reportFileInfo As FileInfo
             While True
                 ' A new FileInfo is made on each pass because FileInfo keeps the length it
                 ' first read. reduceReportFileSize must shrink the file below maxDataSize, or
                 ' this loop never ends.
-                f1 = New FileInfo("reports/report.txt")
-                If f1.Length <= maxDataSize Then
+                reportFileInfo = New FileInfo("reports/report.txt")
+                If reportFileInfo.Length <= maxDataSize Then
                     logData()
                     Exit While
                 Else
                     reduceReportFileSize()
                 End If
             End While
-            f1 = Nothing
+            reportFileInfo = Nothing
         End If
     End Sub
 
@@ -667,7 +657,7 @@ Partial Public Class frmMain
 
 #End Region
 
-    Private Sub DeðiþtirToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeðiþtirToolStripMenuItem.Click
+    Private Sub DeğiştirToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeğiştirToolStripMenuItem.Click
         grpChanges.Visible = True
         ' secilen must be a valid row of lstNoktalar, and the row must have at least 19
         ' subitems (indexes 2 to 18 are read).

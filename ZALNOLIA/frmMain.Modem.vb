@@ -1,14 +1,8 @@
-Imports System.Data.OleDb
-Imports System.Data.Odbc
-Imports System.Data.SqlClient
 Imports System.Threading
-Imports System.Security.Cryptography
 Imports System.IO
-Imports System.IO.Ports
 Imports System.Xml
 Imports System.Data
 Imports System.Text
-Imports System.Drawing.Drawing2D
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
@@ -19,9 +13,9 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub listele()
         Try
-            Dim Read As XmlDocument = New XmlDocument
+            Dim xmlDoc As XmlDocument = New XmlDocument
             If Not ChkBoxArsiv.Checked Then
-                Read.Load(Application.StartupPath & "\BASELIST.xml")
+                xmlDoc.Load(Application.StartupPath & "\BASELIST.xml")
             Else
                 Dim gun As String = DateTimePicker1.Value.Day.ToString
                 Dim ay As String = DateTimePicker1.Value.Month.ToString
@@ -38,22 +32,22 @@ Partial Public Class frmMain
                     yil = "0" & yil
                 End If
                 If File.Exists(Application.StartupPath & "\reports\OUTGOING\OG" & yil & ay & gun & ".xml") Then
-                    Read.Load(Application.StartupPath & "\reports\OUTGOING\OG" & yil & ay & gun & ".xml")
+                    xmlDoc.Load(Application.StartupPath & "\reports\OUTGOING\OG" & yil & ay & gun & ".xml")
                 Else
                     MsgBox(LocRM.GetString("FileNotFound"), MsgBoxStyle.OkOnly)
                     Exit Sub
                 End If
             End If
 
-            Dim rootNode As XmlElement = Read.DocumentElement
+            Dim rootNode As XmlElement = xmlDoc.DocumentElement
             Dim node1 As XmlNode = rootNode.FirstChild
-            Dim Text = GetAttributesAndNames(node1)
-            Dim bolunen() = Text.Split("|")
+            Dim rowText = GetAttributesAndNames(node1)
+            Dim bolunen() = rowText.Split("|")
             Dim node As XmlNode
             ' The loop covers every child, including the first.
             For Each node In rootNode.ChildNodes 'node1 = baslık
-                Text = GetAttributeAndNameValues(node)
-                Dim eleman() = Text.Split("|")
+                rowText = GetAttributeAndNameValues(node)
+                Dim eleman() = rowText.Split("|")
                 Dim itm, sitm
                 If eleman.Length > 0 Then
                     itm = New ListViewItem(eleman(0))
@@ -97,7 +91,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub listeleGelenler()
         Try
-            Dim Read As XmlDocument = New XmlDocument
+            Dim xmlDoc As XmlDocument = New XmlDocument
             If Not ChkBoxArsiv.Checked Then
                 Dim gun As String = Now.Day.ToString
                 Dim ay As String = Now.Month.ToString
@@ -112,7 +106,7 @@ Partial Public Class frmMain
                     yil = "0" & yil
                 End If
                 If File.Exists(Application.StartupPath & "\Reports\INCOMING\RECEIVE" & yil & ay & gun & ".xml") Then
-                    Read.Load(Application.StartupPath & "\Reports\INCOMING\RECEIVE" & yil & ay & gun & ".xml")
+                    xmlDoc.Load(Application.StartupPath & "\Reports\INCOMING\RECEIVE" & yil & ay & gun & ".xml")
                 Else
                     MsgBox(LocRM.GetString("FileNotFound"), MsgBoxStyle.OkOnly)
                     Exit Sub
@@ -131,21 +125,21 @@ Partial Public Class frmMain
                     yil = "0" & yil
                 End If
                 If File.Exists(Application.StartupPath & "\Reports\INCOMING\RECEIVE" & yil & ay & gun & ".xml") Then
-                    Read.Load(Application.StartupPath & "\Reports\INCOMING\RECEIVE" & yil & ay & gun & ".xml")
+                    xmlDoc.Load(Application.StartupPath & "\Reports\INCOMING\RECEIVE" & yil & ay & gun & ".xml")
                 Else
                     MsgBox(LocRM.GetString("FileNotFound"), MsgBoxStyle.OkOnly)
                     Exit Sub
                 End If
             End If
 
-            Dim rootNode As XmlElement = Read.DocumentElement
+            Dim rootNode As XmlElement = xmlDoc.DocumentElement
             Dim node1 As XmlNode = rootNode.FirstChild
-            Dim Text = GetAttributesAndNames(node1)
-            Dim bolunen() = Text.Split("|")
+            Dim rowText = GetAttributesAndNames(node1)
+            Dim bolunen() = rowText.Split("|")
             Dim node As XmlNode
             For Each node In rootNode.ChildNodes
-                Text = GetAttributeAndNameValues(node)
-                Dim eleman() = Text.Split("|")
+                rowText = GetAttributeAndNameValues(node)
+                Dim eleman() = rowText.Split("|")
                 Dim itm, sitm
                 If eleman.Length > 0 Then
                     itm = New ListViewItem(eleman(0))
@@ -195,11 +189,9 @@ Partial Public Class frmMain
             Dim TmpDR As DataRow
             Dim TmpDT As DataTable
             TmpDT = tmpDS.Tables(1)
-            Dim Filter As String
 
             ' "1=1" selects every row of the second table, so all rows get the same values.
-            Filter = "1=1"
-            ArrayDR = TmpDT.Select(Filter)
+            ArrayDR = TmpDT.Select("1=1")
 
             If ArrayDR.Length >= 1 Then
                 For Each TmpDR In ArrayDR
@@ -226,10 +218,8 @@ Partial Public Class frmMain
             Dim TmpDR As DataRow
             Dim TmpDT As DataTable
             TmpDT = tmpDS.Tables(1)
-            Dim Filter As String
 
-            Filter = "1=1"
-            ArrayDR = TmpDT.Select(Filter)
+            ArrayDR = TmpDT.Select("1=1")
 
             If ArrayDR.Length >= 1 Then
                 For Each TmpDR In ArrayDR
@@ -372,8 +362,7 @@ Partial Public Class frmMain
 
     Private Sub SilToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SilToolStripMenuItem.Click
         If lstNoktalar.SelectedItems.Count = 1 Then
-            Dim MyValue As Object = MsgBox(LocRM.GetString("strAreYouSure"), MsgBoxStyle.YesNo, LocRM.GetString("strDeletePoint"))
-            If MyValue = MsgBoxResult.Yes Then
+            If MsgBox(LocRM.GetString("strAreYouSure"), MsgBoxStyle.YesNo, LocRM.GetString("strDeletePoint")) = MsgBoxResult.Yes Then
                 ' The Tag holds text and is converted to Integer by this call.
                 deleteNokta(lstNoktalar.SelectedItems(0).Tag)
                 lstNoktalar.Items.Clear()
@@ -454,8 +443,7 @@ Partial Public Class frmMain
 
         Dim myEncoder As New UnicodeEncoding
         'Convert the string into a byte array.
-        Dim mybytearray As Byte() = myEncoder.GetBytes(stringToConvert)
-        Return (mybytearray)
+        Return myEncoder.GetBytes(stringToConvert)
     End Function
 
     ''' <summary>
