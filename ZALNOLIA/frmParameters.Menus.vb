@@ -1,7 +1,3 @@
-#Region "Imports"
-Imports System.Resources
-#End Region
-
 Partial Public Class frmParameters
     Inherits System.Windows.Forms.Form
 
@@ -158,7 +154,6 @@ Partial Public Class frmParameters
     ' En fonction du mot de passe compare au code device
     '************************************************************
     Private Sub checkPassword()
-        Dim dwRetVal As DialogResult
         Dim pwf As frmNetworkPassword
 
         ' Every flag and the level are reset first, so a new load never inherits access granted to
@@ -178,7 +173,7 @@ Partial Public Class frmParameters
         ' passwordForDevice is True only while the dialog is open and is reset as soon as it
         ' returns.
         passwordForDevice = True
-        dwRetVal = pwf.ShowDialog()
+        pwf.ShowDialog()
         passwordForDevice = False
 
         If IsNothing(devicePassword) Then devicePassword = 0
@@ -253,24 +248,23 @@ Partial Public Class frmParameters
     Private Sub sendToPrinter()
         Dim ctl As Control
         Dim printBuffer As String
-        Dim cb As ComboBox
-        Dim event60 As String = ""
-        Dim event61 As String = ""
-        Dim event62 As String = ""
-        Dim event63 As String
-        Dim event8X As String
-        Dim event9X As String
+        Dim onDayText As String = ""
+        Dim onHourText As String = ""
+        Dim onMinuteText As String = ""
+        Dim offDayText As String
+        Dim offHourText As String
+        Dim offMinuteText As String
         Dim item As Integer
-        Dim relDefCount As Integer
+        Dim workoutLineNo As Integer
         Dim printerDialog As PrintDialog
 
         'Exporte les paramètres dans un buffer pour impression
         '**************************************************************
         Dim modCounter As Integer
 
-        event63 = ""
-        event8X = ""
-        event9X = ""
+        offDayText = ""
+        offHourText = ""
+        offMinuteText = ""
         item = 0
         modCounter = 0
         printBuffer = ""
@@ -364,41 +358,41 @@ Partial Public Class frmParameters
                 ' 33 the two values printed either side of the ON colon, 34 the OFF label, and 35
                 ' and 36 the two values either side of the OFF colon.
                 If (item - 1) Mod 6 = 0 Then
-                    event60 = CStr(ctl.Text)
+                    onDayText = ctl.Text
                 ElseIf (item - 1) Mod 6 = 1 Then
-                    event61 = CStr(ctl.Text)
+                    onHourText = ctl.Text
                     ' Only a lone "0" is widened to "00"; other single digits print as entered, so
                     ' "7" stays "7".
-                    If event61 = "0" Then event61 = "00"
+                    If onHourText = "0" Then onHourText = "00"
                 ElseIf (item - 1) Mod 6 = 2 Then
-                    event62 = CStr(ctl.Text)
-                    If event62 = "0" Then event62 = "00"
+                    onMinuteText = ctl.Text
+                    If onMinuteText = "0" Then onMinuteText = "00"
                 ElseIf (item - 1) Mod 6 = 3 Then
-                    event63 = CStr(ctl.Text)
+                    offDayText = ctl.Text
                 ElseIf (item - 1) Mod 6 = 4 Then
-                    event8X = CStr(ctl.Text)
-                    If event8X = "0" Then event8X = "00"
+                    offHourText = ctl.Text
+                    If offHourText = "0" Then offHourText = "00"
                 ElseIf (item - 1) Mod 6 = 5 Then
-                    event9X = CStr(ctl.Text)
-                    If event9X = "0" Then event9X = "00"
+                    offMinuteText = ctl.Text
+                    If offMinuteText = "0" Then offMinuteText = "00"
                 End If
                 ' Each group of six combos yields two report lines. The ON line prints once the
                 ' third value is read (item 33, 39, ...) and the OFF line once the sixth is read
-                ' (item 36, 42, ...). relDefCount starts at 0 and rises by one per line, so the
+                ' (item 36, 42, ...). workoutLineNo starts at 0 and rises by one per line, so the
                 ' first group prints as 400 (ON) and 401 (OFF), and the second as 402 and 403.
                 If (item - 3) Mod 6 = 0 Then
                     printBuffer = printBuffer & vbNewLine
-                    printBuffer = printBuffer & formatParameterLabel(CStr(400 + relDefCount) & ":" & event60, 15, " "c)
-                    printBuffer = printBuffer & " ON " & vbTab & event61 & ":" & event62
+                    printBuffer = printBuffer & formatParameterLabel(CStr(400 + workoutLineNo) & ":" & onDayText, 15, " "c)
+                    printBuffer = printBuffer & " ON " & vbTab & onHourText & ":" & onMinuteText
                     modCounter = modCounter + 1
-                    relDefCount = relDefCount + 1
+                    workoutLineNo = workoutLineNo + 1
 
                 ElseIf (item - 3) Mod 3 = 0 Then
                     printBuffer = printBuffer & vbNewLine
-                    printBuffer = printBuffer & formatParameterLabel(CStr(400 + relDefCount) & ":" & event63, 15, " "c)
-                    printBuffer = printBuffer & " OFF " & vbTab & event8X & ":" & event9X
+                    printBuffer = printBuffer & formatParameterLabel(CStr(400 + workoutLineNo) & ":" & offDayText, 15, " "c)
+                    printBuffer = printBuffer & " OFF " & vbTab & offHourText & ":" & offMinuteText
                     modCounter = modCounter + 1
-                    relDefCount = relDefCount + 1
+                    workoutLineNo = workoutLineNo + 1
 
                 End If
                 item = item + 1
@@ -431,7 +425,6 @@ Partial Public Class frmParameters
         item = 0
         For Each ctl In TabPage3.Controls
             If ctl.GetType.ToString = "System.Windows.Forms.ComboBox" Then
-                cb = CType(ctl, ComboBox)
 
                 If (item <= 55) Then
                     If (item = 0) Then
@@ -494,7 +487,7 @@ Partial Public Class frmParameters
                 If item = 0 Then printBuffer = printBuffer & vbNewLine & formatParameterLabel(LocRM.GetString("strCoolantTemp"), 25, " "c)
                 If item = 16 Then printBuffer = printBuffer & vbNewLine & formatParameterLabel(LocRM.GetString("strOilTemp"), 25, " "c)
                 If item = 32 Then printBuffer = printBuffer & vbNewLine & formatParameterLabel(LocRM.GetString("strOilPress"), 25, " "c)
-                If item = 48 Then printBuffer = printBuffer & vbNewLine & formatParameterLabel(LocRM.GetString("strFuelLevel"), 25, ChrW(0))
+                If item = 48 Then printBuffer = printBuffer & vbNewLine & formatParameterLabel(LocRM.GetString("strFuelLevel"), 25, ControlChars.NullChar)
 
                 ' Text boxes come in four blocks of 16 (coolant temperature, oil temperature, oil
                 ' pressure, fuel level), each holding eight resistance/value pairs. Even positions
@@ -597,8 +590,7 @@ Partial Public Class frmParameters
         printerDialog = New PrintDialog
         ' A fresh PrinterSettings starts the dialog on the default printer. The report is sent as
         ' a raw string only when the user confirms with OK.
-        Dim pSettings As New System.Drawing.Printing.PrinterSettings
-        printerDialog.PrinterSettings = pSettings
+        printerDialog.PrinterSettings = New System.Drawing.Printing.PrinterSettings
         If printerDialog.ShowDialog(Me) = DialogResult.OK Then
             RawPrinterHelper.SendStringToPrinter(printerDialog.PrinterSettings.PrinterName, printBuffer)
         End If

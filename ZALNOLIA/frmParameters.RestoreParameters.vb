@@ -1,10 +1,6 @@
 Option Strict Off
 Option Explicit On 
 
-Imports System.Environment
-Imports System.Int16
-Imports System.Data.OleDb
-
 Partial Public Class frmParameters
     Inherits System.Windows.Forms.Form
     ''' <summary>
@@ -17,11 +13,11 @@ Partial Public Class frmParameters
 
         Dim ctrl As System.Windows.Forms.Control
         Dim cntValue, tabIdx, workOutIndex As Integer
-        Dim onHour, onMinute, onSecond, offHour, offMinute, offSecond As Integer
-        Dim encoder_cbo As System.Windows.Forms.ComboBox
+        Dim onDayPart, onHourPart, onQuarterPart, offDayPart, offHourPart, offQuarterPart As Integer
+        Dim combo As System.Windows.Forms.ComboBox
         Dim bWeekday As String
         Dim bSun, bTue, bFri, bSat, bHour, bMinute As Integer
-        Dim TR, HR, ST, FR, TU, SU, DP As String
+        Dim indefFunction, indefAlarmType, indefDelay, indefSampling, indefLatching, indefContactType, indefPolarity As String
         Dim resType As Integer
         Dim vBit0_sun, vBit1_cts, vBit2_pzt, vBit3_per, vBit4_cmt, vBit5_cum, vBit6_paz, vBit7_sat As Integer
         Dim bit8_dual, bit9_dual, bit10_dual, bit11_dual As Integer
@@ -113,46 +109,46 @@ Partial Public Class frmParameters
                         PASS(3).HighByte = hiByte(PASS(3).Value)   'load user 3 pass value high byte
                             ' Stepping back to 31 makes the first combo box after the passwords
                             ' count as 31, so (cntValue - 1) Mod 6 is 0 and it is read as the on
-                            ' hour. Changing this step shifts every schedule field by one.
+                            ' day part. Changing this step shifts every schedule field by one.
                             cntValue -= 1
                         End If
 
                     'workout plan settings page
                 ElseIf ctrl.GetType.ToString = "System.Windows.Forms.ComboBox" Then
-                    encoder_cbo = CType(ctrl, System.Windows.Forms.ComboBox)
+                    combo = CType(ctrl, System.Windows.Forms.ComboBox)
 
 
                     'load workout on data
                     If (cntValue - 1) Mod 6 = 0 Then
-                        ' In the combined time value an hour index counts 96, a minute index
-                        ' counts 4 and a second index counts 1.
-                        onHour = encoder_cbo.SelectedIndex * 96
+                        ' The combined time value is day part + hour part + quarter part: a day
+                        ' index counts 96, an hour index 4 and a quarter index 1.
+                        onDayPart = combo.SelectedIndex * 96
 
                     ElseIf (cntValue - 1) Mod 6 = 1 Then
-                        onMinute = encoder_cbo.SelectedIndex * 4
+                        onHourPart = combo.SelectedIndex * 4
 
                     ElseIf (cntValue - 1) Mod 6 = 2 Then
-                        onSecond = encoder_cbo.SelectedIndex
+                        onQuarterPart = combo.SelectedIndex
                         'load workout off data
                     ElseIf (cntValue - 1) Mod 6 = 3 Then
-                        offHour = encoder_cbo.SelectedIndex * 96
+                        offDayPart = combo.SelectedIndex * 96
 
 
                     ElseIf (cntValue - 1) Mod 6 = 4 Then
-                        offMinute = encoder_cbo.SelectedIndex * 4
+                        offHourPart = combo.SelectedIndex * 4
 
                 ElseIf (cntValue - 1) Mod 6 = 5 Then
 
-                    offSecond = encoder_cbo.SelectedIndex
+                    offQuarterPart = combo.SelectedIndex
                     End If
 
-                    ' A word is written after the on second box (cntValue 33, 39, ...) and after
-                    ' the off second box (cntValue 36, 42, ...), so each group of six boxes fills
-                    ' two WORKOUT entries, on then off. Example: hour index 2, minute index 3 and
-                    ' second index 1 give 2*96 + 3*4 + 1 = 205.
+                    ' A word is written after the on quarter box (cntValue 33, 39, ...) and after
+                    ' the off quarter box (cntValue 36, 42, ...), so each group of six boxes fills
+                    ' two WORKOUT entries, on then off. Example: day index 2, hour index 3 and
+                    ' quarter index 1 give 2*96 + 3*4 + 1 = 205.
                     If (cntValue - 3) Mod 6 = 0 Then
-                    WORKOUT(workOutIndex).LowByte = loByte(onHour + onMinute + onSecond)
-                        WORKOUT(workOutIndex).HighByte = hiByte(onHour + onMinute + onSecond)
+                    WORKOUT(workOutIndex).LowByte = loByte(onDayPart + onHourPart + onQuarterPart)
+                        WORKOUT(workOutIndex).HighByte = hiByte(onDayPart + onHourPart + onQuarterPart)
                     Debug.Write(workOutIndex & " on : " & CWord(WORKOUT(workOutIndex).LowByte, WORKOUT(workOutIndex).HighByte) & vbNewLine)
                     workOutIndex += 1
 
@@ -160,10 +156,10 @@ Partial Public Class frmParameters
                     'turn off data
                     ElseIf (cntValue - 3) Mod 3 = 0 Then
 
-                        ' (cntValue - 3) Mod 3 = 0 with Mod 6 not 0 marks the off second box,
+                        ' (cntValue - 3) Mod 3 = 0 with Mod 6 not 0 marks the off quarter box,
                         ' three boxes after the on word was written.
-                        WORKOUT(workOutIndex).LowByte = loByte(offHour + offMinute + offSecond)
-                    WORKOUT(workOutIndex).HighByte = hiByte(offHour + offMinute + offSecond)
+                        WORKOUT(workOutIndex).LowByte = loByte(offDayPart + offHourPart + offQuarterPart)
+                    WORKOUT(workOutIndex).HighByte = hiByte(offDayPart + offHourPart + offQuarterPart)
                     Debug.Write(workOutIndex & " off : " & CWord(WORKOUT(workOutIndex).LowByte, WORKOUT(workOutIndex).HighByte) & vbNewLine)
 
                     workOutIndex += 1
@@ -476,7 +472,7 @@ Partial Public Class frmParameters
                                 externalDClowLimitHighByte = (Convert.ToInt32(ctrl.Text.Trim) * 10) \ 256
                             Else
                                 externalDClowLimitLowByte = Convert.ToByte(Convert.ToInt32(ctrl.Text.Trim) * 10)
-                                externalDClowLimitHighByte = CLng("&H00")
+                                externalDClowLimitHighByte = 0
 
 
                             End If
@@ -494,7 +490,7 @@ Partial Public Class frmParameters
                                 ' The entry is stored times ten, so 12 gives 120 in the low byte
                                 ' and 0 in the high byte.
                                 externalDChighLimitLowByte = Convert.ToByte(Convert.ToInt32(ctrl.Text.Trim) * 10)
-                                externalDChighLimitHighByte = CLng("&H00")
+                                externalDChighLimitHighByte = 0
 
 
                             End If
@@ -580,7 +576,7 @@ Partial Public Class frmParameters
 
             For Each ctrl In TabPage3.Controls
                 If ctrl.GetType.ToString = "System.Windows.Forms.ComboBox" Then
-                    encoder_cbo = CType(ctrl, System.Windows.Forms.ComboBox)
+                    combo = CType(ctrl, System.Windows.Forms.ComboBox)
 
 #Region "ranking individual times and off events"
 
@@ -595,45 +591,46 @@ Partial Public Class frmParameters
 
                             'repeat time for every 2 events or 1 day.
                         Case 0
-                            TR = encoder_cbo.SelectedIndex
+                            indefFunction = combo.SelectedIndex
 
 
                         Case 1
 
                             'enter the on hour time list 
-                            HR = "00" & cBIN((encoder_cbo.SelectedIndex))
+                            indefAlarmType = "00" & cBIN((combo.SelectedIndex))
                             ' Only the last two binary digits of the hour index are kept, which
                             ' fixes the hour field at two bits. Index 1 becomes 01, and index 5
                             ' (101) also becomes 01.
-                            HR = HR.Substring(HR.Length - 2, 2)
+                            indefAlarmType = indefAlarmType.Substring(indefAlarmType.Length - 2, 2)
 
                         Case 2
-                            ST = encoder_cbo.SelectedIndex
+                            indefDelay = combo.SelectedIndex
 
                         Case 3
-                            FR = encoder_cbo.SelectedIndex
+                            indefSampling = combo.SelectedIndex
 
                         Case 4
-                            TU = encoder_cbo.SelectedIndex
+                            indefLatching = combo.SelectedIndex
 
                         Case 5
-                            SU = encoder_cbo.SelectedIndex
+                            indefContactType = combo.SelectedIndex
 
 
                         Case 6
-                            DP = encoder_cbo.SelectedIndex
-                            Debug.Write("" & vbNewLine & "INDEF INDEXLER: " & Convert.ToInt16(HR) & "-" & Convert.ToInt16(ST) & "-" & Convert.ToInt16(FR) & "-" & Convert.ToInt16(TU) & "-" & Convert.ToInt16(SU) & "-" & Convert.ToInt16(DP) & vbNewLine)
+                            indefPolarity = combo.SelectedIndex
+                            Debug.Write("" & vbNewLine & "INDEF INDEXLER: " & Convert.ToInt16(indefAlarmType) & "-" & Convert.ToInt16(indefDelay) & "-" & Convert.ToInt16(indefSampling) & "-" & Convert.ToInt16(indefLatching) & "-" & Convert.ToInt16(indefContactType) & "-" & Convert.ToInt16(indefPolarity) & vbNewLine)
 
 
-                            Debug.Write("INDEF BYTELAR: " & cBIN(HR) & "-" & cBIN(ST) & "-" & cBIN(FR) & "-" & cBIN(TU) & "-" & cBIN(SU) & "-" & cBIN(DP) & vbNewLine)
+                            Debug.Write("INDEF BYTELAR: " & cBIN(indefAlarmType) & "-" & cBIN(indefDelay) & "-" & cBIN(indefSampling) & "-" & cBIN(indefLatching) & "-" & cBIN(indefContactType) & "-" & cBIN(indefPolarity) & vbNewLine)
 
                             ' Event n is packed when tabIdx is 7n + 6, so tabIdx 13 fills
-                            ' INDEF(1). HR takes the two lowest bits, with ST, FR, TU, SU and DP
-                            ' above it in that order.
-                            INDEF(tabIdx \ 7).HighByte = Convert.ToInt16(cBIN(DP) & cBIN(SU) & cBIN(TU) & cBIN(FR) & cBIN(ST) & HR, 2)
+                            ' INDEF(1). indefAlarmType takes the two lowest bits, with indefDelay,
+                            ' indefSampling, indefLatching, indefContactType and indefPolarity above
+                            ' it in that order.
+                            INDEF(tabIdx \ 7).HighByte = Convert.ToInt16(cBIN(indefPolarity) & cBIN(indefContactType) & cBIN(indefLatching) & cBIN(indefSampling) & cBIN(indefDelay) & indefAlarmType, 2)
 
                             ' The repeat value is stored alone in the low byte.
-                            INDEF(tabIdx \ 7).LowByte = Convert.ToInt16(cBIN(TR), 2)
+                            INDEF(tabIdx \ 7).LowByte = Convert.ToInt16(cBIN(indefFunction), 2)
 
                             Debug.Write("INDEF(" & (tabIdx \ 7) & ").HighByte=" & INDEF(tabIdx \ 7).HighByte & " - ")
                             Debug.Write("INDEF(" & (tabIdx \ 7) & ").Lowbyte =" & INDEF(tabIdx \ 7).LowByte & vbNewLine)
@@ -644,7 +641,7 @@ Partial Public Class frmParameters
                         ' input the reldef combobox values to reldef  daata array.
                     Else
                         ' tabIdx 56 maps to RELDEF(0), 57 to RELDEF(1), and so on.
-                        RELDEF(tabIdx - 56) = encoder_cbo.SelectedIndex
+                        RELDEF(tabIdx - 56) = combo.SelectedIndex
                     End If
                     tabIdx += 1
                 End If
@@ -664,13 +661,13 @@ Partial Public Class frmParameters
 
                         Dim newIndex As Integer = tabIdx \ 2
                         If tabIdx Mod 2 = 0 Then
-                            ' resType is an Integer, and with Option Strict Off the "&H..." string
-                            ' is converted to that number on assignment.
-                            resType = "&H0D00"
+                            ' resType is the data type code. formatDataValueReverse takes the scale only
+                            ' from its low nibble.
+                            resType = &HD00
                             SENSOR1(newIndex).Resistor = formatDataValueReverse(ctrl.Text, resType)
 
                         Else
-                            resType = "&H0400"
+                            resType = &H400
                             SENSOR1(newIndex).Value = formatDataValueReverse(ctrl.Text, resType)
 
                         End If
@@ -679,7 +676,7 @@ Partial Public Class frmParameters
 
                         Dim newIndex As Integer = (tabIdx - 32) \ 2
                         If tabIdx Mod 2 = 0 Then
-                            resType = "&H0D00"
+                            resType = &HD00
                             SENSOR2(newIndex).Resistor = formatDataValueReverse(ctrl.Text, resType)
 
                         Else
@@ -687,9 +684,9 @@ Partial Public Class frmParameters
                             ' SENSOR4_ boxes share SENSOR2 but are stored with different types.
                             If InStr(ctrl.Name, "SENSOR3_") > 0 Then
 
-                                resType = "&H0304"
+                                resType = &H304
                             ElseIf InStr(ctrl.Name, "SENSOR4_") > 0 Then
-                                resType = "&H0F00"
+                                resType = &HF00
                             End If
                             SENSOR2(newIndex).Value = formatDataValueReverse(ctrl.Text, resType)
                         End If

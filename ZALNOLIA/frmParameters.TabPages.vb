@@ -81,9 +81,9 @@ Partial Public Class frmParameters
         Dim newLbl As New System.Windows.Forms.Label
         Dim newLblUnit As New System.Windows.Forms.Label
 
-        Dim newTxt As New System.Windows.Forms.Label
+        Dim newValueLbl As New System.Windows.Forms.Label
 
-        With newTxt
+        With newValueLbl
             .Name = "txt" & controlName & index
             .Text = value
             .AutoSize = True
@@ -97,8 +97,8 @@ Partial Public Class frmParameters
             .Visible = True
             .Text = title.Trim
             .Left = xPosition - 150
-            .Top = newTxt.Top + ((newTxt.Height - newLbl.Height) / 2)
-            .Font = newTxt.Font
+            .Top = newValueLbl.Top + ((newValueLbl.Height - newLbl.Height) / 2)
+            .Font = newValueLbl.Font
             .BringToFront()
             .AutoSize = True
         End With
@@ -107,12 +107,12 @@ Partial Public Class frmParameters
             .AutoSize = True
             .Visible = True
             .Text = unit
-            .Left = newTxt.Left + newTxt.Width + 5
+            .Left = newValueLbl.Left + newValueLbl.Width + 5
             .Top = newLbl.Top
-            .Font = newTxt.Font
+            .Font = newValueLbl.Font
             .BringToFront()
         End With
-        TabControl1.TabPages(ownerTabIndex).Controls.Add(newTxt)
+        TabControl1.TabPages(ownerTabIndex).Controls.Add(newValueLbl)
         TabControl1.TabPages(ownerTabIndex).Controls.Add(newLbl)
         TabControl1.TabPages(ownerTabIndex).Controls.Add(newLblUnit)
 
@@ -122,12 +122,11 @@ Partial Public Class frmParameters
     Private Sub createTabControlWorkout(ByVal controlName As String, ByVal title As String, ByVal ownerTabIndex As Integer, ByVal xPosition As Integer, ByVal Index As Integer, ByVal value As Integer)
         Dim newLbl As New System.Windows.Forms.Label
         Dim newCmb As New System.Windows.Forms.ComboBox
-        Dim newTxt As New System.Windows.Forms.TextBox
         Dim ii As Integer
         ' Day names come from a comma-separated resource string. value \ 96 must stay below the
         ' number of names.
-        Dim arr() As String = Split(LocRM.GetString("strParamDaysArray"), ",")
-        Dim tmpText As String
+        Dim dayNames() As String = Split(LocRM.GetString("strParamDaysArray"), ",")
+        Dim twoDigitText As String
 
         With newCmb
             .Name = "cmb" & controlName & Index & "1"
@@ -137,8 +136,8 @@ Partial Public Class frmParameters
             .Font = New Font("Arial", 10, FontStyle.Regular, GraphicsUnit.Pixel)
             .Width = 80
             .DropDownStyle = ComboBoxStyle.DropDownList
-            For ii = LBound(arr) To UBound(arr)
-                .Items.Add(arr(ii))
+            For ii = LBound(dayNames) To UBound(dayNames)
+                .Items.Add(dayNames(ii))
             Next
             .Enabled = showWeeklySchedule
             .SelectedIndex = value \ 96
@@ -165,8 +164,8 @@ Partial Public Class frmParameters
             .Width = 40
             .Enabled = showWeeklySchedule
             For ii = 0 To 23
-                tmpText = "00" & ii
-                .Items.Add(tmpText.Substring(tmpText.Length - 2))
+                twoDigitText = "00" & ii
+                .Items.Add(twoDigitText.Substring(twoDigitText.Length - 2))
             Next
             .DropDownStyle = ComboBoxStyle.DropDownList
             .SelectedIndex = (value Mod 96) \ 4
@@ -185,8 +184,8 @@ Partial Public Class frmParameters
             .Enabled = showWeeklySchedule
             ' The four entries 00, 15, 30 and 45 match value Mod 4.
             For ii = 0 To 45 Step 15
-                tmpText = "00" & ii
-                .Items.Add(tmpText.Substring(tmpText.Length - 2))
+                twoDigitText = "00" & ii
+                .Items.Add(twoDigitText.Substring(twoDigitText.Length - 2))
             Next
             .DropDownStyle = ComboBoxStyle.DropDownList
             .SelectedIndex = value Mod 4
@@ -239,101 +238,101 @@ Partial Public Class frmParameters
     'convert displayed data to the real value depending on the data type
     Private Function formatDataValue(ByVal data As Integer, ByVal dataType As Integer) As Double
         Dim mask As Integer
-        Dim divider As Integer
+        Dim fieldSelector As Integer
         Dim dataMask As Integer
-        Dim ff As Double = 1
-        Dim ii As Integer = 0
-        Dim tmpStr As String
+        Dim factor As Double = 1
+        Dim fieldValue As Integer = 0
+        Dim digits As String
 
         mask = loByte(dataType)
         dataMask = loNibble(mask)
-        divider = hiNibble(mask)
+        fieldSelector = hiNibble(mask)
 
         Select Case dataMask
             Case 0
-                ff = 1
+                factor = 1
             Case 1 '0.5
-                ff = 2
+                factor = 2
             Case 2
-                ff = 0.5
+                factor = 0.5
             Case 3
-                ff = 10
+                factor = 10
             Case 4
-                ff = 0.1
+                factor = 0.1
             Case 5 '0.2
-                ff = 0.2
+                factor = 0.2
             Case 6
-                ff = 1
+                factor = 1
             Case 7
-                ff = 1
+                factor = 1
             Case 8  '20
-                ff = 20
+                factor = 20
         End Select
 
 
-        ii = data
+        fieldValue = data
 
-        Select Case divider
+        Select Case fieldSelector
             Case 0 'no convertion just return the high byte position
-                ii = data
+                fieldValue = data
             Case 1 'convert it to a single byte and visualize it. 1000 : 100
-                tmpStr = "0000" & Hex(data).ToString
+                digits = "0000" & Hex(data)
                 ' Keeps the low byte. For example, &H1234 gives &H34, which is 52.
-                ii = "&H" & tmpStr.Substring(tmpStr.Length - 2, 2)
+                fieldValue = "&H" & digits.Substring(digits.Length - 2, 2)
             Case 2 'show the hi nibble
-                ii = hiNibble(data)
+                fieldValue = hiNibble(data)
             Case 3 'show the lo nibble
-                ii = loNibble(data)
+                fieldValue = loNibble(data)
             Case 4 To 7 'show the BYTE as BINARY 00110011 
-                tmpStr = "00000000" & cBIN(data).ToString
-                tmpStr = tmpStr.Substring(tmpStr.Length - 8, 8)
-                ' Picks two binary digits as text. Divider 4 gives the lowest pair and divider 7
-                ' the highest. With data &H33 ("00110011") and divider 4, the result is 11 as a
+                digits = "00000000" & cBIN(data)
+                digits = digits.Substring(digits.Length - 8, 8)
+                ' Picks two binary digits as text. fieldSelector 4 gives the lowest pair and fieldSelector 7
+                ' the highest. With data &H33 ("00110011") and fieldSelector 4, the result is 11 as a
                 ' decimal number, not 3.
-                ii = tmpStr.Substring(6 - (divider - 4) * 2, 2)
+                fieldValue = digits.Substring(6 - (fieldSelector - 4) * 2, 2)
             Case 8 To 15 'show the WORD as BINARY 0000000000110011
-                tmpStr = "00000000" & cBIN(data).ToString
-                tmpStr = tmpStr.Substring(tmpStr.Length - 8, 8)
-                ' Picks one binary digit. Divider 8 gives bit 0 and divider 15 gives bit 7.
-                ii = tmpStr.Substring(7 - (divider - 8), 1)
+                digits = "00000000" & cBIN(data)
+                digits = digits.Substring(digits.Length - 8, 8)
+                ' Picks one binary digit. fieldSelector 8 gives bit 0 and fieldSelector 15 gives bit 7.
+                fieldValue = digits.Substring(7 - (fieldSelector - 8), 1)
         End Select
-        formatDataValue = FormatNumber(ff * ii, 1)
+        formatDataValue = FormatNumber(factor * fieldValue, 1)
 
     End Function
     ''' <summary>
     ''' Turns a displayed value back into a raw value for masks 0-8. For example, 23.5 with mask 4
-    ''' gives 235. The divider nibble is not reversed here.
+    ''' gives 235. The fieldSelector nibble is not reversed here.
     ''' </summary>
     Private Function formatDataValueReverse(ByVal data As Double, ByVal dataType As Integer) As Double
         Dim mask As Integer
         Dim dataMask As Integer
-        Dim ff As Double = 1
+        Dim factor As Double = 1
 
         mask = loByte(dataType)
         dataMask = loNibble(mask)
 
         Select Case dataMask
             Case 0
-                ff = 1
+                factor = 1
             Case 1 '0.5
-                ff = 0.5
+                factor = 0.5
             Case 2
-                ff = 2
+                factor = 2
             Case 3
-                ff = 0.1
+                factor = 0.1
             Case 4
-                ff = 10
+                factor = 10
             Case 5 '0.2
-                ff = 5
+                factor = 5
             Case 6
-                ff = 1
+                factor = 1
             Case 7
-                ff = 1
+                factor = 1
             Case 8  '20
-                ff = 0.05
+                factor = 0.05
         End Select
 
-        formatDataValueReverse = ff * data
+        formatDataValueReverse = factor * data
 
     End Function
 

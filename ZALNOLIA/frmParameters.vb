@@ -20,15 +20,13 @@ Partial Public Class frmParameters
         Dim drow As DataRow
         Dim sArr() As String
         Dim I As Integer
-        Dim sql As String
 
         ' If the file is missing, the arrays keep whatever the previous language loaded.
         If System.IO.File.Exists(Application.StartupPath & "/J89Y01A.xml") Then
             ds.ReadXml(Application.StartupPath & "/J89Y01A.xml")
             dt = ds.Tables(3)
             ' "1=1" is true for every row, so Select returns all rows of the fourth table.
-            sql = "1=1"
-            dr = dt.Select(sql)
+            dr = dt.Select("1=1")
             If dr.Length >= 1 Then
                 For Each drow In dr
                     ' The arrays are reset once per row, so only the last row of the table
@@ -114,10 +112,10 @@ Partial Public Class frmParameters
     ''' adds all three to the given tab page.
     ''' </summary>
     Private Sub createTabControl(ByVal controlName As String, ByVal title As String, ByVal typeData As Integer, ByVal ownerTabIndex As Integer, ByVal xPosition As Integer, ByVal Index As Integer, ByVal byteValue As Integer)
-        Dim _label, _label1 As Label
+        Dim _label, _unitLabel As Label
         Dim _textBox As TextBox
         _label = New Label()
-        _label1 = New Label()
+        _unitLabel = New Label()
         _textBox = New TextBox()
 
         With _textBox
@@ -180,7 +178,7 @@ Partial Public Class frmParameters
 
         End With
 
-        With _label1
+        With _unitLabel
             .AutoSize = True
             .Visible = True
             .Text = formatDataUnit(typeData)
@@ -201,7 +199,7 @@ Partial Public Class frmParameters
 
         TabControl1.TabPages(ownerTabIndex).Controls.Add(_textBox)
         TabControl1.TabPages(ownerTabIndex).Controls.Add(_label)
-        TabControl1.TabPages(ownerTabIndex).Controls.Add(_label1)
+        TabControl1.TabPages(ownerTabIndex).Controls.Add(_unitLabel)
 
     End Sub
 
@@ -209,10 +207,10 @@ Partial Public Class frmParameters
     ''' String version: text is trimmed, limited to 16 characters, and has no getLimits range check.
     ''' </summary>
     Private Sub createTabControl(ByVal controlName As String, ByVal title As String, ByVal typeData As Integer, ByVal ownerTabIndex As Integer, ByVal xPosition As Integer, ByVal Index As Integer, ByVal strValue As String)
-        Dim _label, _label1 As Label
+        Dim _label, _unitLabel As Label
         Dim _textBox As TextBox
         _label = New Label()
-        _label1 = New Label()
+        _unitLabel = New Label()
         _textBox = New TextBox()
 
         With _textBox
@@ -239,7 +237,7 @@ Partial Public Class frmParameters
             .BringToFront()
         End With
 
-        With _label1
+        With _unitLabel
             .AutoSize = True
             .Visible = True
             .Text = formatDataUnit(typeData)
@@ -251,15 +249,15 @@ Partial Public Class frmParameters
 
         TabControl1.TabPages(ownerTabIndex).Controls.Add(_textBox)
         TabControl1.TabPages(ownerTabIndex).Controls.Add(_label)
-        TabControl1.TabPages(ownerTabIndex).Controls.Add(_label1)
+        TabControl1.TabPages(ownerTabIndex).Controls.Add(_unitLabel)
 
     End Sub
 
     Private Sub createTabControlSensor(ByVal controlName As String, ByVal title As String, ByVal label_title As String, ByVal typeData As Integer, ByVal unit As String, ByVal ownerTabIndex As Integer, ByVal xPosition As Integer, ByVal Index As Integer, ByVal strValue As String)
-        Dim _label, _label1, _label2 As Label
+        Dim _label, _unitLabel, _headingLabel As Label
         Dim _textBox As TextBox
         _label = New Label()
-        _label1 = New Label()
+        _unitLabel = New Label()
         _textBox = New TextBox()
 
         ' Sensor boxes sit 40 px right of the given position.
@@ -294,8 +292,8 @@ Partial Public Class frmParameters
             .BringToFront()
         End With
 
-        _label2 = New Label()
-        With _label2
+        _headingLabel = New Label()
+        With _headingLabel
             .AutoSize = True
             .Visible = True
             .Text = label_title
@@ -307,7 +305,7 @@ Partial Public Class frmParameters
             .BringToFront()
         End With
 
-        With _label1
+        With _unitLabel
             .AutoSize = True
             .Visible = True
             .Text = unit
@@ -319,8 +317,8 @@ Partial Public Class frmParameters
 
         TabControl1.TabPages(ownerTabIndex).Controls.Add(_textBox)
         TabControl1.TabPages(ownerTabIndex).Controls.Add(_label)
-        TabControl1.TabPages(ownerTabIndex).Controls.Add(_label2)
-        TabControl1.TabPages(ownerTabIndex).Controls.Add(_label1)
+        TabControl1.TabPages(ownerTabIndex).Controls.Add(_headingLabel)
+        TabControl1.TabPages(ownerTabIndex).Controls.Add(_unitLabel)
     End Sub
 
     ''' <summary>

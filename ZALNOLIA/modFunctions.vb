@@ -1,17 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports System.Windows.Forms
-Imports ADODB
 Imports System.Xml
-Imports System.Drawing
-Imports System.Threading
-Imports System.Reflection
-Imports AxpelnoNo
-Imports AxrenveBex
-Imports AxminoDor
-Imports AxmireRio
-Imports AxmelvoLio
-Imports AxdtkmGauge7
 Module modFunctions
     Public frmMainLocal As Boolean
     Public frmMainModem As Boolean
@@ -193,8 +183,8 @@ Module modFunctions
     Public saveToFileCheck(1279) As Boolean
     Public sifreTamamStatus As Byte
     Public parameterModified As Boolean
-    Public tempItemDataPort As New Mylist("COM1", CStr(0))
-    Public tempGSMDataPort As New Mylist("COM1", CStr(0))
+    Public tempItemDataPort As New Mylist("COM1", "0")
+    Public tempGSMDataPort As New Mylist("COM1", "0")
     Public modemAcildi As Boolean
     Public modemOperasyonu As Boolean
     Public comAcildi As Boolean
@@ -312,63 +302,50 @@ Module modFunctions
     Private Declare Function InternetAttemptConnect Lib "wininet" Alias "InternetAttemptConnect" (ByVal dwReserved As Integer) As Integer
 
     Public Function HexToDec(ByVal hexVal As String) As Long
-        Dim result As Long = CLng("&H" & hexVal)
-        Return result
+        Return CLng("&H" & hexVal)
     End Function
 
     Public Function DecToHex(ByVal decVal As Integer) As String
-        Dim result As String = Hex(CLng(decVal))
-        Return result
+        Return Hex(CLng(decVal))
     End Function
 
     Public Function loByte(ByVal data As Integer) As Byte
-        Dim result As Byte = CByte(data And 255L)
-        Return result
+        Return CByte(data And 255L)
     End Function
 
     Public Function loBytePartNo(ByVal data As Integer) As Byte
-        Dim result As Byte = CByte(data And 255)
-        Return result
+        Return CByte(data And 255)
     End Function
 
     Public Function hiByte(ByVal data As Integer) As Byte
-        Dim result As Byte = CByte(data \ 256 And 255L)
-        Return result
+        Return CByte(data \ 256 And 255L)
     End Function
 
     Public Function hiBytePartNo(ByVal data As Integer) As Byte
-        Dim result As Byte = CByte(data \ 256 And 255L)
-        Return result
+        Return CByte(data \ 256 And 255L)
     End Function
 
     Public Function loNibble(ByVal data As Integer) As Integer
-        Dim result As Integer
         Dim bits As String = "00000000" & cBIN(data)
         bits = bits.Substring(bits.Length - 8, 8)
-        result = System.Convert.ToInt16(bits.Substring(4, 4), 2)
-        Return result
+        Return System.Convert.ToInt16(bits.Substring(4, 4), 2)
     End Function
 
     Public Function hiNibble(ByVal data As Integer) As Integer
-        Dim result As Integer
         Dim bits As String = "00000000" & cBIN(data)
         bits = bits.Substring(bits.Length - 8, 8)
-        result = System.Convert.ToInt16(bits.Substring(0, 4), 2)
-        Return result
+        Return System.Convert.ToInt16(bits.Substring(0, 4), 2)
     End Function
 
     Public Function CWord(ByVal lowByte As Byte, ByVal highByte As Byte) As Integer
-        Dim result As Integer = highByte * 256 Or lowByte
-        Return result
+        Return highByte * 256 Or lowByte
     End Function
 
     Public Function CWord(ByVal lowByte As Byte, ByVal highByte As Byte, ByVal signed As Boolean) As Integer
-        Dim result As Integer
         Dim bytes(1) As Byte
         bytes(0) = lowByte
         bytes(1) = highByte
-        result = BitConverter.ToInt16(bytes, 0)
-        Return result
+        Return BitConverter.ToInt16(bytes, 0)
     End Function
 
     Public Function CWordSync(ByVal lowByte As Byte, ByVal highByte As Byte) As Integer
@@ -380,8 +357,7 @@ Module modFunctions
     End Function
 
     Public Function cBIN(ByVal data As Integer) As String
-        Dim result As String = System.Convert.ToString(data, 2)
-        Return result
+        Return System.Convert.ToString(data, 2)
     End Function
 
     Public Function CDouble(ByVal loWord As Integer, ByVal hiWord As Integer) As Long
@@ -531,15 +507,15 @@ Module modFunctions
     Private ctl, ctl2 As Control
     Public Function countZeros(ByVal data As String) As Integer
 
-        Dim x As Integer = 0
+        Dim zeroCount As Integer = 0
 
         For i As Integer = 1 To Len(data) - 1
             If data.Substring(i, 1) = 0 Then
-                x = x + 1
+                zeroCount = zeroCount + 1
             End If
         Next
 
-        Return x
+        Return zeroCount
 
     End Function
     Public Sub Delay(ByVal DelaySeconds As Integer)
@@ -639,17 +615,13 @@ Module modFunctions
     Public Function getEncrypted(ByVal Text As String) As String
         Dim mainKey As String
         mainKey = Mid("ENCRYPTION_KEY_PLACEHOLDER", 1, Len(Text))
-        Dim crypted As String
-        crypted = EnCrypt(Text, mainKey)
-        Return crypted
+        Return EnCrypt(Text, mainKey)
     End Function
 
     Public Function getDecrypted(ByVal Text As String) As String
         Dim mainKey As String
         mainKey = Mid("ENCRYPTION_KEY_PLACEHOLDER", 1, Len(Text))
-        Dim crypted As String
-        crypted = DeCrypt(Text, mainKey)
-        Return crypted
+        Return DeCrypt(Text, mainKey)
     End Function
 
     Public Function EnCrypt(ByVal strCryptThis As String, ByVal g_Key As String) As String
@@ -686,9 +658,7 @@ Module modFunctions
     Public Function InternetConnectionExists() As Boolean
 
         ' Prüfung läuft Online oder Offline
-        Dim retval As Long
-        retval = InternetAttemptConnect(0)
-        If retval = 0 Then
+        If InternetAttemptConnect(0) = 0 Then
             InternetConnectionExists = True
         Else
             InternetConnectionExists = False
@@ -697,19 +667,18 @@ Module modFunctions
     End Function
     Public Function formatSixByteData(ByVal byte1 As Byte, ByVal byte2 As Byte, ByVal byte3 As Byte, _
                                           ByVal byte4 As Byte, ByVal byte5 As Byte, ByVal byte6 As Byte) As Double
-        Dim timeInDays As Double
-        Dim temp1, temp2 As Double
-        temp1 = CDouble(CWord(byte1, byte2), CWord(byte3, 0))
-        timeInDays = temp1
-        temp2 = CDouble(CWord(byte4, byte5), CWord(byte6, 0))
+        Dim total As Double
+        Dim highPart As Double
+        total = CDouble(CWord(byte1, byte2), CWord(byte3, 0))
+        highPart = CDouble(CWord(byte4, byte5), CWord(byte6, 0))
 
-        timeInDays = 24 * temp2 + timeInDays
-        Return timeInDays
+        total = 24 * highPart + total
+        Return total
     End Function
-    Public Sub getProgramParamArray(ByVal arrName As byteType(), ByVal startIndex As Integer, ByVal length As Integer, _
+    Public Sub getProgramParamArray(ByVal arrName As byteType(), ByVal startIndex As Integer, ByVal lastIndex As Integer, _
                                     ByVal bytesLength As Integer)
         Dim i As Integer
-        For i = 0 To length
+        For i = 0 To lastIndex
             With arrName(i)
                 .LowByte = programBuf(startIndex + i * 2)
                 .HighByte = programBuf(startIndex + 1 + i * 2)
@@ -718,38 +687,38 @@ Module modFunctions
             End With
         Next
     End Sub
-    Public Sub splitProgramParamArray(ByVal arrName As byteType(), ByVal startIndex As Integer, ByVal length As Integer, _
+    Public Sub splitProgramParamArray(ByVal arrName As byteType(), ByVal startIndex As Integer, ByVal lastIndex As Integer, _
                                        ByVal bytesLength As Integer)
         Dim i As Integer
-        For i = 0 To length
+        For i = 0 To lastIndex
             With arrName(i)
                 programBuf(startIndex + i * 2) = .LowByte
                 programBuf(startIndex + 1 + i * 2) = .HighByte
             End With
         Next
     End Sub
-    Public Sub splitProgramParamArrayFile(ByVal arrName As byteType(), ByVal startIndex As Integer, ByVal length As Integer, _
+    Public Sub splitProgramParamArrayFile(ByVal arrName As byteType(), ByVal startIndex As Integer, ByVal lastIndex As Integer, _
                                       ByVal bytesLength As Integer)
         Dim i As Integer
-        For i = 0 To length
+        For i = 0 To lastIndex
             With arrName(i)
                 programBufFile(startIndex + i * 2) = .LowByte
                 programBufFile(startIndex + 1 + i * 2) = .HighByte
             End With
         Next
     End Sub
-    Public Sub getProgramSensorArray(ByVal arrName As sensorType(), ByVal startIndex As Integer, ByVal length As Integer)
+    Public Sub getProgramSensorArray(ByVal arrName As sensorType(), ByVal startIndex As Integer, ByVal lastIndex As Integer)
         Dim i As Integer
-        For i = 0 To length
+        For i = 0 To lastIndex
             With arrName(i)
                 .Resistor = CWord(programBuf(startIndex + i * 4), programBuf(startIndex + i * 4 + 1))
                 .Value = CWord(programBuf(startIndex + i * 4 + 2), programBuf(startIndex + i * 4 + 3))
             End With
         Next
     End Sub
-    Public Sub splitProgramSensorArray(ByVal arrName As sensorType(), ByVal startIndex As Integer, ByVal length As Integer)
+    Public Sub splitProgramSensorArray(ByVal arrName As sensorType(), ByVal startIndex As Integer, ByVal lastIndex As Integer)
         Dim i As Integer
-        For i = 0 To length
+        For i = 0 To lastIndex
             With arrName(i)
                 programBuf(startIndex + i * 4) = loByte(.Resistor)
                 programBuf(startIndex + i * 4 + 1) = hiByte(.Resistor)
@@ -758,9 +727,9 @@ Module modFunctions
             End With
         Next
     End Sub
-    Public Sub splitProgramSensorArrayFile(ByVal arrName As sensorType(), ByVal startIndex As Integer, ByVal length As Integer)
+    Public Sub splitProgramSensorArrayFile(ByVal arrName As sensorType(), ByVal startIndex As Integer, ByVal lastIndex As Integer)
         Dim i As Integer
-        For i = 0 To length
+        For i = 0 To lastIndex
             With arrName(i)
                 programBufFile(startIndex + i * 4) = loByte(.Resistor)
                 programBufFile(startIndex + i * 4 + 1) = hiByte(.Resistor)
@@ -911,7 +880,7 @@ Module modFunctions
         Dim modemCallStr As String
         Dim warningOnStr As String
         Dim internalModemCallStr As String
-        Dim extenralDCStr As String
+        Dim externalDCStr As String
         Dim ftempStr As String
         Dim j1939enableStr As String
         Dim parWithMainsStr As String
@@ -950,7 +919,7 @@ Module modFunctions
         modemCallStr = cBIN(modemCall)
         warningOnStr = cBIN(warningOn)
         internalModemCallStr = cBIN(InternalModem)
-        extenralDCStr = cBIN(externalDC)
+        externalDCStr = cBIN(externalDC)
         j1939enableStr = cBIN(j1939enable)
         secLangEnableStr = cBIN(secLangEnable)
         parWithMainsStr = cBIN(parWithMains)
@@ -959,7 +928,7 @@ Module modFunctions
         programBuf(176) = System.Convert.ToInt16(internalModemCallStr & warningOnStr & modemCallStr & exerciseOnStr & _
                                                  smsEnableStr & exerciserTypeStr & exerciserPeriodStr, 2)
         programBuf(177) = System.Convert.ToInt16("00" & ftempStr & psiOilPressureStr & parWithMainsStr & _
-                                                 secLangEnableStr & j1939enableStr & extenralDCStr, 2)
+                                                 secLangEnableStr & j1939enableStr & externalDCStr, 2)
 
         programBuf(178) = externalDClowLimitLowByte
         programBuf(179) = externalDClowLimitHighByte
@@ -1111,7 +1080,7 @@ Module modFunctions
         Dim modemCallStr As String
         Dim warningOnStr As String
         Dim internalModemCallStr As String
-        Dim extenralDCStr As String
+        Dim externalDCStr As String
         Dim ftempStr As String
         Dim j1939enableStr As String
         Dim parWithMainsStr As String
@@ -1150,7 +1119,7 @@ Module modFunctions
         modemCallStr = cBIN(modemCall)
         warningOnStr = cBIN(warningOn)
         internalModemCallStr = cBIN(InternalModem)
-        extenralDCStr = cBIN(externalDC)
+        externalDCStr = cBIN(externalDC)
         j1939enableStr = cBIN(j1939enable)
         secLangEnableStr = cBIN(secLangEnable)
         parWithMainsStr = cBIN(parWithMains)
@@ -1159,7 +1128,7 @@ Module modFunctions
         programBufFile(176) = System.Convert.ToInt16(internalModemCallStr & warningOnStr & modemCallStr & exerciseOnStr & _
                                                      smsEnableStr & exerciserTypeStr & exerciserPeriodStr, 2)
         programBufFile(177) = System.Convert.ToInt16("00" & ftempStr & psiOilPressureStr & parWithMainsStr & _
-                                                     secLangEnableStr & j1939enableStr & extenralDCStr, 2)
+                                                     secLangEnableStr & j1939enableStr & externalDCStr, 2)
 
         programBufFile(178) = externalDClowLimitLowByte
         programBufFile(179) = externalDClowLimitHighByte
@@ -1251,12 +1220,12 @@ Module modFunctions
 
     Public Sub checkAlarmType(ByVal alarm As Integer, ByRef type As String, ByRef definition As String)
         Dim alarmIndex As Integer
-        Dim tempAlarm As Integer
+        Dim alarmInGroup As Integer
         Try
             alarmIndex = alarm \ 32
             type = alarmDefinitions(alarmIndex)
-            tempAlarm = alarm Mod 32
-            If tempAlarm < 8 Then
+            alarmInGroup = alarm Mod 32
+            If alarmInGroup < 8 Then
                 definition = indefDefinitions(INDEF(alarm Mod 8).LowByte)
             Else
                 definition = internalAlarmDefinitions(alarm - ((alarmIndex + 1) * 8))
