@@ -64,11 +64,11 @@ Public Class DeviceTests
             power(32) = &H39
             power(33) = &H30
             mains(18) = 92
-            Dim stream As New List(Of Byte)(Frame(&H36, 17, 0, 2, 0, 3))
-            stream.AddRange(Frame(&H1F, basic))
-            stream.AddRange(Frame(&H20, 231, 0))
-            stream.AddRange(Frame(&H21, power))
-            stream.AddRange(Frame(&H22, mains))
+            Dim stream As New List(Of Byte)(Frame(ZALNOLIA.frmMain.messageTypes.message_memory_read_data, 17, 0, 2, 0, 3))
+            stream.AddRange(Frame(ZALNOLIA.frmMain.messageTypes.message_genset_basic_parameters, basic))
+            stream.AddRange(Frame(ZALNOLIA.frmMain.messageTypes.message_mains_basic_parameters, 231, 0))
+            stream.AddRange(Frame(ZALNOLIA.frmMain.messageTypes.message_genset_power_parameters, power))
+            stream.AddRange(Frame(ZALNOLIA.frmMain.messageTypes.message_mains_power_parameters, mains))
             Receive(form, stream)
 
             Assert.Equal(3, ZALNOLIA.modFunctions.programBuf(66))
@@ -90,15 +90,15 @@ Public Class DeviceTests
         Using form As New ZALNOLIA.frmMain
             form.Show()
             ' A wrong checksum drops the frame.
-            Dim f() As Byte = Frame(&H20, 200, 0)
+            Dim f() As Byte = Frame(ZALNOLIA.frmMain.messageTypes.message_mains_basic_parameters, 200, 0)
             f(71) = f(71) Xor 1
             Receive(form, f)
             Assert.NotEqual(200.0, ZALNOLIA.modFunctions.networkVoltagePhaseR)
             ' LEN over 66 sends the receiver back to wait for AA, so the next frame is still taken whole.
-            Receive(form, (New Byte() {&HAA, 67}).Concat(Frame(&H20, 201, 0)))
+            Receive(form, (New Byte() {&HAA, 67}).Concat(Frame(ZALNOLIA.frmMain.messageTypes.message_mains_basic_parameters, 201, 0)))
             Assert.Equal(201.0, ZALNOLIA.modFunctions.networkVoltagePhaseR)
             ' A frame split over two reads is joined.
-            f = Frame(&H20, 202, 0)
+            f = Frame(ZALNOLIA.frmMain.messageTypes.message_mains_basic_parameters, 202, 0)
             Receive(form, f.Take(30))
             Assert.Equal(201.0, ZALNOLIA.modFunctions.networkVoltagePhaseR)
             Receive(form, f.Skip(30))

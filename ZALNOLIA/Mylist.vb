@@ -3,15 +3,15 @@
 ''' </summary>
 Public Class Mylist
     Private sName As String
-    Private iID As String
+    Private sID As String
 
     Public Sub New()
         sName = ""
-        iID = ""
+        sID = ""
     End Sub
     Public Sub New(ByVal Name As String, ByVal ID As String)
         sName = Name
-        iID = ID
+        sID = ID
     End Sub
 
     Public Property Name() As String
@@ -25,10 +25,10 @@ Public Class Mylist
 
     Public Property ItemData() As String
         Get
-            Return iID
+            Return sID
         End Get
         Set(ByVal Value As String)
-            iID = Value
+            sID = Value
         End Set
     End Property
 

@@ -1,6 +1,3 @@
-Imports System.Runtime.InteropServices
-
-
 ''' <summary>
 ''' Collected server names start at index 1, because each find grows computerNames by one and fills
 ''' the new last slot; index 0 stays unset.
@@ -128,21 +125,21 @@ Module NetEnum
     ''' </summary>
     Public Sub StartEnum()
 
-        Dim ret As Integer
+        Dim rootHandle As Integer
 
-        Dim errorInfo As NETRESOURCE 'default to all resources
-        Dim bOption As Boolean = True
+        Dim rootResource As NETRESOURCE 'default to all resources
+        Dim fromTop As Boolean = True
 
-        ret = GetNetworkHandle(errorInfo, bOption)
-        If ret = 0 Then
+        rootHandle = GetNetworkHandle(rootResource, fromTop)
+        If rootHandle = 0 Then
             MsgBox("Network not found!")
             Exit Sub
         End If
 
         ' The root handle is closed only after the whole tree below it has been walked.
-        RecurseNetworkLevels(ret)
+        RecurseNetworkLevels(rootHandle)
 
-        WNetCloseEnum(ret)
+        WNetCloseEnum(rootHandle)
 
     End Sub
 
@@ -264,10 +261,10 @@ NextBuffer:
     ''' </summary>
     Private Function PointerToString(ByRef p As Integer) As String
         Dim s As String
-        s = New String(ChrW(0), 255)
+        s = New String(ControlChars.NullChar, 255)
 
         CopyPointer2String(s, p)
-        Return s.TrimEnd(ChrW(0))
+        Return s.TrimEnd(ControlChars.NullChar)
     End Function
 
     ''' <summary>

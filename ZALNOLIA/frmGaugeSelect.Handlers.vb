@@ -36,9 +36,9 @@ Partial Public Class frmGaugeSelect
     End Sub
 
     Private Sub cmdSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSettings.Click
-        Dim X As New frmGaugeSettings
-        X.ShowDialog()
-        X.Dispose()
+        Dim settingsForm As New frmGaugeSettings
+        settingsForm.ShowDialog()
+        settingsForm.Dispose()
     End Sub
 
     ''' <summary>
@@ -68,20 +68,20 @@ Partial Public Class frmGaugeSelect
     ''' </summary>
     Private Sub GroupBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox1.DoubleClick
         ' Same rule: every control inside the group box must be a CheckBox.
-        For Each A As CheckBox In GroupBox1.Controls
-            A.Checked = Not A.Checked
+        For Each chk As CheckBox In GroupBox1.Controls
+            chk.Checked = Not chk.Checked
         Next
     End Sub
 
     Private Sub GroupBox3_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox3.DoubleClick
-        For Each A As CheckBox In GroupBox3.Controls
-            A.Checked = Not A.Checked
+        For Each chk As CheckBox In GroupBox3.Controls
+            chk.Checked = Not chk.Checked
         Next
     End Sub
 
     Private Sub GroupBox2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox2.DoubleClick
-        For Each A As CheckBox In GroupBox2.Controls
-            A.Checked = Not A.Checked
+        For Each chk As CheckBox In GroupBox2.Controls
+            chk.Checked = Not chk.Checked
         Next
     End Sub
 

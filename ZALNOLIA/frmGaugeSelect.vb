@@ -1,4 +1,3 @@
-Imports Scripting
 Partial Public Class frmGaugeSelect
     Inherits System.Windows.Forms.Form
 

@@ -3,9 +3,6 @@ Option Explicit On
 
 Imports System.IO
 Imports System.Data
-Imports System.Xml
-Imports System.Xml.XPath
-Imports System.Xml.Serialization
 
 
 Public Class frmGaugeSettings
@@ -18,7 +15,7 @@ Public Class frmGaugeSettings
     ''' <summary>
     ''' Holds the name key of the selected list item and is used to find its row when saving.
     ''' </summary>
-    Dim activeGauge As String
+    Dim activeGaugeName As String
     ''' <summary>
     ''' Holds 1, 2 or 3 from the row's type column and chooses which preview control is shown.
     ''' </summary>
@@ -50,16 +47,16 @@ Public Class frmGaugeSettings
     ''' Exactly one preview control is visible for types 1 to 3. Any other value leaves visibility
     ''' unchanged.
     ''' </summary>
-    Private Sub setGaugeType(ByVal activeGaugeType As Integer)
-        If activeGaugeType = 1 Then
+    Private Sub setGaugeType(ByVal gaugeType As Integer)
+        If gaugeType = 1 Then
             ctlTestGauge1.Visible = True
             ctlTestGauge2.Visible = False
             ctlTestGauge3.Visible = False
-        ElseIf activeGaugeType = 2 Then
+        ElseIf gaugeType = 2 Then
             ctlTestGauge1.Visible = False
             ctlTestGauge2.Visible = True
             ctlTestGauge3.Visible = False
-        ElseIf activeGaugeType = 3 Then
+        ElseIf gaugeType = 3 Then
             ctlTestGauge1.Visible = False
             ctlTestGauge2.Visible = False
             ctlTestGauge3.Visible = True
@@ -120,7 +117,7 @@ Public Class frmGaugeSettings
         End If
     End Sub
 
-    Private Sub getGaugeParameters(ByVal gauge As String)
+    Private Sub getGaugeParameters(ByVal gaugeName As String)
 
 
         ' The file is read fresh each time, so edits saved by updateGaugeParameters show on the
@@ -136,7 +133,7 @@ Public Class frmGaugeSettings
             ' Apostrophes in the name are doubled so the name stays inside the quoted string of
             ' the DataTable.Select filter. Only gauge types 1 to 3 match, and if several rows
             ' share the name, the last one's values remain.
-            active_row = active_data.Tables(0).Select("name='" & Replace(gauge, "'", "''") & "' AND (type = 1 Or type = 2 Or type = 3)")
+            active_row = active_data.Tables(0).Select("name='" & Replace(gaugeName, "'", "''") & "' AND (type = 1 Or type = 2 Or type = 3)")
             If active_row.Length >= 1 Then
                 For Each row In active_row
                     ' The type is stored in activeGaugeType here so the caller can choose which
@@ -234,7 +231,7 @@ Public Class frmGaugeSettings
 
             ' This filter matches on name only, with no type restriction, so every row with the
             ' active name is overwritten with the same values.
-            active_row = active_data.Tables(0).Select("name='" & Replace(activeGauge, "'", "''") & "'")
+            active_row = active_data.Tables(0).Select("name='" & Replace(activeGaugeName, "'", "''") & "'")
             If active_row.Length >= 1 Then
                 For Each row In active_row
                     ' Draw flags are saved as the combo index, so -1 is stored when nothing is
@@ -315,21 +312,21 @@ Public Class frmGaugeSettings
     ''' </summary>
     Private Sub lstGaugeType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstGaugeType.SelectedIndexChanged
 
-        Dim myObj As Mylist
-        myObj = CType(lstGaugeType.Items.Item(lstGaugeType.SelectedIndex), Mylist)
-        activeGauge = myObj.ItemData
-        lblGaugeName.Text = myObj.Name
+        Dim selectedItem As Mylist
+        selectedItem = CType(lstGaugeType.Items.Item(lstGaugeType.SelectedIndex), Mylist)
+        activeGaugeName = selectedItem.ItemData
+        lblGaugeName.Text = selectedItem.Name
         ' The label is centred after its text changes. For example, a box 300 wide and a label 120
         ' wide give Left 90.
         lblGaugeName.Left = CInt((GroupBox1.Width - (lblGaugeName.Width)) / 2)
-        getGaugeParameters(activeGauge)
+        getGaugeParameters(activeGaugeName)
         setGaugeType(activeGaugeType)
         positionControl()
 
 
     End Sub
 
-    Private Sub cmbShowGreen_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbShowGreen.SelectedIndexChanged
+    Private Sub cmbShowGreen_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbShowGreen.SelectedIndexChanged
 
         ' Index 1 turns the zone on. Index 0 and -1 (no selection) turn it off, so the item order
         ' in the combo must stay as it is.
@@ -346,7 +343,7 @@ Public Class frmGaugeSettings
 
     End Sub
 
-    Private Sub cmbShowYellow_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbShowYellow.SelectedIndexChanged
+    Private Sub cmbShowYellow_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbShowYellow.SelectedIndexChanged
 
 
         If cmbShowYellow.SelectedIndex = 1 Then
@@ -402,7 +399,7 @@ Public Class frmGaugeSettings
 
     End Sub
 
-    Private Sub cmbShowUpperRed_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbShowUpperRed.SelectedIndexChanged
+    Private Sub cmbShowUpperRed_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbShowUpperRed.SelectedIndexChanged
 
 
         If cmbShowUpperRed.SelectedIndex = 1 Then
@@ -418,7 +415,7 @@ Public Class frmGaugeSettings
 
     End Sub
 
-    Private Sub cmbShowLowerRed_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbShowLowerRed.SelectedIndexChanged
+    Private Sub cmbShowLowerRed_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbShowLowerRed.SelectedIndexChanged
 
         If cmbShowLowerRed.SelectedIndex = 1 Then
             ctlTestGauge1.drawLowerRedRegionColor(True)
@@ -436,7 +433,7 @@ Public Class frmGaugeSettings
     ''' <summary>
     ''' No redraw happens here, so the new zone appears on the next refreshGauges call.
     ''' </summary>
-    Private Sub txtGreenMaximum_LostFocus1(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGreenMaximum.LostFocus
+    Private Sub txtGreenMaximum_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGreenMaximum.LostFocus
         If IsNumeric(txtGreenMaximum.Text) Then
             ctlTestGauge1.setGreenRegionMaximum(CDbl(txtGreenMaximum.Text))
             ctlTestGauge2.setGreenRegionMaximum(CDbl(txtGreenMaximum.Text))
@@ -444,7 +441,7 @@ Public Class frmGaugeSettings
         End If
     End Sub
 
-    Private Sub txtGreenMinimum_LostFocus1(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGreenMinimum.LostFocus
+    Private Sub txtGreenMinimum_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGreenMinimum.LostFocus
         If IsNumeric(txtGreenMinimum.Text) Then
             ctlTestGauge1.setGreenRegionMinimum(CDbl(txtGreenMinimum.Text))
             ctlTestGauge2.setGreenRegionMinimum(CDbl(txtGreenMinimum.Text))
@@ -453,7 +450,7 @@ Public Class frmGaugeSettings
 
     End Sub
 
-    Private Sub txtYellowMaximum_LostFocus1(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtYellowMaximum.LostFocus
+    Private Sub txtYellowMaximum_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtYellowMaximum.LostFocus
         If IsNumeric(txtYellowMaximum.Text) Then
             ctlTestGauge1.setYellowRegionMaximum(CDbl(txtYellowMaximum.Text))
             ctlTestGauge2.setYellowRegionMaximum(CDbl(txtYellowMaximum.Text))
@@ -462,7 +459,7 @@ Public Class frmGaugeSettings
 
     End Sub
 
-    Private Sub txtYellowMinimum_LostFocus1(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtYellowMinimum.LostFocus
+    Private Sub txtYellowMinimum_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtYellowMinimum.LostFocus
         If IsNumeric(txtYellowMinimum.Text) Then
             ctlTestGauge1.setYellowRegionMinimum(CDbl(txtYellowMinimum.Text))
             ctlTestGauge2.setYellowRegionMinimum(CDbl(txtYellowMinimum.Text))
@@ -471,7 +468,7 @@ Public Class frmGaugeSettings
 
     End Sub
 
-    Private Sub txtUpperRedMinimum_LostFocus1(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUpperRedMinimum.LostFocus
+    Private Sub txtUpperRedMinimum_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUpperRedMinimum.LostFocus
         If IsNumeric(txtUpperRedMinimum.Text) Then
             ctlTestGauge1.setUpperRedRegionMinimum(CDbl(txtUpperRedMinimum.Text))
             ctlTestGauge2.setUpperRedRegionMinimum(CDbl(txtUpperRedMinimum.Text))
@@ -481,7 +478,7 @@ Public Class frmGaugeSettings
     End Sub
 
 
-    Private Sub txtLowerRedMaximum_LostFocus1(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLowerRedMaximum.LostFocus
+    Private Sub txtLowerRedMaximum_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLowerRedMaximum.LostFocus
         If IsNumeric(txtLowerRedMaximum.Text) Then
             ctlTestGauge1.setLowerRedRegionMaximum(CDbl(txtLowerRedMaximum.Text))
             ctlTestGauge2.setLowerRedRegionMaximum(CDbl(txtLowerRedMaximum.Text))

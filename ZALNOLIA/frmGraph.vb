@@ -1,5 +1,3 @@
-Imports AxsolsaLio
-
 ''' <summary>
 ''' Live plot of six series; rows of chartArray are 0 KW, 1 KW request, 2 GOV, 3 KVAr, 4 KVAr
 ''' request, 5 AVR, the same order as the comma lists in the settings file.
@@ -172,40 +170,40 @@ Public Class frmGraph
 
                     'maxvalues
                     parameter = ""
-                    Dim tmp As Double()
+                    Dim scaleValues As Double()
                     ' Index 0 returns the maximums, 1 the minimums and 2 the show flags, written
                     ' back in the order getProgramParameters reads them.
-                    tmp = AxctlGraph1.giveMeValues(0)
-                    For i = 0 To UBound(tmp)
+                    scaleValues = AxctlGraph1.giveMeValues(0)
+                    For i = 0 To UBound(scaleValues)
                         If i > 0 Then
-                            parameter = parameter & "," & tmp(i).ToString(Globalization.CultureInfo.InvariantCulture)
+                            parameter = parameter & "," & scaleValues(i).ToString(Globalization.CultureInfo.InvariantCulture)
                         Else
-                            parameter = tmp(i).ToString(Globalization.CultureInfo.InvariantCulture)
+                            parameter = scaleValues(i).ToString(Globalization.CultureInfo.InvariantCulture)
                         End If
                     Next
                     row("dualmaxvalues") = parameter
 
                     'minvalues
                     parameter = ""
-                    tmp = AxctlGraph1.giveMeValues(1)
-                    For i = 0 To UBound(tmp)
+                    scaleValues = AxctlGraph1.giveMeValues(1)
+                    For i = 0 To UBound(scaleValues)
                         If i > 0 Then
-                            parameter = parameter & "," & tmp(i).ToString(Globalization.CultureInfo.InvariantCulture)
+                            parameter = parameter & "," & scaleValues(i).ToString(Globalization.CultureInfo.InvariantCulture)
                         Else
-                            parameter = tmp(i).ToString(Globalization.CultureInfo.InvariantCulture)
+                            parameter = scaleValues(i).ToString(Globalization.CultureInfo.InvariantCulture)
                         End If
                     Next
                     row("dualminvalues") = parameter
 
                     'showvalues
                     parameter = ""
-                    Dim b As Boolean()
-                    b = AxctlGraph1.giveMeValues(2)
-                    For i = 0 To UBound(b)
+                    Dim showFlags As Boolean()
+                    showFlags = AxctlGraph1.giveMeValues(2)
+                    For i = 0 To UBound(showFlags)
                         If i > 0 Then
-                            parameter = parameter & "," & CStr(b(i))
+                            parameter = parameter & "," & CStr(showFlags(i))
                         Else
-                            parameter = CStr(b(i))
+                            parameter = CStr(showFlags(i))
                         End If
                     Next
                     row("dualshowvalues") = parameter

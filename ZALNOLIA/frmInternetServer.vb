@@ -21,9 +21,9 @@ Public Class frmInternetServer
 
 #End Region
 
-    Private Sub frmServerList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmInternetServer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
-        Dim j As Integer
+        Dim separatorPos As Integer
 
         'Get a list of servers
         Dim myReq As System.Net.WebRequest = System.Net.HttpWebRequest.Create("http://" & modFunctions.webServer & "?operation=loginClient&company_id=" & modFunctions.company_id)
@@ -32,23 +32,22 @@ Public Class frmInternetServer
         myProxy.BypassProxyOnLocal = True
         myReq.Proxy = myProxy
         myReq.Proxy = System.Net.WebRequest.DefaultWebProxy
-        Dim myStream As Stream = myReq.GetResponse().GetResponseStream()
-        Dim result As New StreamReader(myStream)
+        Dim reader As New StreamReader(myReq.GetResponse().GetResponseStream())
         Dim inLine As String = ""
         btnConnect.Enabled = True
         While Not inLine Is Nothing
             i += 1
-            inLine = result.ReadLine
+            inLine = reader.ReadLine
             If Not inLine Is Nothing Then
                 Debug.Write(inLine & vbCrLf)
-                j = InStr(inLine, "|")
-                If j > 0 Then
-                    cmbServerList.Items.Add(New Mylist(inLine.Substring(0, j - 1), inLine.Substring(j, inLine.Length - j)))
+                separatorPos = InStr(inLine, "|")
+                If separatorPos > 0 Then
+                    cmbServerList.Items.Add(New Mylist(inLine.Substring(0, separatorPos - 1), inLine.Substring(separatorPos, inLine.Length - separatorPos)))
                 End If
             End If
         End While
         ' Closing the reader closes the response stream and releases the connection.
-        result.Close()
+        reader.Close()
 
         If cmbServerList.Items.Count = 0 Then
             btnConnect.Enabled = False

@@ -15,9 +15,9 @@ Public Class frmModemEkle
         Dim GSM2control As Boolean
         Dim GSM3control As Boolean
         Dim telControl As Boolean
-        Dim ZortImha As Boolean
+        Dim allFilled As Boolean
         Dim i As Integer
-        Dim modemCount, oldModemCount As Integer
+        Dim highestId, newSiteNo As Integer
         ' With no resolver, loading does not fetch any external DTDs or entities that the file
         ' refers to.
         veri.XmlResolver = Nothing
@@ -95,75 +95,75 @@ Public Class frmModemEkle
         If sehirControl = True And alanControl = True And seriControl = True And telControl = True And modelControl = True And kurulusControl = True And santralControl = True _
         And aciklamaControl = True And GSM1control = True And GSM2control = True Then
             If GSM3control = True Then
-                ZortImha = True
+                allFilled = True
             End If
         End If
-        If ZortImha = True Then
+        If allFilled = True Then
             ' Next number: no table gives 0, else the largest id. For example, ids 3, 7 and 5 give
             ' 7, so the new site gets 8.
             If dataset.Tables.Count = 0 Then
-                modemCount = 0
+                highestId = 0
             Else
                 For i = 0 To dataset.Tables(0).Rows.Count - 1
                     ' The id is compared at run time after conversion, so a row whose id is not
                     ' numeric throws here.
-                    If dataset.Tables(0).Rows(i).Item("id") >= modemCount Then
-                        modemCount = dataset.Tables(0).Rows(i).Item("id")
+                    If dataset.Tables(0).Rows(i).Item("id") >= highestId Then
+                        highestId = dataset.Tables(0).Rows(i).Item("id")
                     End If
                 Next
             End If
             ' The DataSet is dropped once the number is known. It plays no part in saving.
             dataset.Clear()
             dataset = Nothing
-            Dim root As Xml.XmlElement = veri.CreateElement("cdata")
+            Dim siteElement As Xml.XmlElement = veri.CreateElement("cdata")
             Dim ID As Xml.XmlNode
             ' The same number goes into the "no" attribute and the id element.
-            oldModemCount = modemCount + 1
-            root.SetAttribute("no", (oldModemCount))
-            Dim lok As Xml.XmlNode
+            newSiteNo = highestId + 1
+            siteElement.SetAttribute("no", (newSiteNo))
+            Dim alan As Xml.XmlNode
             ID = veri.CreateNode("element", "id", "")
-            ID.InnerText = modemCount + 1
-            root.AppendChild(ID)
+            ID.InnerText = highestId + 1
+            siteElement.AppendChild(ID)
             Dim sehir As Xml.XmlNode
             sehir = veri.CreateNode("element", "sehir", "")
             sehir.InnerText = txtSehir.Text
-            root.AppendChild(sehir)
-            lok = veri.CreateNode("element", "alan", "")
-            lok.InnerText = txtAlan.Text
-            root.AppendChild(lok)
+            siteElement.AppendChild(sehir)
+            alan = veri.CreateNode("element", "alan", "")
+            alan.InnerText = txtAlan.Text
+            siteElement.AppendChild(alan)
             Dim seri As Xml.XmlNode
             seri = veri.CreateNode("element", "seri", "")
             seri.InnerText = txtSeri.Text
-            root.AppendChild(seri)
+            siteElement.AppendChild(seri)
             Dim siteID As Xml.XmlNode
             siteID = veri.CreateNode("element", "siteID", "")
             siteID.InnerText = txtSiteID.Text
-            root.AppendChild(siteID)
+            siteElement.AppendChild(siteID)
             Dim tel As Xml.XmlNode
             tel = veri.CreateNode("element", "tel", "")
             tel.InnerText = txtTel.Text
-            root.AppendChild(tel)
+            siteElement.AppendChild(tel)
             Dim model As Xml.XmlNode
             model = veri.CreateNode("element", "model", "")
             model.InnerText = txtModel.Text
-            root.AppendChild(model)
+            siteElement.AppendChild(model)
             Dim kurulus As Xml.XmlNode
             kurulus = veri.CreateNode("element", "kurulus", "")
             kurulus.InnerText = txtKurulus.Text
-            root.AppendChild(kurulus)
+            siteElement.AppendChild(kurulus)
             Dim santral As Xml.XmlNode
             santral = veri.CreateNode("element", "santral", "")
             santral.InnerText = txtSantral.Text
-            root.AppendChild(santral)
+            siteElement.AppendChild(santral)
             Dim aciklama As Xml.XmlNode
             aciklama = veri.CreateNode("element", "aciklama", "")
             aciklama.InnerText = txtAciklama.Text
-            root.AppendChild(aciklama)
+            siteElement.AppendChild(aciklama)
             Dim durum As Xml.XmlNode
             durum = veri.CreateNode("element", "durum", "")
             ' Every new site is saved with this status text.
             durum.InnerText = "Modem Error"
-            root.AppendChild(durum)
+            siteElement.AppendChild(durum)
             Dim peryodik As Xml.XmlNode
             peryodik = veri.CreateNode("element", "peryodikAra", "")
             ' Flags are stored as the text "True" or "False".
@@ -172,11 +172,11 @@ Public Class frmModemEkle
             Else
                 peryodik.InnerText = "False"
             End If
-            root.AppendChild(peryodik)
+            siteElement.AppendChild(peryodik)
             Dim GSM1 As Xml.XmlNode
             GSM1 = veri.CreateNode("element", "GSM1no", "")
             GSM1.InnerText = txtGSM1.Text
-            root.AppendChild(GSM1)
+            siteElement.AppendChild(GSM1)
             Dim GSM1ara As Xml.XmlNode
             GSM1ara = veri.CreateNode("element", "GSM1Ara", "")
             If chkGSM1.Checked = True Then
@@ -184,11 +184,11 @@ Public Class frmModemEkle
             Else
                 GSM1ara.InnerText = "False"
             End If
-            root.AppendChild(GSM1ara)
+            siteElement.AppendChild(GSM1ara)
             Dim GSM2 As Xml.XmlNode
             GSM2 = veri.CreateNode("element", "GSM2no", "")
             GSM2.InnerText = txtGSM2.Text
-            root.AppendChild(GSM2)
+            siteElement.AppendChild(GSM2)
             Dim GSM2ara As Xml.XmlNode
             GSM2ara = veri.CreateNode("element", "GSM2Ara", "")
             If chkGSM2.Checked = True Then
@@ -196,11 +196,11 @@ Public Class frmModemEkle
             Else
                 GSM2ara.InnerText = "False"
             End If
-            root.AppendChild(GSM2ara)
+            siteElement.AppendChild(GSM2ara)
             Dim GSM3 As Xml.XmlNode
             GSM3 = veri.CreateNode("element", "GSM3no", "")
             GSM3.InnerText = txtGSM3.Text
-            root.AppendChild(GSM3)
+            siteElement.AppendChild(GSM3)
             Dim GSM3Ara As Xml.XmlNode
             GSM3Ara = veri.CreateNode("element", "GSM3Ara", "")
             If chkGSM3.Checked = True Then
@@ -208,10 +208,10 @@ Public Class frmModemEkle
             Else
                 GSM3Ara.InnerText = "False"
             End If
-            root.AppendChild(GSM3Ara)
+            siteElement.AppendChild(GSM3Ara)
             ' The file must already have a root element, or DocumentElement is Nothing and this
             ' call fails.
-            veri.DocumentElement.AppendChild(root)
+            veri.DocumentElement.AppendChild(siteElement)
             ' The whole file is rewritten from the DOM loaded at the start.
             veri.Save(Application.StartupPath & "\BASELIST.xml")
             ' The GSM numbers and their alert boxes are not cleared, so they carry over to the

@@ -1,5 +1,3 @@
-Imports System.Net.Sockets
-
 Public Class frmNetworkServer
 
     Public Sub New()
@@ -21,7 +19,7 @@ Public Class frmNetworkServer
     ' Delegate Declaration
     Delegate Sub ShowWindow()
 
-    Private Sub frmClient_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNetworkServer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ''''''''''''''''''''''''''''''''''''''''''Add Servers to Server list''''''''''''''''''''''''''''''''''''''''''
         cmbServerList.Items.Clear()

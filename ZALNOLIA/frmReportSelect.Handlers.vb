@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports VB = Microsoft.VisualBasic
 Partial Public Class frmReportSelect
 	Inherits System.Windows.Forms.Form
 	
@@ -22,9 +21,9 @@ Partial Public Class frmReportSelect
             MsgBox(LocRM.GetString("errGraphSelect"))
             Exit Sub
         Else
-            Dim chartForm As New frmChart
+            Dim chartWindow As New frmChart
             ' The chart window opens modeless, and this dialog stays open behind it.
-            chartForm.Visible = True
+            chartWindow.Visible = True
         End If
     End Sub
 

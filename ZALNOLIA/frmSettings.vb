@@ -1,4 +1,3 @@
-Imports System.IO.Ports
 Imports System.Threading
 Imports Microsoft.Win32
 ''' <summary>
@@ -16,17 +15,17 @@ Public Class frmSettings
             Dim portNames As String() = System.IO.Ports.SerialPort.GetPortNames()
             ' Mono gives /dev/tty* names; the COMn names that the settings store stand beside them.
             portNames = portNames.Union(Enumerable.Range(1, Math.Max(portNames.Length, Math.Max(serialport, GSMserialport))).Select(Function(n) "COM" & n)).ToArray()
-            Dim a As Integer
+            Dim portIndex As Integer
             For Each itemName As String In portNames
-                cmbComPort.Items.Add(New Mylist(itemName, a))
-                a = a + 1
+                cmbComPort.Items.Add(New Mylist(itemName, portIndex))
+                portIndex = portIndex + 1
             Next
             Dim portNamesGSM As String() = System.IO.Ports.SerialPort.GetPortNames()
-            Dim b As Integer
+            Dim gsmPortIndex As Integer
             ' The GSM combo gets the same port names as the serial combo, in the same order.
             For Each itemName As String In portNames
-                cmbGSMport.Items.Add(New Mylist(itemName, b))
-                b = b + 1
+                cmbGSMport.Items.Add(New Mylist(itemName, gsmPortIndex))
+                gsmPortIndex = gsmPortIndex + 1
             Next
             ' These start disabled; getProgramParameters re-enables them through the
             ' CheckedChanged handlers when the stored flags are set.
@@ -123,8 +122,7 @@ Public Class frmSettings
             ' The parameters live in the second table; a file with one table throws here.
             Dim Table As DataTable = myDS.Tables(1)
             ' "1=1" selects every row.
-            Dim MyParameter As String = "1=1"
-            Dim resultRows As DataRow() = Table.Select(MyParameter)
+            Dim resultRows As DataRow() = Table.Select("1=1")
             If resultRows.Length >= 1 Then
                 Dim myDR As DataRow
                 For Each myDR In resultRows
@@ -209,8 +207,7 @@ Public Class frmSettings
             End If
             Dim Table As DataTable = myDS.Tables(1)
             Dim myDR As DataRow = Nothing
-            Dim MyParameter As String = "1=1"
-            Dim resultRows As DataRow() = Table.Select(MyParameter)
+            Dim resultRows As DataRow() = Table.Select("1=1")
             If resultRows.Length >= 1 Then
                 For Each myDR In resultRows
                     txtWebServer.Text = myDR("webserver")

@@ -640,7 +640,7 @@ Public Class frmShowGauges
             picCurtain.Visible = False
         End If
     End Sub
-    Private Sub txtStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAlarms.Click
+    Private Sub txtAlarms_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAlarms.Click
         settleControl(boxAlarms)
     End Sub
 #Region "Settle Other Stuffs"
@@ -683,7 +683,7 @@ Public Class frmShowGauges
         End If
     End Sub
 
-    Private Sub GroupBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles boxAlarms.Click
+    Private Sub boxAlarms_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles boxAlarms.Click
         settleControl(sender)
     End Sub
 
@@ -699,10 +699,10 @@ Public Class frmShowGauges
     Private Sub boxStatus_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles boxStatus.Click
         settleControl(sender)
 
-        RemoveHandler boxStatus.DoubleClick, AddressOf MyDoubleClickHandlerMethod
-        AddHandler boxStatus.DoubleClick, AddressOf MyDoubleClickHandlerMethod
+        RemoveHandler boxStatus.DoubleClick, AddressOf boxStatus_DoubleClick
+        AddHandler boxStatus.DoubleClick, AddressOf boxStatus_DoubleClick
     End Sub
-    Private Sub MyDoubleClickHandlerMethod(ByVal source As Object, ByVal e As EventArgs)
+    Private Sub boxStatus_DoubleClick(ByVal source As Object, ByVal e As EventArgs)
 
     End Sub
 
@@ -731,10 +731,10 @@ Public Class frmShowGauges
             updateStatus(flashCommand)
         Else
             Dim statusPasswordForm As New frmControlStatus
-            Dim st As DialogResult
-            st = statusPasswordForm.ShowDialog()
+            Dim passwordResult As DialogResult
+            passwordResult = statusPasswordForm.ShowDialog()
             statusPasswordForm.Dispose()
-            If st = DialogResult.OK Then
+            If passwordResult = DialogResult.OK Then
                 sifreTamamStatus = 255
                 updateStatus(flashCommand)
             End If
